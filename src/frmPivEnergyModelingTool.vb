@@ -1,0 +1,3 @@
+Partial Class frmPivEnergyModelingTool
+
+End Class
