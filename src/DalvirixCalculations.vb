@@ -6,6 +6,16 @@ Public Class DalvirixCalculations
     Private mvarValveSizerForm As frmValveSizer
 
     ''' <summary>
+    ''' Piping geometry factor Fp (ISA-75.01) of a valve between a reducer and an increaser, sizes in
+    ''' inches: 1 when the pipe is not larger than the valve.
+    ''' </summary>
+    Public Shared Function SteamPipingCorrectionFactor(dblCvKvs As Double, dblPipeSize As Double, dblValveSize As Double) As Double
+        If dblPipeSize <= dblValveSize OrElse dblValveSize <= 0 Then Return 1
+        Dim dblSumK As Double = 1.5 * (1 - (dblValveSize / dblPipeSize) ^ 2) ^ 2
+        Return 1 / Math.Sqrt(1 + dblSumK / 890 * (dblCvKvs / dblValveSize ^ 2) ^ 2)
+    End Function
+
+    ''' <summary>
     ''' Outlet 0 counts as not entered and passes; otherwise inlet must be above outlet and
     ''' below 500, in the caller's units.
     ''' </summary>

@@ -72,9 +72,9 @@ Public Class DalvirixComboBox
                 Dim strValveMfgPartNumber As String = uct.SelectedValveMfgPartNumber
                 ' Needs at least one selected cell in dgvValves, because SelectedCells(0) is
                 ' read whenever the first two conditions hold.
-                If strEnumerationName = "ActuatorSignalRange" AndAlso uct.Valves.GetValveBodyStyleForValve(strValveMfgPartNumber) = DalvirixValveBodyStyle.ButterflyHD AndAlso uct.dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
+                If strEnumerationName = "ActuatorSignalRange" AndAlso uct.Valves.GetValveBodyStyleForValve(strValveMfgPartNumber) = ValveBodyStyle.ButterflyHD AndAlso uct.dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
                     lst.Add(150)
-                ElseIf strEnumerationName = "ActuatorSignalRange" AndAlso uct.Valves.GetValveBodyStyleForValve(strValveMfgPartNumber) = DalvirixValveBodyStyle.ButterflyHDL AndAlso uct.Valves.GetIntegerValueForValve(strValveMfgPartNumber, "ValvePattern") = DalvirixValveBodyPattern.Square Then
+                ElseIf strEnumerationName = "ActuatorSignalRange" AndAlso uct.Valves.GetValveBodyStyleForValve(strValveMfgPartNumber) = ValveBodyStyle.ButterflyHDL AndAlso uct.Valves.GetIntegerValueForValve(strValveMfgPartNumber, "ValvePattern") = ValvePattern.Square Then
                     lst.Add(150) : lst.Add(160) : lst.Add(200)
                 Else
                     lst = DalvirixPartSelector.GetFilterValuesForLookupTable(strColumnName, dv.ToTable, strEnumerationName)

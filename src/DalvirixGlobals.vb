@@ -168,7 +168,7 @@ Public Class DalvirixGlobals
             ' string and Region falls back to EU. For the same reason the Region setter skips
             ' its database write here.
             Me.Region = SwEnum.Parse(Of DalvirixRegion)(Me.CustomerInformationField(NameOf(Region)), DalvirixRegion.EU)
-            Me.AmUnitType = SwEnum.Parse(Of DalvirixAmUnitType)(Me.CustomerInformationField("DalvirixAmUnitType"), DalvirixAmUnitType.lhs)
+            Me.AmUnitType = SwEnum.Parse(Of DalvirixAmUnitType)(Me.CustomerInformationField("DalvirixAmUnitType"), DalvirixAmUnitType.Imperial)
 
             Me.Units = New DalvirixUnits()
         End If
@@ -357,6 +357,34 @@ Public Class DalvirixGlobals
             mvarProject = value
         End Set
     End Property
+    Public Property AltUI As Boolean
+    Public Property PriceUnits As DalvirixCountry
+    Public Property SaveAsWebShopFile As String = String.Empty
+
+    ''' <summary>
+    ''' ValveBodies.ValveBodyStyle codes (enum ValveBodyStyle) that ValveTable treats specially.
+    ''' </summary>
+    Public Enum ValveBodyStyleCode
+        ControlStandard = ValveBodyStyle.CCV
+        Vb1Threaded = ValveBodyStyle.CV
+        ControlSeries6400 = ValveBodyStyle.Butterfly
+        ControlCvVariable = ValveBodyStyle.EPIV
+        Vb1Flanged = ValveBodyStyle.VB
+        ControlPiqcvWcv = ValveBodyStyle.PIQCV
+        ControlWcv = ValveBodyStyle.PI6WCCV
+        ValveEnergyPifvl = ValveBodyStyle.PIFLV
+    End Enum
+
+    ''' <summary>
+    ''' Flow unit codes for FlowWaterUnits.ConvertBetweenUnits (enum FlowWaterUnits.Units).
+    ''' </summary>
+    Public Enum FlowUnitsCode
+        USGPM = FlowWaterUnits.Units.GPM
+        M3h = FlowWaterUnits.Units.m3h
+        LPS = FlowWaterUnits.Units.ls
+        KGPS = FlowWaterUnits.Units.lh
+    End Enum
+
     Public Property ProjectIsDirty As Boolean
         Get
             Return mvarProjectIsDirty

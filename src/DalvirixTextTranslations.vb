@@ -50,7 +50,7 @@ Public Class DalvirixPartSelector
 #Region "Members"
 
     Private mvarScheduleManager As uctDalvirixSchedule
-    Private mvarValveSizer As frmValveSizer
+    Private mvarValveSizer As IValveSizerForm
 #End Region
 
 #Region "Properties"
@@ -79,11 +79,11 @@ Public Class DalvirixPartSelector
     End Property
 
     <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
-    Public Property ValveSizer() As frmValveSizer
+    Public Property ValveSizer() As IValveSizerForm
         Get
             Return mvarValveSizer
         End Get
-        Set(ByVal value As frmValveSizer)
+        Set(ByVal value As IValveSizerForm)
             mvarValveSizer = value
         End Set
     End Property
@@ -94,7 +94,7 @@ Public Class DalvirixPartSelector
     ''' <summary>
     ''' Overrides should call this so both references are set before text translations load.
     ''' </summary>
-    Public Overridable Sub Initialize(valveSizerForm As frmValveSizer, scheduleManager As uctDalvirixSchedule)
+    Public Overridable Sub Initialize(valveSizerForm As IValveSizerForm, scheduleManager As uctDalvirixSchedule)
         Me.ScheduleManager = scheduleManager
         Me.ValveSizer = valveSizerForm
         DalvirixTextTranslations.LoadTextTranslationsForControl(Me, "")
@@ -168,7 +168,7 @@ Public Class DalvirixPartSelector
             ' exists, the picture column stays empty.
             Dim strFile As String = strImagePath & lkpItem.DefaultDisplayText & ".png"
             If IO.SwFile.FileExists(strFile) Then
-                pic.Image = Image.FromFile(strFile)
+                pic.Image = Image.FromFile(strFile.Replace("\", "/"))
                 pic.Location = New Point(0, 0)
                 pic.Height = pic.Image.Height
                 ' The extra 20 pixels leave a gap before the next check box.
@@ -180,7 +180,7 @@ Public Class DalvirixPartSelector
             intColumnCount += 1
         Next
 
-        Dim styGridRows As New Windows.Forms.RowStyle
+        Dim styGridRows As New System.Windows.Forms.RowStyle
         With styGridRows
             .SizeType = SizeType.Absolute
             .Height = 45

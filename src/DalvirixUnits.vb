@@ -70,6 +70,17 @@ Public Class DalvirixUnits
         Return FlowCoefficient.ConvertInternalToDisplay(dblFlow)
     End Function
 
+    Public Function ConvertFlowToM3h(dblFlow As Double, intApplication As ValveApplicationMode) As Double
+        If intApplication = ValveApplicationMode.Steam Then
+            Return FlowSteam.ConvertDisplayToInternal(dblFlow)
+        End If
+        Return dblFlow * FlowWater.GetConversionFactor(FlowWater.DisplayUnit, FlowWaterUnits.Units.m3h)
+    End Function
+
+    Public Function ConvertFlowCoefficientToKv(dblFlow As Double) As Double
+        Return dblFlow * FlowCoefficient.GetConversionFactor(FlowCoefficient.DisplayUnit, FlowCoefficientUnits.Units.Kvs)
+    End Function
+
     Public Function ConvertVelocityForDisplay(dblVelocity As Double) As Double
         Return Velocity.ConvertInternalToDisplay(dblVelocity)
     End Function

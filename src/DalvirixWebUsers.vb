@@ -37,16 +37,16 @@ Public Class DalvirixWebUsers
         ElseIf row Is Nothing Then
             strError = DalvirixTextTranslations.GetText("errIncorrectEmailAddress")
             Return False
-        ElseIf Data.SwDataRow.GetStringValue(row, "Password") <> strPassword Then
+        ElseIf Aldenor.Data.SwDataRow.GetStringValue(row, "Password") <> strPassword Then
             strError = DalvirixTextTranslations.GetText("errIncorrectPassword")
             Return False
         Else
             'Get the customer information from the Users database
             With DalvirixGlobals.Current
-                .UserAcctNumber = Data.SwDataRow.GetIntegerValue(row, "UserAcctNumber", 0)
+                .UserAcctNumber = Aldenor.Data.SwDataRow.GetIntegerValue(row, "UserAcctNumber", 0)
                 .UserDataRow = row
 
-                .Language = SwEnum.Parse(Of DalvirixLanguage)(Data.SwDataRow.GetStringValue(row, "Language"), DalvirixLanguage.EN)
+                .Language = SwEnum.Parse(Of DalvirixLanguage)(Aldenor.Data.SwDataRow.GetStringValue(row, "Language"), DalvirixLanguage.EN)
                 .Region = SwEnum.Parse(Of DalvirixRegion)(.CustomerInformationField("Region"), DalvirixRegion.EU)
                 .Units.LoadUnitsForWeb(DalvirixGlobals.Current)
 
@@ -84,7 +84,7 @@ Public Class DalvirixWebUsers
 
             'Substitute variables in body of e-mail
             strEmailBody = strEmailBody.Replace("[EmailAddress]", strEmail)
-            strEmailBody = strEmailBody.Replace("[Password]", Data.SwDataRow.GetStringValue(row, "Password"))
+            strEmailBody = strEmailBody.Replace("[Password]", Aldenor.Data.SwDataRow.GetStringValue(row, "Password"))
             strEmailBody = strEmailBody.Replace("[AdminContact]", strAdminContact)
 
             'Send e-mail to user at their email address specified in the Users database

@@ -17,7 +17,7 @@ Public Class DataGridViewPdfColumn
   Public Shared ReadOnly Property PdfImage() As Image
     Get
       If mvarPdfImage Is Nothing AndAlso DalvirixGlobals.Current IsNot Nothing Then
-        mvarPdfImage = Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources\pdficon_small.png")
+        mvarPdfImage = Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources\pdficon_small.png").Replace("\", "/"))
       End If
       Return mvarPdfImage
     End Get

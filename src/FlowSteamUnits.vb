@@ -39,7 +39,7 @@ Public Class FlowSteamUnits
                 Case Units.lbshr
                     Select Case intToUnit
                         Case Units.Kghr
-                            Return 2.2046
+                            Return 1 / 2.2046
                     End Select
 
                 Case Else

@@ -98,6 +98,7 @@ Public Enum DalvirixCountry
     Ukraine = 73
     UnitedKingdom = 74
     VaticanCity = 75
+    Canada = 76
 End Enum
 
 Public Enum DalvirixFlowUnit
@@ -134,9 +135,6 @@ Public Enum DalvirixLanguage
     SW = 21
 End Enum
 
-''' <summary>
-''' Values 6 and 7 have no member, so Enum.IsDefined is false for them.
-''' </summary>
 Public Enum DalvirixPartSelectionType
     Unknown = 0
     WaterAssembly = 1
@@ -144,7 +142,10 @@ Public Enum DalvirixPartSelectionType
     RetroFit = 3
     PipingPackage = 4
     PivEnergyModeling = 5
+    QuickQuote = 6
+    ExportBuilder = 7
     Sensor = 8
+    SmartShop = 9
 End Enum
 
 Public Enum DalvirixPressureUnit
@@ -162,6 +163,7 @@ End Enum
 
 Public Enum DalvirixRegion
     Unknown = 0
+    AM = 1
     EU = 2
     AP = 3
 End Enum
@@ -254,6 +256,7 @@ Public Enum ScheduleTableName
     Piping = 32
     Combined = 64
     Sensors = 128
+    QuickQuote = 256
 End Enum
 
 Public Enum SensorMedium
@@ -293,6 +296,9 @@ Public Enum ValveApplicationMode
     Steam = 2
     PressureIndependent = 4
     Sensors = 8
+    MixingValve = 16
+    DifferentialPressure = 32
+    InletPressure = 64
 End Enum
 
 ''' <summary>
@@ -318,6 +324,8 @@ Public Enum ValveBodyStyle
     PI6WCCV = 18
     CCV6W = 19
     PIFLV = 20
+    ButterflyHD = 21
+    ButterflyHDL = 22
 End Enum
 
 Public Enum ValveMedium
@@ -350,4 +358,5 @@ Public Enum ValvePattern
     ThreeWayTBore = 6
     ThreeWayLBore = 7
     SixWay = 8
+    Square = 9
 End Enum

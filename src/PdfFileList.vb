@@ -148,6 +148,13 @@ Public Class PdfFileList
         Return GetServerFileList(strUrl)
     End Function
 
+    ''' <summary>
+    ''' The PDF file name at the end of a datasheet link (a URL or a path).
+    ''' </summary>
+    Public Shared Function PdfNameFromLink(strLink As String) As String
+        Return Uri.UnescapeDataString(SwString.StrRightAfterLastString(strLink.Replace("", "/"), "/", strLink))
+    End Function
+
     Public Shared Function GetServerFolder(intLanguage As DalvirixLanguage) As String
         'Ignore language - always use EU-Global for now
         Return "EU-Global"

@@ -32,7 +32,7 @@ Public Class PipingPackageImage
         Dim picDrawer As Graphics = Graphics.FromImage(picComponents)
 
         'add in the "Overall" background piping picture default size (w,h) = (500,360)
-        Dim orgPicture As Image = Image.FromFile(strBasePicsPath & "PPBackground.png")
+        Dim orgPicture As Image = Image.FromFile((strBasePicsPath & "PPBackground.png").Replace("\", "/"))
         ' The / operator yields a Double, so the ratio is not truncated. For example, a 500x360
         ' background drawn at 450x375 gives wRatio 0.9 and hRatio about 1.042.
         Dim wRatio As Double = intWidth * 1 / orgPicture.Width
@@ -100,7 +100,7 @@ Public Class PipingPackageImage
         Else
             ' The pixels are copied into a new Bitmap so the source file can be released
             ' immediately.
-            Dim newImage As Image = Image.FromFile(fullPath)
+            Dim newImage As Image = Image.FromFile(fullPath.Replace("\", "/"))
             Dim compImage As Drawing.Bitmap = New Drawing.Bitmap(newImage, Convert.ToInt32((newImage.Width * dblWRatio)), Convert.ToInt32((newImage.Height * dblHRatio)))
             newImage.Dispose()
             Return compImage
@@ -170,7 +170,7 @@ Public Class PipingPackageImage
         'the image.  This unique name reflects values used in constructing the image.  In order
         'to maintain length, each piece of the image is 'hashed' converting them to numeric values
         'and appended together.
-        For Each val In New Object() {boolWithHose, intValveLocC, boolWithExtensions, box2ComponentType, boolBox2PtPort, box4ComponentType, boolBox4PtPort, box6ComponentType, boolBox6PtPort, box7ComponentType, boolBox7PtPort, box9ComponentType}
+        For Each val As Object In New Object() {boolWithHose, intValveLocC, boolWithExtensions, box2ComponentType, boolBox2PtPort, box4ComponentType, boolBox4PtPort, box6ComponentType, boolBox6PtPort, box7ComponentType, boolBox7PtPort, box9ComponentType}
             ' Boolean, Integer and enum hash codes are their values (True = 1, False = 0), so
             ' names repeat across runs. For example, with hoses, location "B" and no extensions,
             ' the name starts "1_66_0_". Reordering or adding values changes every name and leaves
@@ -198,7 +198,7 @@ Public Class PipingPackageImage
         Dim picBP As Graphics = Graphics.FromImage(imgSplash)
 
         'add in the "Overall" background piping picture default size (w,h) = (500,360)
-        Dim orgPicture As Image = Image.FromFile(strPhysicalFolder & "PPBackground.png")
+        Dim orgPicture As Image = Image.FromFile((strPhysicalFolder & "PPBackground.png").Replace("\", "/"))
         Dim wRatio As Double = width * 1 / orgPicture.Width
         Dim hRatio As Double = height * 1 / orgPicture.Height
 
@@ -269,8 +269,8 @@ Public Class PipingPackageImage
     ''' <returns>The enumerated description of the component to be added</returns>
     ''' <remarks></remarks>
     Private Shared Function GetPipingComponentType(strComponent As String) As PipingComponentTypes
-        ' None is passed as the fallback for text that does not parse.
-        Return SwEnum.Parse(Of PipingComponentTypes)(strComponent, PipingComponentTypes.None, False)
+        ' Unknown is passed as the fallback for text that does not parse.
+        Return SwEnum.Parse(Of PipingComponentTypes)(strComponent, PipingComponentTypes.Unknown, False)
 
     End Function
 

@@ -98,7 +98,7 @@ Public Class frmAddAccessory
 
     Private Sub btnAdd_Click(sender As Object, e As System.EventArgs) Handles btnAdd.Click
 
-        DialogResult = Windows.Forms.DialogResult.OK
+        DialogResult = System.Windows.Forms.DialogResult.OK
         If AddRetrofitWithAccessories Then
             Dim errStr As String = String.Empty
             SRow = RetrofitDataManager.AddRetrofitPart(RetrofitDataRow, Nothing, errStr, 0)
@@ -121,7 +121,7 @@ Public Class frmAddAccessory
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
 
-        DialogResult = Windows.Forms.DialogResult.Cancel
+        DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
 
     End Sub

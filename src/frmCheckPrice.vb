@@ -14,8 +14,8 @@ Public Class frmCheckPrice
             If strError <> String.Empty Then
                 DalvirixMessageBox.ShowError(strError)
             Else
-                Me.txtPrice.Text = Data.SwDataRow.GetDoubleValue(dr, "ListPrice", 0.0, 0.0).ToString("C2")
-                Me.txtActiveDate.Text = Data.SwDataRow.GetDateValue(dr, "ActiveDate").ToShortDateString()
+                Me.txtPrice.Text = Aldenor.Data.SwDataRow.GetDoubleValue(dr, "ListPrice", 0.0, 0.0).ToString("C2")
+                Me.txtActiveDate.Text = Aldenor.Data.SwDataRow.GetDateValue(dr, "ActiveDate").ToShortDateString()
             End If
         End If
 

@@ -7,8 +7,8 @@ Public Class frmConfigureColumns
 
         btnUp.Text = String.Empty
         btnDown.Text = String.Empty
-        btnUp.Image = Drawing.Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources\UpArrow.gif")
-        btnDown.Image = Drawing.Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources\DownArrow.gif")
+        btnUp.Image = Drawing.Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources\UpArrow.gif").Replace("\", "/"))
+        btnDown.Image = Drawing.Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources\DownArrow.gif").Replace("\", "/"))
         listCustomHeaders = listColumnHeaders
         For Each ech As ExportColumnHeader In listCustomHeaders
             ' Hidden columns never enter the list box, so their Checked state is never changed
@@ -128,12 +128,12 @@ Public Class frmConfigureColumns
             listCustomHeaders.Insert(lbxColumns.Items.IndexOf(ech), ech)
         Next
 
-        DialogResult = Windows.Forms.DialogResult.OK
+        DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        DialogResult = Windows.Forms.DialogResult.Cancel
+        DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 End Class

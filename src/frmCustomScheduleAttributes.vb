@@ -65,7 +65,7 @@ Public Class frmCustomScheduleAttributes
             AddHandler btnUp.Click, AddressOf btnUp_Click
             ' Image.FromFile throws if the file is missing from the Resources folder under the
             ' application path.
-            Dim imgUp As Image = Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources\UpArrow.gif")
+            Dim imgUp As Image = Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources\UpArrow.gif").Replace("\", "/"))
             btnUp.Text = String.Empty
             btnUp.Image = imgUp
         End If
@@ -74,7 +74,7 @@ Public Class frmCustomScheduleAttributes
         If btnDown IsNot Nothing Then
             AddHandler btnDown.Click, AddressOf btnDown_Click
 
-            Dim imgDown As Image = Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources\DownArrow.gif")
+            Dim imgDown As Image = Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources\DownArrow.gif").Replace("\", "/"))
             btnDown.Text = String.Empty
             btnDown.Image = imgDown
         End If

@@ -6,12 +6,12 @@ Public Class frmDamperActuatorZgBracket
 
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles btnContinue.Click
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 

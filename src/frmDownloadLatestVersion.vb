@@ -48,7 +48,7 @@ Public Class frmDownloadLatestVersion
     Public Function CheckForUpdates() As Boolean
 
         ' Set icon
-        pbIcon.Image = Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) + "Resources\dalvirixIcon.png")
+        pbIcon.Image = Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) + "Resources\dalvirixIcon.png").Replace("\", "/"))
 
         ' Get latest website version
         Dim latestVersion As String = String.Empty

@@ -55,7 +55,7 @@ Public Class frmLanguageExporter
         cbxLanguage.Items.Add(New SwListBoxItem("Norske", DalvirixLanguage.NO))
         cbxLanguage.Items.Add(New SwListBoxItem("Polska", DalvirixLanguage.PL))
         cbxLanguage.Items.Add(New SwListBoxItem("Russo", DalvirixLanguage.RU))
-        cbxLanguage.Items.Add(New SwListBoxItem("Suomi", DalvirixLanguage.SU))
+        cbxLanguage.Items.Add(New SwListBoxItem("Suomi", DalvirixLanguage.FI))
         cbxLanguage.Items.Add(New SwListBoxItem("Development", DalvirixLanguage.DEV))
       Case DalvirixRegion.AP
         cbxLanguage.Items.Add(New SwListBoxItem("English", DalvirixLanguage.EN))
@@ -130,18 +130,24 @@ Public Class frmLanguageExporter
     btnImportLanguage.Enabled = False
 
     Dim lWorkbook As Microsoft.Office.Interop.Excel.Workbook = SwExcel.Application.OpenWorkbook(lFilename, True, lError)
-    Dim lSheets As List(Of String) = SwExcel.Workbook.GetWorksheetList(lWorkbook)
-    lWorkbook.Close()
-    SwExcel.Application.KillAllDeadInstances()
-    Dim lConn As SwDbConnection = New SwDbConnection(lFilename)
-    lConn.NetProvider = SwDbNetProvider.Ace
-    ' Only the first worksheet is read; the trailing "$" makes ACE address the whole sheet.
-    Dim lQuery As String = "SELECT * FROM [" & lSheets(0) & "$]"
-    Dim lDT As DataTable = lConn.ExecuteDataTable(lQuery, "Language", lError)
 
     If lError <> String.Empty Then
       GoTo _End
     End If
+
+    ' Only the first worksheet is read: its first row names the columns, the rows below it up to the
+    ' first empty one are the data.
+    Dim lSheet As Microsoft.Office.Interop.Excel.Worksheet = lWorkbook.Worksheets(1)
+    Dim lDT As New DataTable("Language")
+    Do While CStr(lSheet.Cells(1, lDT.Columns.Count + 1).Value) <> ""
+      lDT.Columns.Add(CStr(lSheet.Cells(1, lDT.Columns.Count + 1).Value))
+    Loop
+    Do While Enumerable.Range(1, lDT.Columns.Count).Any(Function(c) CStr(lSheet.Cells(lDT.Rows.Count + 2, c).Value) <> "")
+      lDT.Rows.Add(Enumerable.Range(1, lDT.Columns.Count).Select(Function(c) lSheet.Cells(lDT.Rows.Count + 2, c).Value).ToArray())
+    Loop
+    lWorkbook.Close()
+    SwExcel.Application.KillAllDeadInstances()
+    Dim lQuery As String
 
     ' These names match the export's column headers, so an exported file can be imported back
     ' after editing.

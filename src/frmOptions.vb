@@ -28,7 +28,7 @@ Public Class frmOptions
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         DalvirixGlobals.Current.ProxyEnabled = Me.chkEnableProxy.Checked
-        DalvirixGlobals.Current.ProxyHost = Me.txtProxyHost.Text
+        DalvirixGlobals.Current.ProxyHost = SwString.StrRightAfterString(Me.txtProxyHost.Text, "://", Me.txtProxyHost.Text)
         ' An empty port box leaves the stored port unchanged.
         If Me.txtProxyPort.Text <> "" Then
             DalvirixGlobals.Current.ProxyPort = CInt(Me.txtProxyPort.Text)

@@ -72,16 +72,16 @@ Public Class frmSelectRegionLanguage
                 cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Slovenščina", CInt(DalvirixLanguage.SL)))
                 cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Slovenský", CInt(DalvirixLanguage.SK)))
                 cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Magyar", CInt(DalvirixLanguage.HU)))
-                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Nederlands", CInt(DalvirixLanguage.NL)))
-                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Svenska", CInt(DalvirixLanguage.SV)))
+                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Nederlands", CInt(DalvirixLanguage.DU)))
+                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Svenska", CInt(DalvirixLanguage.SW)))
                 ' The Development language is listed only in developer mode.
                 If DalvirixGlobals.Current.DeveloperMode Then
-                    cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Development", CInt(DalvirixLanguage.Devel)))
+                    cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Development", CInt(DalvirixLanguage.DEV)))
                 End If
             Case DalvirixRegion.AP
                 cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("English", CInt(DalvirixLanguage.EN)))
-                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Simplified Chinese", CInt(DalvirixLanguage.CN)))
-                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Traditional Chinese", CInt(DalvirixLanguage.CT)))
+                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Simplified Chinese", CInt(DalvirixLanguage.SC)))
+                cbxLanguage.Items.Add(New Windows.Forms.SwListBoxItem("Traditional Chinese", CInt(DalvirixLanguage.TC)))
         End Select
         ' If the region is neither EU nor AP, the list stays empty and index 0 throws. Setting the
         ' index also renames the Europe region item.
@@ -94,11 +94,10 @@ Public Class frmSelectRegionLanguage
         ' The blank entry comes first so that Unknown maps to index 0.
         cbxCountry.Items.Add(New Windows.Forms.SwListBoxItem(" ", CInt(DalvirixCountry.Unknown)))
 
-        Dim iLast As Integer = CInt(DalvirixCountry.Zimbabwe)
+        Dim iLast As Integer = CInt(DalvirixCountry.VaticanCity)
         Dim iLoop As Integer
-        ' This assumes the countries from Afghanistan to Zimbabwe are contiguous enum values. A
-        ' country outside that range is never listed.
-        For iLoop = CInt(DalvirixCountry.Afghanistan) To iLast
+        ' The countries are contiguous enum values from the first to the last.
+        For iLoop = CInt(DalvirixCountry.AlandIslandsFinland) To iLast
             cbxCountry.Items.Add(New Windows.Forms.SwListBoxItem(SwString.StrUncram(CType(iLoop, DalvirixCountry).ToString), iLoop))
         Next
         cbxLanguage.SelectedIndex = 0

@@ -13,7 +13,7 @@ Public Class frmSelectUnitsAm
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
 
         ' Set before closing so ShowDialog returns OK.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
         Dim intUnitType As DalvirixAmUnitType
         If optMetric.Checked Then
@@ -21,12 +21,13 @@ Public Class frmSelectUnitsAm
         Else
             intUnitType = DalvirixAmUnitType.Imperial
         End If
+        DalvirixGlobals.Current.Units.SetAmUnitType(intUnitType, DalvirixGlobals.Current.Region)
 
         Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 End Class

@@ -141,7 +141,7 @@ Public Class frmSetupCode
             strFileName = "F7_HS_Setup.gif"
         End If
         Dim pbx As New PictureBox
-        Dim img As Image = Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources\" & strFileName)
+        Dim img As Image = Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources\" & strFileName).Replace("\", "/"))
         pbx.Image = img
         pbx.Width = pbx.Image.Width
         pbx.Height = pbx.Image.Height

@@ -15,7 +15,7 @@ Public Class frmShippingInformation
         Dim errMsg As String = String.Empty
 
         'First make sure the schedule is fully defined.
-        errMsg = belProject.ValveSizerForm.uctDalvirixSchedule.ValidateSchedulesForSaving
+        errMsg = belProject.ValveSizerForm.DalvirixSchedule.ValidateSchedulesForSaving
 
         If errMsg <> String.Empty Then
             Dim assembliesForm As New frmAssembliesNotConfigured

@@ -8,6 +8,7 @@ Imports Aldenor.Dalvirix.Data
 Imports System.Xml
 
 Partial Public Class frmValveSizer
+    Implements IValveSizerForm
     ''' <summary>
     ''' This comes from the schedule control rather than being built here. ResetFormAndSchedules
     ''' replaces it, and LoadBelFile fills it from the file's Properties element.
@@ -15,7 +16,7 @@ Partial Public Class frmValveSizer
     Private CurrentProject As DalvirixProject
 
     Public Property DiagnosticForm As frmDiagnostic
-    Public Property ProjectName() As String
+    Public Property ProjectName() As String Implements IValveSizerForm.ProjectName
         Get
             Return txtProjectName.Text
         End Get
@@ -24,7 +25,7 @@ Partial Public Class frmValveSizer
         End Set
     End Property
 
-    Public Property ProjectReference() As String
+    Public Property ProjectReference() As String Implements IValveSizerForm.ProjectReference
         Get
             Return txtProjectReference.Text
         End Get
@@ -33,7 +34,7 @@ Partial Public Class frmValveSizer
         End Set
     End Property
 
-    Public Property ProjectCreatedBy() As String
+    Public Property ProjectCreatedBy() As String Implements IValveSizerForm.ProjectCreatedBy
         Get
             Return txtProjectCreatedBy.Text
         End Get
@@ -45,16 +46,31 @@ Partial Public Class frmValveSizer
 #Region " Part Selection Controls "
 
     Public Property DamperActuatorPartSelector As uctDamperActuatorPartSelection
-    Public Property RetrofitPartSelector As uctRetrofitPartSelection
+    Public Property RetrofitPartSelector As uctDamperActuatorRetrofitPartSelection
     Public Property PipingPackagePartSelector As uctPipingPackagePartSelector
     Public Property WaterAssemblyPartSelector As uctWaterAssemblyPartSelectionV3
     Public Property ActivePartSelector As DalvirixPartSelector
-    Public Property PreviousWaterUnits As FlowWaterUnits.Units
+    Public Property PreviousWaterUnits As FlowWaterUnits.Units Implements IValveSizerForm.PreviousWaterUnits
     Public Property AlreadyPromptUserToSave As Boolean = False
 
 #End Region
 
     Public Property SensorSelector As uctSensorSelector
+
+    Private Property DalvirixSchedule As uctDalvirixSchedule Implements IValveSizerForm.DalvirixSchedule
+        Get
+            Return uctDalvirixSchedule
+        End Get
+        Set(value As uctDalvirixSchedule)
+            uctDalvirixSchedule = value
+        End Set
+    End Property
+
+    Private ReadOnly Property WaterSelector As Object Implements IValveSizerForm.WaterAssemblyPartSelector
+        Get
+            Return WaterAssemblyPartSelector
+        End Get
+    End Property
     Private Sub frmValveSizer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadRegion()
         mnuModule.Visible = True
@@ -107,7 +123,7 @@ Partial Public Class frmValveSizer
         SensorSelector.Initialize(Me, uctDalvirixSchedule)
 
 
-        RetrofitPartSelector = New uctRetrofitPartSelection
+        RetrofitPartSelector = New uctDamperActuatorRetrofitPartSelection
         RetrofitPartSelector.Initialize(Me, uctDalvirixSchedule)
 
         'Lets load the text transations AFTER all the child forms have been loaded.
@@ -133,7 +149,7 @@ Partial Public Class frmValveSizer
 
     'The following procedure is used to align the left control with the right control.
     'The left control is pushed to LHS of the right control.
-    Public Sub AdjustControlPositioning(ByVal ctlLeft As Control, ByVal ctlRight As Control)
+    Public Sub AdjustControlPositioning(ByVal ctlLeft As Control, ByVal ctlRight As Control) Implements IValveSizerForm.AdjustControlPositioning
         ' This leaves a 6 pixel gap. For example, with the right control at X = 300 and a left
         ' control 100 wide, the left control moves to X = 194.
         ctlLeft.Location = New Point(ctlRight.Location.X - (ctlLeft.Width + 6), ctlLeft.Location.Y)
@@ -170,7 +186,7 @@ Partial Public Class frmValveSizer
     ''' AutoGenerateColumns is off, so only columns defined on the grid, bound through
     ''' DataPropertyName, are shown.
     ''' </summary>
-    Public Sub FormatDataGridView(ByVal dgv As DataGridView)
+    Public Sub FormatDataGridView(ByVal dgv As DataGridView) Implements IValveSizerForm.FormatDataGridView
 
         SwDataGridView.FormatForReadOnlyTable(dgv, True, True, False)
         dgv.AutoGenerateColumns = False
@@ -190,7 +206,7 @@ Partial Public Class frmValveSizer
 
 #Region " Control Management "
 
-    Public Sub SetControlsVisible(ByVal controls As Control(), ByVal boolVisible As Boolean)
+    Public Sub SetControlsVisible(ByVal controls As Control(), ByVal boolVisible As Boolean) Implements IValveSizerForm.SetControlsVisible
 
         For Each ctmControl As Control In controls
             ctmControl.Visible = boolVisible
@@ -205,7 +221,7 @@ Partial Public Class frmValveSizer
     ''' matching selector. If no control exists for that type, the current selector stays active and
     ''' receives the row.
     ''' </summary>
-    Public Sub EditScheduleRow(ByVal sRow As ScheduleRow)
+    Public Sub EditScheduleRow(ByVal sRow As ScheduleRow) Implements IValveSizerForm.EditScheduleRow
 
         If ActivePartSelector Is Nothing Then Exit Sub
 
@@ -220,7 +236,7 @@ Partial Public Class frmValveSizer
 
     End Sub
 
-    Public Sub CancelEditScheduleRow()
+    Public Sub CancelEditScheduleRow() Implements IValveSizerForm.CancelEditScheduleRow
 
         If ActivePartSelector Is Nothing Then Exit Sub
         ActivePartSelector.CancelEditScheduleRow()
@@ -917,16 +933,16 @@ prcEnd:
 
         Select Case DalvirixGlobals.Current.Language
             Case DalvirixLanguage.EN
-                Process.Start("http://www.vendor-contact.example/CH/EN/Contact/World/BU_EU.cfm")
+                SwFile.FileLaunch("http://www.vendor-contact.example/CH/EN/Contact/World/BU_EU.cfm")
             Case DalvirixLanguage.DE
-                Process.Start("http://www.vendor-contact.example/CH/de/Contact/World/BU_EU.cfm")
+                SwFile.FileLaunch("http://www.vendor-contact.example/CH/de/Contact/World/BU_EU.cfm")
             Case DalvirixLanguage.FR
-                Process.Start("http://www.vendor-contact.example/ch/fr/contact/world/bu_eu.cfm?")
+                SwFile.FileLaunch("http://www.vendor-contact.example/ch/fr/contact/world/bu_eu.cfm?")
             Case DalvirixLanguage.IT
-                Process.Start("http://www.vendor-contact.example/ch/it/contact/world/bu_eu.cfm?")
+                SwFile.FileLaunch("http://www.vendor-contact.example/ch/it/contact/world/bu_eu.cfm?")
             ' Languages without their own case open an English-language page.
             Case Else
-                Process.Start("http://www.vendor-contact.example/ch/en/contact/world/bu_eu.cfm?")
+                SwFile.FileLaunch("http://www.vendor-contact.example/ch/en/contact/world/bu_eu.cfm?")
         End Select
 
     End Sub
@@ -962,7 +978,7 @@ prcEnd:
 
     End Function
 
-    Public Sub ConfigureValvePipingPackage(ByVal sRow As ScheduleRow)
+    Public Sub ConfigureValvePipingPackage(ByVal sRow As ScheduleRow) Implements IValveSizerForm.ConfigureValvePipingPackage
         mnuModulePipingPackage.Checked = True
         PipingPackagePartSelector.ConfigureValvePipingPackage(sRow)
     End Sub
@@ -972,7 +988,7 @@ prcEnd:
     ''' ChangePartSelection. Nothing happens when the item is already checked. PivEnergyModeling
     ''' checks the water assembly item first and then runs the PIV click handler.
     ''' </summary>
-    Public Sub SetPartSelectionModule(ByVal intPartSelectionType As DalvirixPartSelectionType)
+    Public Sub SetPartSelectionModule(ByVal intPartSelectionType As DalvirixPartSelectionType) Implements IValveSizerForm.SetPartSelectionModule
         Select Case intPartSelectionType
             Case DalvirixPartSelectionType.DamperActuator
                 mnuModuleDamperActuator.Checked = True

@@ -53,4 +53,12 @@ Partial Public Class frmValveSizerV2
         End Set
     End Property
 
+    Public Property PreviousWaterUnits As FlowWaterUnits.Units Implements IValveSizerForm.PreviousWaterUnits
+
+    Private ReadOnly Property WaterSelector As Object Implements IValveSizerForm.WaterAssemblyPartSelector
+        Get
+            Return WaterAssemblyPartSelector
+        End Get
+    End Property
+
 End Class

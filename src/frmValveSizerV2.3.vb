@@ -351,7 +351,7 @@ Partial Public Class frmValveSizerV2
         Dim strError As String = String.Empty
         Dim frmDownload As New frmPdfDownload
 
-        If Not frmDownload.Initialize("CheckAfterDate", "Download PDF Cutsheets", strError, True) Then
+        If Not frmDownload.Initialize(strError, True) Then
             If Not String.IsNullOrEmpty(strError) Then
                 DalvirixMessageBox.ShowError(strError)
             Else

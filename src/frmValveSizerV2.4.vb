@@ -612,4 +612,8 @@ Public Interface IValveSizerForm
     Property ProjectCreatedBy As String
 
     Property DalvirixSchedule As uctDalvirixSchedule
+
+    Property PreviousWaterUnits As FlowWaterUnits.Units
+
+    ReadOnly Property WaterAssemblyPartSelector As Object
 End Interface

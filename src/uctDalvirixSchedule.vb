@@ -19,7 +19,7 @@ Imports Aldenor.Windows.Forms
 Public Class uctDalvirixSchedule
 
 #Region " Variables "
-    Private mvarValveSizer As frmValveSizer
+    Private mvarValveSizer As IValveSizerForm
     Private mvarSchedule As ScheduleDataManager
     Private mvarSelectedRow As ScheduleRow 'Row that is currently being selected by the User
     ''' <summary>
@@ -64,11 +64,11 @@ Public Class uctDalvirixSchedule
         End Get
     End Property
 
-    Public Property ValveSizer() As frmValveSizer
+    Public Property ValveSizer() As IValveSizerForm
         Get
             Return mvarValveSizer
         End Get
-        Set(ByVal Value As frmValveSizer)
+        Set(ByVal Value As IValveSizerForm)
             mvarValveSizer = Value
         End Set
     End Property
@@ -116,7 +116,7 @@ Public Class uctDalvirixSchedule
 #End Region
 
 #Region " Initialize "
-    Public Sub Initialize(formValveSizer As frmValveSizer)
+    Public Sub Initialize(formValveSizer As IValveSizerForm)
         '
         ' Initialize this control and its data manager
         '
@@ -340,7 +340,7 @@ Public Class uctDalvirixSchedule
             ImageColumn.MinimumWidth = 25
             ' Image.FromFile throws if the file does not exist under the application's Resources
             ' folder.
-            ImageColumn.Image = System.Drawing.Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources/edit.png")
+            ImageColumn.Image = System.Drawing.Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources/edit.png").Replace("\", "/"))
             dgv.Columns.Add(ImageColumn)
 
             ImageColumn = New DataGridViewImageButtonColumn
@@ -350,7 +350,7 @@ Public Class uctDalvirixSchedule
             ImageColumn.CellTemplate.ToolTipText = DalvirixTextTranslations.GetText("btnDeleteScheduleItem", "")
             ImageColumn.UseColumnTextForButtonValue = True
             ImageColumn.MinimumWidth = 25
-            ImageColumn.Image = System.Drawing.Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources/delete.png")
+            ImageColumn.Image = System.Drawing.Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources/delete.png").Replace("\", "/"))
             dgv.Columns.Add(ImageColumn)
 
             ImageColumn = New DataGridViewImageButtonColumn
@@ -360,7 +360,7 @@ Public Class uctDalvirixSchedule
             ImageColumn.CellTemplate.ToolTipText = DalvirixTextTranslations.GetText("btnDuplicateRow", "")
             ImageColumn.UseColumnTextForButtonValue = True
             ImageColumn.MinimumWidth = 25
-            ImageColumn.Image = System.Drawing.Image.FromFile(DalvirixGlobals.Current.ApplicationPath(True) & "Resources/duplicate.png")
+            ImageColumn.Image = System.Drawing.Image.FromFile((DalvirixGlobals.Current.ApplicationPath(True) & "Resources/duplicate.png").Replace("\", "/"))
             dgv.Columns.Add(ImageColumn)
         End If
 

@@ -100,10 +100,10 @@ Public Class uctDamperActuatorRetrofitPartSelection
     End Sub
 
     Private Sub btnRetrofitManualSelection_Click(sender As Object, e As EventArgs) Handles btnRetrofitManualSelection.Click
-        Dim dlg As New frmRetrofitManualSelection
+        Dim dlg As New frmDamperActuatorManualSelection
         Dim act As DataRow
 
-        dlg.Initialize()
+        dlg.Initialize(ActuatorTable.LoadDamperActuators().Table, ActuatorTable.LoadTorqueChart().Table)
         If dlg.ShowDialog() = DialogResult.OK Then
             act = dlg.SelectedActuatorRow
             If act Is Nothing Then Exit Sub
@@ -185,8 +185,7 @@ Public Class uctDamperActuatorRetrofitPartSelection
         'remove those actuators from the list before they are added to the 
         'dropdown list
         If RetrofitTables.IsFireAndSmoke(cbxActuatorModelNumber.Text) Then
-            Dim info As New frmRetrofitFireSmokeDialog
-            info.Initialize()
+            Dim info As New frmDamperActuatorFireSmokeDialog
             If info.ShowDialog() = DialogResult.Cancel Then
                 dgvRetrofit.DataSource = Nothing
                 Exit Sub
@@ -618,7 +617,7 @@ Public Class uctDamperActuatorRetrofitPartSelection
         Dim manufacturerText As String = SwDataRow.GetStringValue(sRow.Row, "RetrofitManufacturer", "", "")
         Dim modelNumberText As String = SwDataRow.GetStringValue(sRow.Row, "RetrofitModelNumber", "", "")
 
-        If sRow.RetrofitType = RetrofitType.DamperRetrofit Then
+        If sRow.RetrofitType = RetrofitStyle.DamperRetrofit Then
 
             ' The radio buttons are created by InitializePreselectionCategories. "optBodyStyle1"
             ' is the damper path and "optBodyStyle2" the valve path; Find throws if the name is

@@ -21,6 +21,12 @@ Partial Public Class uctPipingPackagePartSelector
         InitializeComponent()
     End Sub
 
+    Public Overrides ReadOnly Property PartSelectionType As DalvirixPartSelectionType
+        Get
+            Return DalvirixPartSelectionType.PipingPackage
+        End Get
+    End Property
+
     'Control overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

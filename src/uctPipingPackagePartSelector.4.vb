@@ -215,7 +215,7 @@ Partial Public Class uctPipingPackagePartSelector
             If SwFile.FileExists(fullPath) Then
 
                 ' Image.FromFile keeps the file open for as long as the image exists.
-                Dim bmpThis As Image = Drawing.Image.FromFile(fullPath)
+                Dim bmpThis As Image = Drawing.Image.FromFile(fullPath.Replace("\", "/"))
 
                 If isBackground Then
                     WRatio = Me.pbxPiping.Width / bmpThis.Width
@@ -286,12 +286,12 @@ Partial Public Class uctPipingPackagePartSelector
         Dim PicturesPath As String = DalvirixGlobals.Current.ApplicationPath(True) & "Resources\Piping\"
 
         'Assign Images To Box Images At initial Load of Form
-        Me.pbxHose.Image = Drawing.Image.FromFile(PicturesPath & "Hose_sm.png")
+        Me.pbxHose.Image = Drawing.Image.FromFile((PicturesPath & "Hose_sm.png").Replace("\", "/"))
         ' Image.FromFile throws if a file is missing, which stops the rest of the load.
-        Me.pbxIsoValve.Image = Drawing.Image.FromFile(PicturesPath & "IsolationValve.png")
-        Me.pbxMBV.Image = Drawing.Image.FromFile(PicturesPath & "Manual Balance Valve.png")
-        Me.pbxStrainer.Image = Image.FromFile(PicturesPath & "strainer.png")
-        Me.pbxUnion.Image = Image.FromFile(PicturesPath & "Union.png")
+        Me.pbxIsoValve.Image = Drawing.Image.FromFile((PicturesPath & "IsolationValve.png").Replace("\", "/"))
+        Me.pbxMBV.Image = Drawing.Image.FromFile((PicturesPath & "Manual Balance Valve.png").Replace("\", "/"))
+        Me.pbxStrainer.Image = Image.FromFile((PicturesPath & "strainer.png").Replace("\", "/"))
+        Me.pbxUnion.Image = Image.FromFile((PicturesPath & "Union.png").Replace("\", "/"))
 
         ' The repeated end labels copy their text from the first pair, so one translated text
         ' applies to all of them.
@@ -344,7 +344,7 @@ Partial Public Class uctPipingPackagePartSelector
                 cbxValveType.SelectedIndex = 2
 
             Case ValveBodyStyle.CCV
-                If ValvePattern = ValvePatterns.two_way Then
+                If ValvePattern = Aldenor.Dalvirix.ValvePattern.TwoWay Then
                     cbxValveType.SelectedIndex = 0
                 Else
                     cbxValveType.SelectedIndex = 1

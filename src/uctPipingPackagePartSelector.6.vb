@@ -305,7 +305,7 @@ Partial Public Class uctPipingPackagePartSelector
 
             SetupHose()
             Select Case SelectedValveBodyStyle
-                Case ValveBodyStyles.PICCV
+                Case ValveBodyStyle.PICCV
                     ValveType = "PICCV"
                     UpdateValveTypeInBoxes()
                     If ValveLocation = "Return" Then
@@ -315,8 +315,8 @@ Partial Public Class uctPipingPackagePartSelector
                         SelectedPackageType = ValvePackages.PICCVSupply
                         SetupPICCVSupply()
                     End If
-                Case ValveBodyStyles.CCV
-                    If SelectedValvePattern = ValvesPatterns.Ball Then
+                Case ValveBodyStyle.CCV
+                    If SelectedValvePattern = ValvePattern.TwoWay Then
                         ValveType = "CCV"
                         UpdateValveTypeInBoxes()
                         'CCV2
@@ -346,7 +346,7 @@ Partial Public Class uctPipingPackagePartSelector
 
                 ' Zone valves use the same two-way package and box layout as ball-pattern CCV
                 ' valves.
-                Case ValveBodyStyles.Zone
+                Case ValveBodyStyle.Zone
                     ValveType = "ZONE"
                     UpdateValveTypeInBoxes()
                     If ValveLocation = "Return" Then
@@ -490,7 +490,7 @@ Partial Public Class uctPipingPackagePartSelector
 
         GetSizeRange(intStartValue, thisRange, intMin, intMax)
 
-        Dim sizeTable As Aldenor.Dalvirix.Data.LookUpTable = Nothing
+        Dim sizeTable As Aldenor.Dalvirix.Data.LookUpTable = Aldenor.Dalvirix.Data.LookUpTableDictionary.FindLookUpTable(SizePropertyName)
 
         For thisSize As Integer = intMin To intMax
             Dim sizeLookup As Aldenor.Dalvirix.Data.LookUpValue = sizeTable.FindByValue(thisSize)

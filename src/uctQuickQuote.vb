@@ -10,6 +10,12 @@ Public Class uctQuickQuote
     Private vwQuickQuoteView As DataView
     Private drSRow As ScheduleRow
 
+    Public Overrides ReadOnly Property PartSelectionType As DalvirixPartSelectionType
+        Get
+            Return DalvirixPartSelectionType.QuickQuote
+        End Get
+    End Property
+
     Public Overrides Sub Initialize(ByVal formValveSizer As IValveSizerForm, ByVal scheduleManager As uctDalvirixSchedule)
         MyBase.Initialize(formValveSizer, scheduleManager)
         Dim strError As String = String.Empty

@@ -151,7 +151,7 @@ Partial Public Class uctWaterAssemblyPartSelection
             Dim pct As New PictureBox()
             Dim strImagePathFilename As String = strImagePath & preselectionItem.ImageName
             If SwFile.FileExists(strImagePathFilename) Then
-                pct.Image = Image.FromFile(strImagePathFilename)
+                pct.Image = Image.FromFile(strImagePathFilename.Replace("\", "/"))
                 pct.Location = New Point(0, 0)
                 pct.Height = pct.Image.Height
                 ' The extra 11 pixels space the image from the next checkbox.

@@ -37,7 +37,7 @@ Partial Public Class uctWaterAssemblyPartSelection
     Else
       ' LA-only valves load a restricted actuator list.
       Dim onlyLa = SwDataRow.GetBooleanValue(SelectedValveRow, "LAOnly")
-      ActuatorsDataView = ActuatorTable.LoadActuatorTable(valvePartNumber, onlyLa, 0)
+      ActuatorsDataView = ActuatorTable.LoadActuatorTable(valvePartNumber, onlyLa, Valves)
 
       If (ActuatorsDataView Is Nothing) Then Exit Sub
 
@@ -72,6 +72,39 @@ Partial Public Class uctWaterAssemblyPartSelection
       AddHandler dgvActuators.SelectionChanged, AddressOf dgvActuators_SelectionChanged
 
       dgvActuators_SelectionChanged(Nothing, Nothing)
+    End If
+  End Sub
+
+  ''' <summary>
+  ''' Rebuilds the valve drop-downs from the current application view, as in
+  ''' uctWaterAssemblyPartSelectionV2.
+  ''' </summary>
+  Private Sub ValvesApplicationDataView_Changed(sender As Object, e As EventArgs)
+    For Each kvp As KeyValuePair(Of String, ComboBox) In ValveComboBoxes
+      FilterValveActuatorDropDowns(kvp.Value, kvp.Key, True)
+    Next
+    FilterValveActuatorDropDowns(cbxBodySize, "ValveBodySize", True, ValveBodySizeProperty)
+    FilterValveActuatorDropDowns(cbxMaxTemp, "ValveMaxTemp", True, ValveMaxTempProperty)
+    If DalvirixGlobals.Current.Region = DalvirixRegion.AM Then
+      FilterValveActuatorDropDowns(cbxBodyRating, "ValveBodyRating", True, "ValveBodyRating")
+      FilterValveActuatorDropDowns(cbxPattern, "ValvePatternFlags", True, "ValvePattern")
+    Else
+      FilterValveActuatorDropDowns(cbxPattern, "ValvePattern", True, "ValvePattern")
+      FilterValveActuatorDropDowns(cbxBodyRating, "ValveBodyRatingEu", True, "ValveBodyRatingEu")
+    End If
+  End Sub
+
+  ''' <summary>
+  ''' Limits a drop-down to the values of one column of the valve or actuator data, keeps the
+  ''' user's choice while it is offered and picks a single remaining option.
+  ''' </summary>
+  Private Sub FilterValveActuatorDropDowns(ByVal cbx As ComboBox, ByVal strColumName As String, ByVal boolValves As Boolean, Optional ByVal strEnumerationName As String = "")
+    If strEnumerationName = String.Empty Then strEnumerationName = strColumName
+    Dim dt As DataTable = If(boolValves, Valves.ValveApplicationDataView.ToTable(True, strColumName), New DataView(ActuatorsDataView.Table).ToTable(True, strColumName))
+    FilterDropDowns(cbx, strColumName, dt, strEnumerationName, AutoSelectedComboBoxes)
+    If cbx.SelectedIndex < 1 AndAlso cbx.Items.Count = 2 Then
+      cbx.SelectedIndex = 1
+      If Not AutoSelectedComboBoxes.Contains(cbx.Name) Then AutoSelectedComboBoxes.Add(cbx.Name)
     End If
   End Sub
 
@@ -263,7 +296,7 @@ Partial Public Class uctWaterAssemblyPartSelection
             ' The "don't ask" choice is saved even when the user cancels.
             DalvirixIgnoredSettings.IgnoreNoDiscWarning = dlg.chkConfirmAsk.Checked
             ' Cancel stops the add, so nothing reaches the schedule.
-            If ret = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            If ret = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
           End If
         End If
 
@@ -415,7 +448,7 @@ Partial Public Class uctWaterAssemblyPartSelection
     Dim sched As ScheduleTableName
     Dim medium As String
 
-    If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+    If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
       ' The rows come from the dialog's combo items, not from this control's grids.
       valveRow = CType(frm.cbxValves.SelectedItem, System.Data.DataRowView).Row
       actuatorRow = CType(frm.cbxActuators.SelectedItem, System.Data.DataRowView).Row

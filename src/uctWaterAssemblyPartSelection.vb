@@ -22,6 +22,24 @@ Partial Public Class uctWaterAssemblyPartSelection
     Friend WithEvents dgcProtection As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcAssemblyListPrice As System.Windows.Forms.DataGridViewTextBoxColumn
 
+    Private mvarWaterText, mvarSteamText As String
+    Private mvarIgnoreValveFilter, mvarIgnoreValveGroup, mvarIgnoreActuatorFilter, mvarIgnoreEffectiveDpv As Integer
+    Private mvarIgnoreCvInputChanges, mvarWasPressureIndependent, mvarWasNotSteam, mvarPiccvTypeSelected, boolIgnoreIndexChanged As Boolean
+    Private mvarPresureIndependentSelectedCount As Integer
+    Private mvarValveComboBoxes As New Dictionary(Of String, System.Windows.Forms.ComboBox)
+    Private mvarActuatorComboBoxes As New Dictionary(Of String, System.Windows.Forms.ComboBox)
+    Private mvarAutoSelectedComboBoxes As New List(Of String)
+    Private mvarValves As ValveTable
+    Private mvarValvesDataView, mvarActuatorsDataView As DataView
+    Private mvarCalculationsForm As frmCalculations
+    ' The names of the body style check boxes, as in uctWaterAssemblyPartSelectionV2.
+    Private Const BUTTERYFLY As String = "optBodyStyle10", PIV As String = "optBodyStyle1", EPIV As String = "optBodyStyle11"
+    Private Const CCV As String = "optBodyStyle2", ZONE As String = "optBodyStyle8", EV As String = "optBodyStyle15"
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Public Property PreselectionItems As ValvePreselectionItemList
 
     Public Overrides ReadOnly Property PartSelectionType As DalvirixPartSelectionType
@@ -451,7 +469,7 @@ Partial Public Class uctWaterAssemblyPartSelection
 
 #Region "Methods"
 
-    Private Sub uctWaterValveSelection_Load(sender As Object, e As System.EventArgs)
+    Private Sub uctWaterValveSelection_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' LoadRegion is skipped in the designer, where the global settings it relies on are not
         ' set up.
         If Not Me.DesignMode Then

@@ -548,7 +548,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
             If SwFile.FileExists(strPicturePath) Then
                 ' A missing image file leaves the picture cell empty while the checkbox is still
                 ' shown. Image.FromFile keeps the file open for as long as the image exists.
-                pic.Image = Image.FromFile(strPicturePath)
+                pic.Image = Image.FromFile(strPicturePath.Replace("\", "/"))
                 pic.Location = New Point(0, 0)
                 pic.Height = pic.Image.Height 'Fixes the CV 900 and 950 images spacing
                 pic.Width = pic.Image.Width + 10

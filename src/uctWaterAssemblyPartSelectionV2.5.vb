@@ -232,7 +232,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         End If
         ' The dialog is reused, so it keeps its last input. Cv is recalculated even after Cancel,
         ' and setting the text also starts the debounce.
-        If CalculationsForm.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If CalculationsForm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             txtFlow.Text = DalvirixGlobals.Current.Units.ConvertFlowForDisplay(CalculationsForm.Flow, ApplicationMode).ToString("0.00")
         End If
         CalculateKvCv()
@@ -243,7 +243,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
             CalculationsForm = New frmCalculations()
             CalculationsForm.Initialize(DalvirixGlobals.Current.Region)
         End If
-        If CalculationsForm.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If CalculationsForm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             txtFlowS2.Text = DalvirixGlobals.Current.Units.ConvertFlowForDisplay(CalculationsForm.Flow, ApplicationMode).ToString("0.00")
         End If
         CalculateKvCvS2()
@@ -252,7 +252,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
     Private Sub btnCalcDifferentialPressure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcDifferentialPressure.Click
         Dim frmCalc As New frmCalcDifferentialPressure
         frmCalc.Initialize(DifferentialPressure)
-        If frmCalc.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If frmCalc.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             DifferentialPressure = frmCalc.ConvertedPsi
         End If
         CalculateKvCv()
@@ -261,7 +261,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
     Private Sub btnCalcDifferentialPressureS2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcDifferentialPressureS2.Click
         Dim frmCalc As New frmCalcDifferentialPressure
         frmCalc.Initialize(DifferentialPressure)
-        If frmCalc.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If frmCalc.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             DifferentialPressureS2 = frmCalc.ConvertedPsi
         End If
         CalculateKvCvS2()
@@ -318,7 +318,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         Dim direction As ListSortDirection = ListSortDirection.Ascending
         ' SortedColumn is read only when a sort order exists, because AndAlso stops at the first
         ' test.
-        If dgvValvesGroup.SortOrder = Windows.Forms.SortOrder.Ascending AndAlso dgvValvesGroup.SortedColumn.Index = e.ColumnIndex Then direction = ListSortDirection.Descending
+        If dgvValvesGroup.SortOrder = System.Windows.Forms.SortOrder.Ascending AndAlso dgvValvesGroup.SortedColumn.Index = e.ColumnIndex Then direction = ListSortDirection.Descending
 
         'Sort the table.
         dgvValvesGroup.Sort(dgvValvesGroup.Columns(e.ColumnIndex), direction)
@@ -375,7 +375,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
 
         dgvValvesGroup.SuspendLayout()
 
-        Dim valveGroups As DataTable = Valves.GetValvesByGroup(DalvirixGlobals.Current.Region, True, IsPressureIndependent, UseCv60, ValveBodySizeProperty)
+        Dim valveGroups As DataTable = Valves.GetValvesByGroup(DalvirixGlobals.Current.Region, True, IsPressureIndependent, ValveBodySizeProperty, UseCv60)
         Dim valveGroupList As DataTable = (New DataView(valveGroups)).ToTable()
 
         dgvValvesGroup.DataSource = Nothing
@@ -405,7 +405,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
                     ' -1 hides the grid column, 0 keeps it and moves to the next group, and 1
                     ' inserts the group before it. Columns must come in the same order on both
                     ' sides for this merge to pair them up.
-                    Select Case Valves.CompareColums(column.Tag.ToString(), valveGroupColumn.Caption, DalvirixGlobals.Current.Region)
+                    Select Case Valves.CompareColumns(column.Tag.ToString(), valveGroupColumn.Caption, DalvirixGlobals.Current.Region)
                         Case -1
                             column.Visible = False 'this is not a valid group for the current valve table so don't display it
                         Case 0
@@ -596,7 +596,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
                 Dim newRow As DataRow = newTable.NewRow()
                 For Each col As DataColumn In newTable.Columns
                     'Get Valve Pipe Size from the Col.Name which comprises of MfgPartNumber
-                    Dim pipeSize As Double = GetPipeSizeFromColumnName(col.ColumnName)
+                    Dim pipeSize As Double = WaterValveGrid.GetPipeSizeFromColumnName(col.ColumnName)
 
                     'Formulae for Velocity 0.4085*flow/diameter^2 which gives fps format
                     Dim effectiveVelocity As Double = 0.4085 * localFlow / pipeSize ^ 2
@@ -657,10 +657,56 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         If CellFlow = 0 Then Return
 
         'Find the recommended valves relative to the new CellFlow
-        FindRecommendedValves(CellFlow)
+        With ValveGrid()
+            .IsPressureIndependent = IsPressureIndependent : .ApplicationMode = ApplicationMode
+            .Flow = Flow : .CvKvs = CvKvs : .PipeSize = PipeSize
+            .FindRecommendedValves(CellFlow)
+        End With
 
         'Increment the valve column.
         IncrementDisplayedValveColumn(0)
+    End Sub
+
+    ''' <summary>
+    ''' The shared valve grid steps (WaterValveGrid) on this selector's grids.
+    ''' </summary>
+    Private Function ValveGrid() As WaterValveGrid
+        Return New WaterValveGrid With {.dgvValves = dgvValves, .dgvValvesEffectiveDpv = dgvValvesEffectiveDpv,
+            .btnPreviousValveColumn = btnPreviousValveColumn, .btnNextValveColumn = btnNextValveColumn, .Valves = Valves}
+    End Function
+
+    Private Sub IncrementDisplayedValveColumn(ByVal intAmount As Integer)
+        ValveGrid().IncrementDisplayedValveColumn(intAmount)
+    End Sub
+
+    Private Sub dgvValves_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dgvValves.Scroll
+        ' Only vertical scrolling is mirrored into the group grid.
+        If e.ScrollOrientation = ScrollOrientation.VerticalScroll Then dgvValvesGroup.FirstDisplayedScrollingRowIndex = dgvValves.FirstDisplayedScrollingRowIndex
+    End Sub
+
+    Private Sub btnPreviousValveColumn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPreviousValveColumn.Click
+        If dgvValves.FirstDisplayedScrollingColumnIndex <> 0 Then IncrementDisplayedValveColumn(-1)
+    End Sub
+
+    Private Sub btnNextValveColumn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNextValveColumn.Click
+        If dgvValves.FirstDisplayedScrollingColumnIndex <> dgvValves.Columns.Count Then IncrementDisplayedValveColumn(1)
+    End Sub
+
+    Private Sub dgvValvesGroup_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvValvesGroup.SelectionChanged
+        ' The group grid never keeps a selection.
+        If dgvValvesGroup.SelectedRows.Count > 0 Then dgvValvesGroup.SelectedRows(0).Selected = False
+    End Sub
+
+    Private Sub dgvValves_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvValves.SelectionChanged
+        IncrementDisplayedValveColumn(0)
+        If Not IgnoreValveSelectionChanged Then LoadActuators()
+    End Sub
+
+    Private Sub dgvValves_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvValves.CellClick
+        If ValveGrid().ValveCellClick(e, SelectedValveMfgPartNumber) Then
+            CalculateEffectiveDpv()
+            LoadActuators()
+        End If
     End Sub
 
 #End Region

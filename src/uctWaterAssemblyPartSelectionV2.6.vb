@@ -273,8 +273,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         End If
 
         Dim bLAOnly As Boolean = Aldenor.Data.SwDataRow.GetBooleanValue(SelectedValveRow, "LAOnly")
-        ' With no control selected, SelectedValue is Nothing and CInt turns it into 0.
-        ActuatorsDataView = ActuatorTable.LoadActuatorTable(strValveMfgPartNumber, bLAOnly, CInt(cbxControl.SelectedValue))
+        ActuatorsDataView = ActuatorTable.LoadActuatorTable(strValveMfgPartNumber, bLAOnly, Valves)
         If ActuatorsDataView Is Nothing Then
             Aldenor.Windows.Forms.SwMessageBox.ShowMessage("No Actuators")
             Return

@@ -60,6 +60,21 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
     Friend WithEvents grpActuatorParameters As System.Windows.Forms.GroupBox
     Friend WithEvents lblTemperatureSensorWells As System.Windows.Forms.Label
 
+    Private mvarWaterText, mvarSteamText, mvarCvInputChangedType As String
+    Private mvarPreviouslySelectedActuator As String = String.Empty
+    Private mvarIgnoreValveFilter, mvarIgnoreValveGroup, mvarIgnoreActuatorFilter, mvarIgnoreEffectiveDpv As Integer
+    Private mvarIgnoreCvInputChanges, mvarCvInputChanged, IgnoreValveSelectionChanged As Boolean
+    Private mvarCvInputChangedTimer As System.Windows.Forms.Timer
+    Private mvarValveComboBoxes As New Dictionary(Of String, ComboBox)
+    Private mvarActuatorComboBoxes As New Dictionary(Of String, ComboBox)
+    Private mvarAutoSelectedComboBoxes As New List(Of String)
+    Private mvarValves As ValveTable
+    Private mvarValvesDataView, mvarActuatorsDataView As DataView
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Public Property PreselectionItems As ValvePreselectionItemList
 
     Public Overrides ReadOnly Property PartSelectionType As DalvirixPartSelectionType
@@ -213,11 +228,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
     End Property
 
     <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
-    Public Property Valves() As Aldenor.Dalvirix.Data.ValveTable
+    Public Property Valves() As ValveTable
         Get
             Return mvarValves
         End Get
-        Set(ByVal Value As Aldenor.Dalvirix.Data.ValveTable)
+        Set(ByVal Value As ValveTable)
             mvarValves = Value
         End Set
     End Property

@@ -23,11 +23,6 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     Public Property PreselectionItems() As ValvePreselectionItemList
 
     ''' <summary>
-    ''' This is False until set, which means the non-diverting case.
-    ''' </summary>
-    Public Property IsOperatingModeDiverting() As Boolean
-
-    ''' <summary>
     ''' These texts are Nothing until assigned.
     ''' </summary>
     Public Property WaterText() As String

@@ -44,8 +44,6 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
 #Region "Valve Selection"
 
-  Public Property ValveComboBoxes As Dictionary(Of String, ComboBox)
-
   Public Property ValveBodySizeProperty As String
 
   Public Property ValveMaxTempProperty As String
@@ -55,10 +53,6 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 #Region "Actuator Selection"
 
   Public Property ActuatorValveCloseOffProperty As String
-
-  Public Property ActuatorComboBoxes As Dictionary(Of String, ComboBox)
-
-  Public Property AutoSelectedComboBoxes As List(Of String)
 
 #End Region
 
@@ -237,8 +231,6 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
   End Property
 
   Public Property WasPressureIndependent As Boolean
-
-  Public Property WasNotSteam As Boolean
 
 #End Region
 
@@ -431,7 +423,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     End If
   End Sub
 
-  Public Overrides Sub Initialize(formValveSizer As frmValveSizer, scheduleManager As uctDalvirixSchedule)
+  Public Overrides Sub Initialize(formValveSizer As IValveSizerForm, scheduleManager As uctDalvirixSchedule)
     MyBase.Initialize(formValveSizer, scheduleManager)
     ' InitializeDropDowns, run from Load, reads these property names and the translated texts
     ' below. So Initialize must run before the control is first loaded.
@@ -589,7 +581,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
   Public Sub InitializePreselection(grpPreselection As GroupBox, strImagePath As String, ltValues As LookUpTable, chk_Checked As EventHandler)
     strImagePath = SwFile.FileSpecWithTrailingSlash(strImagePath)
 
-    PreselectionItems = ValvePreselectionItemList.GetValvePreselectItems()
+    PreselectionItems = ValvePreselectionItemList.GetValvePreselectItems(ltValues)
 
     Dim tlpPresSelection As New TableLayoutPanel()
 
@@ -644,7 +636,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
       ' If the image file is missing, an empty PictureBox is still added, so the column layout
       ' keeps two cells.
       If SwFile.FileExists(strImageFile) Then
-        pb.Image = Image.FromFile(strImageFile)
+        pb.Image = Image.FromFile(strImageFile.Replace("\", "/"))
         pb.Location = New Point(0, 0)
         pb.Height = pb.Image.Height
         pb.Width = pb.Image.Width + 10

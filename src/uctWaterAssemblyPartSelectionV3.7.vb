@@ -304,12 +304,12 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
                 ' Despite the names, the first value holds the flow converted to L/s and the
                 ' second holds it in USgpm.
-                Dim dblCalcFlowFromUnitM3h As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, DalvirixUnitFlow.FlowUnits.m3h, DalvirixUnitFlow.FlowUnits.Lsec), 4)
-                Dim dblCalcFlowFromUnitLSec As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, DalvirixUnitFlow.FlowUnits.m3h, DalvirixUnitFlow.FlowUnits.USgpm), 4)
+                Dim dblCalcFlowFromUnitM3h As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.ls), 4)
+                Dim dblCalcFlowFromUnitLSec As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.GPM), 4)
 
                 If DalvirixGlobals.Current.Region = DalvirixRegion.EU Then
-                    dblCalcFlow = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, DalvirixUnitFlow.FlowUnits.m3h, DalvirixUnitFlow.FlowUnits.Lh), 4)
-                    dblCalcFlowWithDp = 3 * Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, DalvirixUnitFlow.FlowUnits.m3h, DalvirixUnitFlow.FlowUnits.Lh), 4)
+                    dblCalcFlow = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lh), 4)
+                    dblCalcFlowWithDp = 3 * Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lh), 4)
                 Else
                     ' Outside the EU the compared flow is piecewise. Up to 115 it is a third of
                     ' the flow, above 115 up to 713 it is fixed at 101, and above 713 it is the
@@ -356,8 +356,8 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                         ' Unless PI6WCCV is the only selected type, both bounds stay 0 and the
                         ' clause becomes ValveVNomPi6wccv >= 0 AND ValveV0 <= 0.
                         If Pi6wccvTypeSelected AndAlso CountOfSelectedValveTypes = 1 Then
-                            dblCalcFlowFromSmallerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Min(dblFlow, dblFlowS2), DalvirixUnitFlow.FlowUnits.m3h, DalvirixUnitFlow.FlowUnits.USgpm), 4)
-                            dblCalcFlowFromBiggerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Max(dblFlow, dblFlowS2), DalvirixUnitFlow.FlowUnits.m3h, DalvirixUnitFlow.FlowUnits.USgpm), 4)
+                            dblCalcFlowFromSmallerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Min(dblFlow, dblFlowS2), FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.GPM), 4)
+                            dblCalcFlowFromBiggerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Max(dblFlow, dblFlowS2), FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.GPM), 4)
                         End If
 
                         strFilter = "(" & strFilter

@@ -1222,7 +1222,6 @@ Partial Class uctWaterAssemblyPartSelectionV3
         Me.dgvValvesGroup.RowHeadersVisible = False
         Me.dgvValvesGroup.RowTemplate.Height = 28
         Me.dgvValvesGroup.ScrollBars = System.Windows.Forms.ScrollBars.None
-        Me.dgvValvesGroup.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me.dgvValvesGroup.Size = New System.Drawing.Size(297, 242)
         Me.dgvValvesGroup.TabIndex = 0
         '
@@ -1605,6 +1604,8 @@ Partial Class uctWaterAssemblyPartSelectionV3
         Me.grpValveSelection.ResumeLayout(False)
         Me.grpValveSelection.PerformLayout()
         CType(Me.dgvValvesEffectiveDpvS2, System.ComponentModel.ISupportInitialize).EndInit()
+        ' Mono checks the columns' sort mode when SelectionMode is set, so it follows them.
+        Me.dgvValvesGroup.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         CType(Me.dgvValvesGroup, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgvValvesEffectiveDpv, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgvValves, System.ComponentModel.ISupportInitialize).EndInit()

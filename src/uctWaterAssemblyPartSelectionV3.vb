@@ -143,65 +143,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 #End Region
 
 #Region "Class Level Properties"
-    Private Property PreselectionItems As ValvePreselectionItemList
-    Private Property IsOperatingModeDiverting As Boolean
-
-    'Combo box text keys for fixed flow
-    Private Property WaterText As String
-    Private Property SteamText As String
-    Private Property FlowM3hText As String
-    Private Property FlowLhText As String
-    Private Property FlowLmText As String
-    Private Property FlowLsText As String
-    Private Property PressureKpaText As String
-    Private Property PressureBarText As String
-
-    'This property tracks "ispassive" events
-    Private Property IgnoreValveFilter As Integer
-    Private Property IgnoreValveGroup As Integer
-    Private Property IgnoreActuatorFilter As Integer
-    Private Property IgnoreEffectiveDpv As Integer
-    Private Property SixWayTypeOnlySelected As Boolean
-
-    'Will be used to flag programmatic combo box changes
-    Private Property IgnoreCvInputChanges As Boolean
-
-    'This list of combo boxes
-    Private Property ValveComboBoxes As Dictionary(Of String, ComboBox)
-
-    'These properties are used for shutoff functionality
-    Private Property ValveBodySizeProperty As String
-    Private Property ValveMaxTempProperty As String
-    Private Property ActuatorValveCloseOffProperty As String
-    ''' <summary>
-    ''' Both collections start as Nothing, like every auto-implemented reference property here. They
-    ''' must be created before keys are added or membership is tested.
-    ''' </summary>
-    Private Property ActuatorComboBoxes As Dictionary(Of String, ComboBox)
-    Private Property AutoSelectedComboBoxes As List(Of String)
-
-    ''' <summary>
-    ''' These hold table and view references, not copies. Changing the sort or filter on a view
-    ''' changes what every user of that view reads.
-    ''' </summary>
-    Private Property Valves As ValveTable
-    Private Property ValveDataView As DataView
-    Private Property ActuatorsDataView As DataView
 #End Region
-
 #Region "Class Level Properties For Pre-Selection"
-
     Private PresureIndependentSelectedCount As Integer
-
-    Private Property WasPressureIndependent As Boolean
-    Private Property WasNotSteam As Boolean
-    ''' <summary>
-    ''' This stays Nothing until a form is assigned. Each use must check for Nothing or create the
-    ''' form first.
-    ''' </summary>
-    Private Property CalculationsForm As frmCalculations
-
-
     ''' <summary>
     ''' This field is not declared WithEvents, so no Handles clause can bind to its events. Any Tick
     ''' handler must be attached with AddHandler and detached with RemoveHandler when the timer is
