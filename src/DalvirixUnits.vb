@@ -171,6 +171,8 @@ Public Class DalvirixUnits
             globals.AmUnitType = DalvirixAmUnitType.Metric
             SetAmUnitType(DalvirixAmUnitType.Metric, DalvirixRegion.AP)
         End If
+        ' The flow unit texts and the selector's conversions read FlowUnitsx, so it follows the loaded unit.
+        globals.FlowUnitsx = CType(FlowWater.DisplayUnit, DalvirixFlowUnit)
 
     End Sub
 

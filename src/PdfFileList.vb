@@ -152,7 +152,7 @@ Public Class PdfFileList
     ''' The PDF file name at the end of a datasheet link (a URL or a path).
     ''' </summary>
     Public Shared Function PdfNameFromLink(strLink As String) As String
-        Return Uri.UnescapeDataString(SwString.StrRightAfterLastString(strLink.Replace("", "/"), "/", strLink))
+        Return Uri.UnescapeDataString(SwString.StrRightAfterLastString(strLink.Replace("\", "/"), "/", strLink))
     End Function
 
     Public Shared Function GetServerFolder(intLanguage As DalvirixLanguage) As String

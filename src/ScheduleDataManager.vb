@@ -138,6 +138,7 @@ Public Class ScheduleDataManager
         InitializeDataTable(RetrofitSchedule, ScheduleTableName.Retrofit)
         InitializeDataTable(CombinedSchedule, ScheduleTableName.Combined)
         InitializeDataTable(SensorsSchedule, ScheduleTableName.Sensors)
+        InitializeDataTable(QuickQuoteSchedule, ScheduleTableName.QuickQuote)
 
     End Sub
 
@@ -147,10 +148,25 @@ Public Class ScheduleDataManager
     ''' same table.
     ''' </summary>
     Private Sub InitializeDataTable(ByRef dt As DataTable, ByVal intScheduleTableName As ScheduleTableName)
-        dt = New DataTable
-        dt.TableName = intScheduleTableName.ToString
-        For Each cHeader As ScheduleColumnHeader In ColumnHeaders
-            If cHeader.HasScheduleTable(intScheduleTableName) Then
+        InitializeDataTable(dt, ColumnHeaders, intScheduleTableName, True)
+        ' ScheduleTables keeps the tables in creation order. Assigning a schedule property
+        ' later does not update this list, so GetAllScheduleRows keeps reading the tables
+        ' created here.
+        ScheduleTables.Add(dt)
+    End Sub
+
+    ''' <summary>
+    ''' Gives dt the schedule columns of intScheduleTableName; boolNewTable starts a new table,
+    ''' otherwise the columns dt lacks are added to it.
+    ''' </summary>
+    Public Shared Sub InitializeDataTable(ByRef dt As DataTable, ByVal listColumnHeaders As ScheduleColumnHeaderList,
+                                          ByVal intScheduleTableName As ScheduleTableName, ByVal boolNewTable As Boolean)
+        If boolNewTable Then
+            dt = New DataTable
+            dt.TableName = intScheduleTableName.ToString
+        End If
+        For Each cHeader As ScheduleColumnHeader In listColumnHeaders
+            If cHeader.HasScheduleTable(intScheduleTableName) AndAlso Not dt.Columns.Contains(cHeader.Datasource) Then
                 dt.Columns.Add(cHeader.Datasource)
             End If
         Next
@@ -185,12 +201,6 @@ Public Class ScheduleDataManager
         ' SensorDatasheet, so each column exists only in the table that uses it.
         If intScheduleTableName = ScheduleTableName.Retrofit Then dt.Columns.Add("RetrofitAccessoryList", GetType(String))
         If intScheduleTableName = ScheduleTableName.Sensors Then dt.Columns.Add("SensorDatasheet", GetType(String))
-
-
-        ' ScheduleTables keeps the tables in creation order. Assigning a schedule property
-        ' later does not update this list, so GetAllScheduleRows keeps reading the tables
-        ' created here.
-        ScheduleTables.Add(dt)
     End Sub
 
     ''' <summary>
@@ -202,9 +212,12 @@ Public Class ScheduleDataManager
         PressureIndependentSchedule.Rows.Clear()
         SensorsSchedule.Rows.Clear()
         RetrofitSchedule.Rows.Clear()
+        QuickQuoteSchedule.Rows.Clear()
     End Sub
 
     Public Property SensorsSchedule As DataTable
+
+    Public Property QuickQuoteSchedule As DataTable
 
     Public Function GetDataTable(ByVal intApplication As ScheduleTableName) As DataTable
         Select Case intApplication
@@ -216,6 +229,7 @@ Public Class ScheduleDataManager
             Case ScheduleTableName.Piping : Return PipingSchedule
             Case ScheduleTableName.Combined : Return CombinedSchedule
             Case ScheduleTableName.Sensors : Return SensorsSchedule
+            Case ScheduleTableName.QuickQuote : Return QuickQuoteSchedule
         End Select
         ' Any value not listed above, ScheduleTableName.Unknown among them, gets the Water
         ' table.
@@ -536,6 +550,39 @@ Public Class ScheduleDataManager
 
     End Function
 
+    ''' <summary>
+    ''' A replacement actuator for an existing valve or damper actuator (intRetrofitStyle), or
+    ''' for a valve with boolLinkageOnly just the linkage, as a line of the Retrofit schedule.
+    ''' </summary>
+    Public Function AddRetrofitActuatorPart(ByVal retrofitRow As DataRow, ByVal intRetrofitStyle As RetrofitStyle,
+                                            ByVal parameters As RetrofitParameters, ByVal boolLinkageOnly As Boolean) As ScheduleRow
+        Dim schedule As DataTable = GetDataTable(ScheduleTableName.Retrofit)
+        Dim drScheduleRow As DataRow = schedule.NewRow()
+        Dim sRow As New ScheduleRow(drScheduleRow)
+        sRow.InitializeRetrofit(retrofitRow, ScheduleTableName.Retrofit, intRetrofitStyle, parameters, boolLinkageOnly)
+        schedule.Rows.Add(drScheduleRow)
+        Return sRow
+    End Function
+
+    ''' <summary>
+    ''' One catalogue part of the quick quote list as a line of the Quick Quote schedule. A
+    ''' position other than 0 replaces the next free one.
+    ''' </summary>
+    Public Function AddQuickQuotePart(ByVal drPart As DataRow, ByRef strError As String, Optional ByVal intRow As Integer = 0) As ScheduleRow
+        Dim schedule As DataTable = GetDataTable(ScheduleTableName.QuickQuote)
+        Dim drScheduleRow As DataRow = schedule.NewRow()
+        Dim sRow As New ScheduleRow(drScheduleRow)
+        Try
+            sRow.InitializeQuickQuote(drPart, False)
+            If intRow <> 0 Then sRow.Pos = intRow.ToString
+        Catch ex As Exception
+            strError = ex.Message
+            Return Nothing
+        End Try
+        schedule.Rows.Add(drScheduleRow)
+        Return sRow
+    End Function
+
     Public Function AddValveAssemblyPart(ByVal valveRow As DataRow, ByVal actuatorRow As DataRow,
                                           ByVal appParams As ValveApplicationParameters, ByVal intScheduleTableName As ScheduleTableName) As ScheduleRow
         Dim schedule As DataTable = Nothing
@@ -554,7 +601,7 @@ Public Class ScheduleDataManager
     End Function
 
     Public Function AddLaValveAssemblyPart(ByVal valveRow As DataRow, ByVal appParams As ValveApplicationParameters,
-                                           ByVal waterAssemblyPartSelector As uctWaterAssemblyPartSelectionV3, ByVal intScheduleTableName As ScheduleTableName) As ScheduleRow
+                                           ByVal waterAssemblyPartSelector As Object, ByVal intScheduleTableName As ScheduleTableName) As ScheduleRow
         Dim schedule As DataTable = Nothing
 
         ' An Unknown name takes the selector's table, so waterAssemblyPartSelector must be set
@@ -569,7 +616,7 @@ Public Class ScheduleDataManager
         Return sRow
     End Function
 
-    Public Function AddLaActuatorAssemblyPart(ByVal actuatorRow As DataRow, ByVal waterAssemblyPartSelector As uctWaterAssemblyPartSelectionV3,
+    Public Function AddLaActuatorAssemblyPart(ByVal actuatorRow As DataRow, ByVal waterAssemblyPartSelector As Object,
                                               Optional ByVal intScheduleTableName As ScheduleTableName = ScheduleTableName.Unknown) As ScheduleRow
         Dim schedule As DataTable = Nothing
 

@@ -553,8 +553,10 @@ Public Class ScheduleRow
     Public ReadOnly Property RetrofitType() As RetrofitType
         Get
             ' InitializeRetrofit writes this column through StrUncram. The read applies
-            ' StrCram before matching enum names.
-            Return SwEnum.Parse(SwString.StrCram(SwDataRow.GetStringValue(Row, "RetrofitType")), RetrofitType.Unknown)
+            ' StrCram before matching enum names. A RetrofitStyle name maps by value (damper
+            ' Air, valve Water).
+            Dim strRetrofitType As String = SwString.StrCram(SwDataRow.GetStringValue(Row, "RetrofitType"))
+            Return SwEnum.Parse(strRetrofitType, CType(SwEnum.Parse(strRetrofitType, RetrofitStyle.Unknown), RetrofitType))
         End Get
     End Property
 
@@ -1167,9 +1169,9 @@ Public Class ScheduleRow
             AddAppField("RetrofitManufacturer", parameters.Manufacturer)
             AddAppField("RetrofitModelNumber", parameters.ModelNumber)
 
-            'Set up blank metric lookup tables
-            ltSizeInches = Nothing
-            ltSizeMm = Nothing
+            'Set up the size lookup tables
+            ltSizeInches = LookUpTableDictionary.FindLookUpTable("ValveRetrofitSize")
+            ltSizeMm = LookUpTableDictionary.FindLookUpTable("ValveRetrofitSizeMetric")
 
             'Set up header fields
             AddAppField("RetrofitValveType", parameters.ValveType)
@@ -1436,6 +1438,28 @@ Public Class ScheduleRow
         ConfigureNewSensorRow()
     End Sub
 
+    ''' <summary>
+    ''' A quick quote line: the part row's columns that the schedule shares, its part number and
+    ''' price, and the part row itself, which the quick quote selector reads back on edit. A new
+    ''' line gets an id, position and quantity 1; an updated one keeps them.
+    ''' </summary>
+    Public Sub InitializeQuickQuote(ByVal drPart As DataRow, ByVal boolUpdateRow As Boolean)
+        For Each dc As DataColumn In Row.Table.Columns
+            If drPart.Table.Columns.Contains(dc.ColumnName) Then Row(dc.ColumnName) = drPart(dc.ColumnName)
+        Next
+        RowMfgPartNumber = SwDataRow.GetStringValue(drPart, "PartNumber")
+        AddAppField("MarketDescription", RowMfgPartNumber)
+        If SwDataRow.GetStringValue(drPart, "TableName") = "Actuators" Then Row("ActuatorMfgPartNumber") = RowMfgPartNumber
+        ActuatorRow = drPart
+        ListPrice = SwDataRow.GetDoubleValue(drPart, "ListPrice")
+        If boolUpdateRow Then
+            BaseListPrice = ListPrice
+            UpdatePrices()
+        Else
+            ConfigureNewSensorRow()
+        End If
+    End Sub
+
     Public Sub InitializeRetrofitRow(ByVal drRow As DataRow, ByVal drCompetitor As DataRow)
 
         ConfigureNewRetrofitRow(drCompetitor)
@@ -1680,7 +1704,8 @@ Public Class ScheduleRow
         AddAppField("RetrofitManufacturer", parameters.Manufacturer)
         AddAppField("RetrofitModelNumber", parameters.ModelNumber)
         AddAppField("RetrofitValveType", parameters.ValveType)
-        AddAppField("RetrofitValveSize", parameters.ValveSize)
+        AddAppField("RetrofitValveTypeText", parameters.ValveTypeText)
+        SetSizeForMetric(Row, "RetrofitValveSize", parameters.ValveSize, LookUpTableDictionary.FindLookUpTable("ValveRetrofitSize"), LookUpTableDictionary.FindLookUpTable("ValveRetrofitSizeMetric"))
         AddAppField("RetrofitValveCloseOff", parameters.ValveCloseOff)
         AddAppField("RetrofitValvePattern", parameters.ValvePattern)
 
@@ -1699,8 +1724,10 @@ Public Class ScheduleRow
             dr("RowMfgPartNumber") = damperActuatorRetrofitRow("Linkage")
             dr("ParentAssembly") = AssemblyId
             dr("AccessoryDescription") = damperActuatorRetrofitRow("LinkageDescription")
+            dr("RetrofitManufacturer") = parameters.Manufacturer
+            dr("RetrofitModelNumber") = parameters.ModelNumber
 
-            r.ListPrice = SwDataRow.GetDoubleValue(damperActuatorRetrofitRow, "ListPrice")
+            r.ListPrice = SwDataRow.GetDoubleValue(damperActuatorRetrofitRow, "LinkageListPrice")
             r.BaseListPrice = r.ListPrice
             r.NetPrice = SwDataRow.GetDoubleValue(dr, "ListPrice") * DalvirixGlobals.Current(ValveApplicationMode.Unknown)
             r.Pos = Pos & ".1"

@@ -103,7 +103,7 @@ Public Class frmMeasuringRangeTable
 
         Dim iColWidth As Integer = 0
         For Each iCol As DataGridViewColumn In Me.dgvMeasuringRange.Columns
-            iColWidth += iCol.GetPreferredWidth(DataGridViewAutoSizeColumnMode.ColumnHeader, True)
+            iColWidth += iCol.Width
         Next
         Me.dgvMeasuringRange.Width = iColWidth
         Me.Width = iColWidth + 31

@@ -262,7 +262,9 @@ Public Class frmReportPreview
 #Region " Buttons "
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         Try
-            ' The document's printer settings start out as the default printer.
+            ' The document's printer settings start out as the default printer. Mono's preview control
+            ' leaves its preview controller on the document, so the printer's own is set here.
+            pdReport.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
             pdReport.Print()
         Catch ex As Exception
             DalvirixMessageBox.ShowError(ex.Message)

@@ -628,6 +628,8 @@ prcEnd:
             'Lets load properties if we have a properties object. 1.2 and greater
             If Not elePropertiesParent Is Nothing Then
                 CurrentProject.LoadFromXml(docXml)
+                Dim dblWaterDiscountMultiplier As Double = SwXml.GetChildNodeTextAsDouble(elePropertiesParent, "WaterDiscountMultiplier", 0)
+                If dblWaterDiscountMultiplier <> DalvirixGlobals.Current.WaterDiscountMultiplier Then DalvirixGlobals.Current.CurrentWaterDiscountMultiplier = dblWaterDiscountMultiplier
             End If
 
             Dim lstFlatsheetPartNumbers As New List(Of String)

@@ -32,6 +32,7 @@ Partial Class uctDalvirixSchedule
         Me.tpRetrofit = New System.Windows.Forms.TabPage()
         Me.tpPiping = New System.Windows.Forms.TabPage()
         Me.tpSensors = New System.Windows.Forms.TabPage()
+        Me.tpQuickQuote = New System.Windows.Forms.TabPage()
         Me.tpCombined = New System.Windows.Forms.TabPage()
         Me.txtApplicationTotal = New System.Windows.Forms.TextBox()
         Me.lblApplicationTotal = New System.Windows.Forms.Label()
@@ -55,6 +56,7 @@ Partial Class uctDalvirixSchedule
         Me.dgvScheduleRetrofit = New Aldenor.Dalvirix.DalvirixDataGridView()
         Me.dgvSchedulePiping = New Aldenor.Dalvirix.DalvirixDataGridView()
         Me.dgvScheduleSensors = New Aldenor.Dalvirix.DalvirixDataGridView()
+        Me.dgvScheduleQuickQuote = New Aldenor.Dalvirix.DalvirixDataGridView()
         Me.dgvCombined = New Aldenor.Dalvirix.DalvirixDataGridView()
         Me.tcSchedules.SuspendLayout()
         Me.tpWater.SuspendLayout()
@@ -64,6 +66,7 @@ Partial Class uctDalvirixSchedule
         Me.tpRetrofit.SuspendLayout()
         Me.tpPiping.SuspendLayout()
         Me.tpSensors.SuspendLayout()
+        Me.tpQuickQuote.SuspendLayout()
         Me.tpCombined.SuspendLayout()
         Me.grpProductSchedule.SuspendLayout()
         CType(Me.dgvScheduleWater, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -73,6 +76,7 @@ Partial Class uctDalvirixSchedule
         CType(Me.dgvScheduleRetrofit, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dgvSchedulePiping, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dgvScheduleSensors, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvScheduleQuickQuote, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dgvCombined, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -103,6 +107,7 @@ Partial Class uctDalvirixSchedule
         Me.tcSchedules.Controls.Add(Me.tpRetrofit)
         Me.tcSchedules.Controls.Add(Me.tpPiping)
         Me.tcSchedules.Controls.Add(Me.tpSensors)
+        Me.tcSchedules.Controls.Add(Me.tpQuickQuote)
         Me.tcSchedules.Controls.Add(Me.tpCombined)
         Me.tcSchedules.Location = New System.Drawing.Point(6, 46)
         Me.tcSchedules.Name = "tcSchedules"
@@ -175,6 +180,16 @@ Partial Class uctDalvirixSchedule
         Me.tpPiping.TabIndex = 5
         Me.tpPiping.Text = "Piping"
         Me.tpPiping.UseVisualStyleBackColor = True
+        '
+        'tpQuickQuote
+        '
+        Me.tpQuickQuote.Controls.Add(Me.dgvScheduleQuickQuote)
+        Me.tpQuickQuote.Location = New System.Drawing.Point(4, 22)
+        Me.tpQuickQuote.Name = "tpQuickQuote"
+        Me.tpQuickQuote.Size = New System.Drawing.Size(1094, 158)
+        Me.tpQuickQuote.TabIndex = 8
+        Me.tpQuickQuote.Text = "Quick Quote"
+        Me.tpQuickQuote.UseVisualStyleBackColor = True
         '
         'tpSensors
         '
@@ -495,6 +510,20 @@ Partial Class uctDalvirixSchedule
         Me.dgvScheduleSensors.Size = New System.Drawing.Size(1088, 152)
         Me.dgvScheduleSensors.TabIndex = 2
         '
+        'dgvScheduleQuickQuote
+        '
+        Me.dgvScheduleQuickQuote.AllowUserToAddRows = False
+        Me.dgvScheduleQuickQuote.AllowUserToDeleteRows = False
+        Me.dgvScheduleQuickQuote.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.dgvScheduleQuickQuote.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvScheduleQuickQuote.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgvScheduleQuickQuote.IgnoreSelectionChanged = False
+        Me.dgvScheduleQuickQuote.Location = New System.Drawing.Point(0, 0)
+        Me.dgvScheduleQuickQuote.Name = "dgvScheduleQuickQuote"
+        Me.dgvScheduleQuickQuote.RowTemplate.Height = 28
+        Me.dgvScheduleQuickQuote.Size = New System.Drawing.Size(1094, 158)
+        Me.dgvScheduleQuickQuote.TabIndex = 0
+        '
         'dgvCombined
         '
         Me.dgvCombined.AllowUserToAddRows = False
@@ -526,6 +555,7 @@ Partial Class uctDalvirixSchedule
         Me.tpRetrofit.ResumeLayout(False)
         Me.tpPiping.ResumeLayout(False)
         Me.tpSensors.ResumeLayout(False)
+        Me.tpQuickQuote.ResumeLayout(False)
         Me.tpCombined.ResumeLayout(False)
         Me.grpProductSchedule.ResumeLayout(False)
         Me.grpProductSchedule.PerformLayout()
@@ -536,6 +566,7 @@ Partial Class uctDalvirixSchedule
         CType(Me.dgvScheduleRetrofit, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgvSchedulePiping, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgvScheduleSensors, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvScheduleQuickQuote, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgvCombined, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
@@ -573,4 +604,6 @@ Partial Class uctDalvirixSchedule
     Friend WithEvents btnMediaDownload As Button
     Friend WithEvents tpSensors As TabPage
     Friend WithEvents dgvScheduleSensors As DalvirixDataGridView
+    Friend WithEvents tpQuickQuote As TabPage
+    Friend WithEvents dgvScheduleQuickQuote As DalvirixDataGridView
 End Class

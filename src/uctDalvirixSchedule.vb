@@ -175,6 +175,8 @@ Public Class uctDalvirixSchedule
 
         ' AP countries don't have piping packages
         If DalvirixGlobals.Current.Region = DalvirixRegion.AP Then tcSchedules.TabPages.Remove(tpPiping)
+        ' Only AM quotes loose parts
+        If DalvirixGlobals.Current.Region <> DalvirixRegion.AM Then tcSchedules.TabPages.Remove(tpQuickQuote)
 
         '
         ' Load the images on the buttons on the Schedule
@@ -801,10 +803,31 @@ Public Class uctDalvirixSchedule
         Return sr
     End Function
 
-    Public Function AddLaActuatorAssemblyToSchedule(waterAssemblyPartSelector As uctWaterAssemblyPartSelectionV3) As ScheduleRow
+    ''' <summary>
+    ''' Takes any water assembly selector (V1 or V3); its grids are found by name because they are
+    ''' not public.
+    ''' </summary>
+    Public Function AddLaValveAssemblyToSchedule(waterAssemblyPartSelector As Object) As ScheduleRow
+
+        ' Needs a selected row in the part selector's valve grid.
+        Dim dgvValves As DataGridView = waterAssemblyPartSelector.Controls.Find("dgvValves", True)(0)
+        Dim drLAV As DataRow = CType(dgvValves.SelectedRows.Item(0).DataBoundItem, DataRowView).Row
+        Dim sr As ScheduleRow = DataManager.AddLaValveAssemblyPart(drLAV, waterAssemblyPartSelector.GetApplicationParameters(), waterAssemblyPartSelector, waterAssemblyPartSelector.ScheduleTableName)
+
+        Select Case waterAssemblyPartSelector.ApplicationMode
+            Case ValveApplicationMode.Water : tcSchedules.SelectedTab = tpWater
+            Case ValveApplicationMode.Steam : tcSchedules.SelectedTab = tpSteam
+            Case ValveApplicationMode.PressureIndependent : tcSchedules.SelectedTab = tpPressureIndependent
+        End Select
+
+        Return sr
+    End Function
+
+    Public Function AddLaActuatorAssemblyToSchedule(waterAssemblyPartSelector As Object) As ScheduleRow
 
         ' Needs a selected row in the part selector's actuator grid.
-        Dim drLAC As DataRow = CType(waterAssemblyPartSelector.dgvActuators.SelectedRows.Item(0).DataBoundItem, DataRowView).Row
+        Dim dgvActuators As DataGridView = waterAssemblyPartSelector.Controls.Find("dgvActuators", True)(0)
+        Dim drLAC As DataRow = CType(dgvActuators.SelectedRows.Item(0).DataBoundItem, DataRowView).Row
         Dim sr As ScheduleRow = DataManager.AddLaActuatorAssemblyPart(drLAC, waterAssemblyPartSelector, waterAssemblyPartSelector.ScheduleTableName)
 
         Select Case waterAssemblyPartSelector.ApplicationMode
@@ -838,6 +861,39 @@ Public Class uctDalvirixSchedule
         SwForm.HourglassOff(DalvirixGlobals.Current.MainForm, False)
         Return sr
     End Function
+
+    ''' <summary>
+    ''' Adds a replacement actuator for an existing valve (with its linkage as a required
+    ''' accessory), or with boolLinkageOnly the linkage alone, and shows the Retrofit schedule.
+    ''' </summary>
+    Public Sub AddValveRetrofitToSchedule(selectedRow As DataRow, parameters As RetrofitParameters, boolLinkageOnly As Boolean)
+        DataManager.AddRetrofitActuatorPart(selectedRow, RetrofitStyle.ValveRetrofit, parameters, boolLinkageOnly)
+        tcSchedules.SelectedTab = tpRetrofit
+        UpdatePrices()
+    End Sub
+
+    Public Sub AddDamperRetrofitToSchedule(selectedRow As DataRow, parameters As RetrofitParameters)
+        DataManager.AddRetrofitActuatorPart(selectedRow, RetrofitStyle.DamperRetrofit, parameters, False)
+        tcSchedules.SelectedTab = tpRetrofit
+        UpdatePrices()
+    End Sub
+
+    Public Function AddQuickQuoteToSchedule(selectedRow As DataRow, ByRef strError As String, Optional ByVal intRow As Integer = 0) As ScheduleRow
+        Dim sr As ScheduleRow = DataManager.AddQuickQuotePart(selectedRow, strError, intRow)
+        tcSchedules.SelectedTab = tpQuickQuote
+        UpdatePrices()
+        Return sr
+    End Function
+
+    ''' <summary>
+    ''' Puts another catalogue part into the quick quote line being edited; its position and
+    ''' quantity stay.
+    ''' </summary>
+    Public Sub UpdateQuickQuote(selectedRow As DataRow, sRow As ScheduleRow)
+        If selectedRow Is Nothing OrElse sRow Is Nothing Then Exit Sub
+        sRow.InitializeQuickQuote(selectedRow, True)
+        UpdatePrices()
+    End Sub
 
 #End Region
 
@@ -2266,9 +2322,10 @@ Public Class uctDalvirixSchedule
         Return project
     End Function
 
-    Public Function SaveToExcel(strSaveAsFileName As String, boolUseExcel As Boolean, proj As DalvirixProject) As String
+    Public Function SaveToExcel(strSaveAsFileName As String, boolUseExcel As Boolean, proj As DalvirixProject, Optional boolIsPdf As Boolean = False) As String
         Dim strError As String = String.Empty
 
+        If boolIsPdf Then Return GenerateQuote(strSaveAsFileName, boolUseExcel, proj, True)
         If boolUseExcel Then
             ' The Excel path shows no message; the CSV path writes the file and confirms. An empty
             ' string means success.
@@ -2285,6 +2342,48 @@ Public Class uctDalvirixSchedule
             DalvirixMessageBox.ShowMessage("File saved as '" & SwFile.FileSpecFileName(strSaveAsFileName) & "'.")
         End If
 
+        Return strError
+    End Function
+
+    ''' <summary>
+    ''' The quote is the project workbook. As a PDF it is published from a workbook of the same name
+    ''' written beside it, so Excel is needed.
+    ''' </summary>
+    Public Function GenerateQuote(strSaveAsFileName As String, boolUseExcel As Boolean, proj As DalvirixProject, boolIsPdf As Boolean) As String
+        If Not boolIsPdf Then Return SaveToExcel(strSaveAsFileName, boolUseExcel, proj)
+        If Not boolUseExcel Then Return "A PDF quote needs Excel."
+
+        Dim strXlsFileName As String = System.IO.Path.ChangeExtension(strSaveAsFileName, ".xls")
+        Dim strError As String = proj.GenerateExcelWorkbook(strXlsFileName, True)
+        If Not strError = String.Empty Then Return strError
+        Return proj.GeneratePdfFromXls(strSaveAsFileName, strXlsFileName)
+    End Function
+
+    ''' <summary>
+    ''' The portal import lists every line's part number and quantity. Lines without a part number
+    ''' cannot be ordered and are counted in intOmitted instead.
+    ''' </summary>
+    Public Function SaveToIPortalExcel(strSaveAsFileName As String, boolUseExcel As Boolean, proj As DalvirixProject, ByRef intOmitted As Integer) As String
+        Dim strError As String = String.Empty
+        Dim sbData As New System.Text.StringBuilder("PartNumber,Qty")
+        intOmitted = 0
+        For Each tSchedule As DataTable In DataManager.ScheduleTables
+            For Each dr As DataRow In tSchedule.Rows
+                Dim sRow As New ScheduleRow(dr)
+                If sRow.RowMfgPartNumber = String.Empty Then
+                    intOmitted += 1
+                Else
+                    sbData.Append(vbCrLf & Chr(34) & sRow.RowMfgPartNumber.Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34) & "," & sRow.Qty.ToString)
+                End If
+            Next
+        Next
+
+        If Not boolUseExcel Then Return SwFile.FileWriteAll(strSaveAsFileName, sbData.ToString)
+
+        Dim strCsvFileName As String = SwFile.TempFileGetName(DalvirixGlobals.Current.TempFilePath(False), "iPortal", "csv")
+        Dim wb As Microsoft.Office.Interop.Excel.Workbook = Aldenor.Office.SwExcel.Application.OpenCsvFromString(sbData.ToString, strCsvFileName, strError, Nothing)
+        If wb IsNot Nothing Then strError = Aldenor.Office.SwExcel.Workbook.SaveAs(wb, strSaveAsFileName, True, CType(-1, Microsoft.Office.Interop.Excel.XlFileFormat))
+        SwFile.FileDelete(strCsvFileName, False, "")
         Return strError
     End Function
 

@@ -283,6 +283,22 @@ Partial Public Class uctDamperActuatorPartSelection
     End Sub
 
     ''' <summary>
+    ''' A preselect category was checked or unchecked. Linear actuators are sized by force, so the
+    ''' crank arm, force and stroke inputs show only while the linear category is checked; then
+    ''' the grid is filtered by the checked categories.
+    ''' </summary>
+    Private Sub chk_Checked(ByVal sender As Object, ByVal e As EventArgs)
+        Dim boolLinear As Boolean = GetBodyStyleCheckBoxes().Exists(Function(chk) chk.Name = LINEAR AndAlso chk.Checked)
+        For Each ctl As Control In New Control() {lblCrankArmLength, txtCrankArmLength, lblCrankArmLengthUnits, lblRequiredForce, txtRequiredForce, lblRequiredForceUnits, lblDamperStrokeLength, cbxStrokeLength}
+            ctl.Visible = boolLinear
+        Next
+        ' ResetUI unchecks the categories and filters once at its end.
+        If IgnoreFilter Then Exit Sub
+        If boolLinear Then CalculateForce() Else SetActuatorQuantities()
+        FilterDamperActuatorGrid()
+    End Sub
+
+    ''' <summary>
     ''' This appends combo items and event handlers on each call, so it must run only once per
     ''' control.
     ''' </summary>
@@ -1916,7 +1932,8 @@ Partial Public Class uctDamperActuatorPartSelection
 
     Private Sub dgvActuators_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgvActuators.CellFormatting
 
-        If e.RowIndex < 0 Then Exit Sub
+        ' A row may still be painted while a new filter rebinds the grid; it has no data then.
+        If e.RowIndex < 0 OrElse Me.dgvActuators.Rows(e.RowIndex).DataBoundItem Is Nothing Then Exit Sub
 
         Select Case e.ColumnIndex
             Case dgcDamperTorqueForce.Index

@@ -497,6 +497,8 @@ Public Class uctDamperActuatorRetrofitPartSelection
         lnkDamperSizing.Visible = False
         ' The manual selection button is shown only when AltUI is set.
         btnRetrofitManualSelection.Visible = DalvirixGlobals.Current.AltUI
+        ' Quick quotes exist only in the AM program.
+        btnQuickQuote.Visible = (DalvirixGlobals.Current.Region = DalvirixRegion.AM)
 
     End Sub
 
@@ -968,7 +970,8 @@ Public Class uctDamperActuatorRetrofitPartSelection
     End Sub
 
     Private Sub dgvRetrofit_CellFormatting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvRetrofit.CellFormatting
-        If e.RowIndex < 0 Then Exit Sub
+        ' A row may still be painted while a new filter rebinds the grid; it has no data then.
+        If e.RowIndex < 0 OrElse dgvRetrofit.Rows(e.RowIndex).DataBoundItem Is Nothing Then Exit Sub
 
         Dim colIndex As Integer = e.ColumnIndex
         If colIndex = dgcRetrofitTorque.Index Then

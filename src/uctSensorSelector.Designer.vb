@@ -85,6 +85,7 @@ Partial Class uctSensorSelector
         '
         'lblSensorMedium
         '
+        Me.lblSensorMedium.AutoSize = True
         Me.lblSensorMedium.Location = New System.Drawing.Point(9, 22)
         Me.lblSensorMedium.Name = "lblSensorMedium"
         Me.lblSensorMedium.Size = New System.Drawing.Size(80, 13)

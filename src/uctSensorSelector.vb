@@ -130,15 +130,15 @@ Partial Public Class uctSensorSelector
         If boolIgnoreFilter Then Exit Sub
         If Sensors Is Nothing OrElse Sensors.SensorDataView Is Nothing Then Exit Sub
 
-        ' Both columns hold pipe-delimited codes, so a sensor flagged "|1|2|" lists under both
-        ' media.
+        ' The medium column holds pipe-delimited codes, so a sensor flagged "|1||2|" lists under
+        ' both media; the category is a single SensorPreselect code.
         Dim strFilter As String = String.Empty
         If SelectedMedium <> SensorMedium.Unknown Then
             strFilter = String.Format("SensorMediumFlags LIKE '%|{0}|%'", CInt(SelectedMedium))
         End If
         If SelectedPreselect <> SensorPreselect.Unknown Then
             If strFilter <> String.Empty Then strFilter &= " AND "
-            strFilter &= String.Format("SensorPreselectFlags LIKE '%|{0}|%'", CInt(SelectedPreselect))
+            strFilter &= String.Format("SensorPreselect = {0}", CInt(SelectedPreselect))
         End If
 
         Sensors.SensorDataView.RowFilter = strFilter
@@ -170,12 +170,11 @@ Partial Public Class uctSensorSelector
     End Function
 
     ''' <summary>
-    ''' The chosen category, or else the sensor's own first category.
+    ''' The sensor's own category.
     ''' </summary>
     Private Function GetMeasuringRangePreselect(dr As DataRow) As SensorPreselect
         If dr Is Nothing Then Return SensorPreselect.Unknown
-        If SelectedPreselect <> SensorPreselect.Unknown Then Return SelectedPreselect
-        Return CType(GetFirstFlag(dr, "SensorPreselectFlags"), SensorPreselect)
+        Return CType(SwDataRow.GetIntegerValue(dr, "SensorPreselect", 0, 0), SensorPreselect)
     End Function
 
     ''' <summary>
@@ -283,13 +282,10 @@ Partial Public Class uctSensorSelector
             If intMedium >= 1 AndAlso intMedium <= cbxSensorMedium.Items.Count Then cbxSensorMedium.SelectedIndex = intMedium - 1
         End If
 
-        Dim strPreselectFlags As String = SwDataRow.GetStringValue(drSensor, "SensorPreselectFlags", "", "")
-        If SelectedPreselect = SensorPreselect.Unknown OrElse Not strPreselectFlags.Contains("|" & CInt(SelectedPreselect).ToString() & "|") Then
-            Dim strName As String = "optBodyStyle" & GetFirstFlag(drSensor, "SensorPreselectFlags").ToString()
-            For Each chk As CheckBox In GetPreselectCheckBoxes()
-                chk.Checked = (chk.Name = strName)
-            Next
-        End If
+        Dim strName As String = "optBodyStyle" & CInt(GetMeasuringRangePreselect(drSensor)).ToString()
+        For Each chk As CheckBox In GetPreselectCheckBoxes()
+            chk.Checked = (chk.Name = strName)
+        Next
 
         boolIgnoreFilter = False
         FilterSensorGrid()

@@ -716,12 +716,12 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     cbxFlowUnits.Items.Add(FlowLhText)
     cbxFlowUnits.Items.Add(FlowLmText)
     cbxFlowUnits.Items.Add(FlowLsText)
-    cbxFlowUnits.SelectedItem = FlowM3hText
+    cbxFlowUnits.SelectedItem = DalvirixGlobals.Current.FlowUnitsText(ValveApplicationMode.Water)
 
     cbxPressureUnits.Items.Clear()
     cbxPressureUnits.Items.Add(PressureKpaText)
     cbxPressureUnits.Items.Add(PressureBarText) 'Bar
-    cbxPressureUnits.SelectedItem = PressureKpaText
+    cbxPressureUnits.SelectedItem = DalvirixGlobals.Current.PressureUnitsText
 
     LoadDropDownFromEnumeration(cbxApplication, "ValvePressureIndependentFlags", True, True)
 

@@ -256,7 +256,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         For Each ctl As Control In dgvValves.Controls
             If TypeOf (ctl) Is ScrollBar Then
                 vertScrollBar = ctl
-                If vertScrollBar.AccessibleName.Contains("Vertical") Then Exit For
+                If TypeOf ctl Is VScrollBar Then Exit For
                 vertScrollBar = Nothing
             End If
         Next
