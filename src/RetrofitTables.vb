@@ -383,6 +383,11 @@ Public Class RetrofitTables
         ' The NVF step in the valve methods reads ActuatorDamperPreselectText, so it has to run
         ' after this call.
         DalvirixTable.PopulateEnumerations(tblActuators, enums)
+        ' Datasheets are stored per language ("EN=a.pdf|DE=b.pdf"), as ActuatorTable reads them;
+        ' the schedule opens the one of the current language.
+        For Each row As DataRow In tblActuators.Rows
+            row("ActuatorDatasheet") = DalvirixTable.ParseDatasheetColumn(SwDataRow.GetStringValue(row, "ActuatorDatasheet", "", ""))
+        Next
 
         Dim versionView As New DataView(tblActuators)
 
@@ -461,6 +466,11 @@ Public Class RetrofitTables
             "ActuatorPowerSourceFlags", _
             "ActuatorPositionFeedback"}
         DalvirixTable.PopulateEnumerations(tblActuators, enums)
+        ' Datasheets are stored per language ("EN=a.pdf|DE=b.pdf"), as ActuatorTable reads them;
+        ' the schedule opens the one of the current language.
+        For Each row As DataRow In tblActuators.Rows
+            row("ActuatorDatasheet") = DalvirixTable.ParseDatasheetColumn(SwDataRow.GetStringValue(row, "ActuatorDatasheet", "", ""))
+        Next
 
         'Add damper preselect description to NVF Series Up or Down
         Dim nvfRow() As DataRow = tblActuators.Select("MfgPartNumber LIKE 'NVF%'")
