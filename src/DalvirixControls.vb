@@ -155,8 +155,8 @@ Public Class DalvirixDataGridView
     End Property
 
     Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
-        ' Header rows are not handled here, so the grid paints them itself.
-        If e.RowIndex < 0 Then
+        ' Header rows and row headers are not handled here, so the grid paints them itself.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
             Return
         End If
 

@@ -577,6 +577,8 @@ Public Class ScheduleRow
                     Return DalvirixPartSelectionType.RetroFit
                 Case ScheduleTableName.DamperActuator
                     Return DalvirixPartSelectionType.DamperActuator
+                Case ScheduleTableName.Sensors
+                    Return DalvirixPartSelectionType.Sensor
                 Case Else
                     Return DalvirixPartSelectionType.Unknown
             End Select
@@ -1331,8 +1333,8 @@ Public Class ScheduleRow
         AddAppField("DeltaTemp", appParams.DeltaTemp)
 
         'Set valve and actuator rows to allow for use of lookup tables
-        ValveRow = valveRow
-        ActuatorRow = actuatorRow
+        Me.ValveRow = valveRow
+        Me.ActuatorRow = actuatorRow
 
         If intScheduleTableName = ScheduleTableName.Water Then
 
@@ -1398,7 +1400,7 @@ Public Class ScheduleRow
         AddAppField("DeltaTemp", appParams.DeltaTemp)
 
         'Set valve and actuator rows to allow for use of lookup tables
-        ValveRow = valveRow
+        Me.ValveRow = valveRow
         ' UpdateLaAssemblyPartNumber uses ValveMfgPartNumber as the line's part number, so it
         ' is filled from the valve row before ConfigureNewRow.
         Row("ValveMfgPartNumber") = valveRow("MfgPartNumber")
@@ -1624,8 +1626,8 @@ Public Class ScheduleRow
         If CInt(valveRow("ValveBodyStyle").ToString) = 18 OrElse CInt(valveRow("ValveBodyStyle").ToString) = 19 Then
             Row("ActuatorValveCloseOffText") = ("") 'Must manually set to empty as actuator row holds valve = nothing
         End If
-        ValveRow = valveRow
-        ActuatorRow = actuatorRow
+        Me.ValveRow = valveRow
+        Me.ActuatorRow = actuatorRow
         ' BaseListPrice is taken from the copied ListPrice before any code or tag price is
         ' added. UpdatePrices at the end rebuilds ListPrice from it.
         BaseListPrice = ListPrice

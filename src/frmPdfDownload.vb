@@ -167,6 +167,7 @@ Public Class frmPdfDownload
 ' Success, abort and error all reach here, so the checkbox choice is saved and the buttons are
 ' re-enabled in every case.
 exit_Sub:
+        If DialogResult = DialogResult.None Then DialogResult = DialogResult.OK
         Me.Hide()
 
         DalvirixGlobals.Current.IniFile.WriteEntry("PDF Downloads", IniFileCheckAfterEntry, chkPdfDoNotAskAgain.Checked.ToString)

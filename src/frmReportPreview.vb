@@ -186,7 +186,8 @@ Public Class frmReportPreview
 
     Private Sub DrawReportLine(g As Graphics, listCells As List(Of String), layout As ReportSectionLayout,
                                sngLeft As Single, sngTop As Single, sngHeight As Single, boolHeading As Boolean)
-        Using sfCell As New StringFormat(If(boolHeading, 0, StringFormatFlags.NoWrap))
+        ' NoClip: Mono's printer graphics clip in device units and would drop every cell's text.
+        Using sfCell As New StringFormat(If(boolHeading, 0, StringFormatFlags.NoWrap) Or StringFormatFlags.NoClip)
             sfCell.Trimming = StringTrimming.EllipsisCharacter
             sfCell.LineAlignment = StringAlignment.Center
 

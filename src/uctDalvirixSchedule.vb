@@ -398,6 +398,9 @@ Public Class uctDalvirixSchedule
             Dim bs As New BindingSource()
             bs.DataSource = dv
             dgv.DataSource = bs
+            ' Mono's grid raises neither DataBindingComplete nor RowsAdded when rows are added, removed
+            ' or reordered in the bound view, so the rows are formatted and the totals updated here.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler bs.ListChanged, Sub(o, ev) If ev.ListChangedType <> System.ComponentModel.ListChangedType.ItemChanged Then dgv_DataBindingComplete(dgv, Nothing) : UpdatePrices()
 
             '
             '  Configure the DataGridView
@@ -622,6 +625,13 @@ Public Class uctDalvirixSchedule
             intDisplayIndex += 1
 
         Next ch
+        ' Mono neither shifts the other columns when a DisplayIndex is set nor keeps equal indexes
+        ' in order, so there each column in turn, in the order above, is moved behind the rest.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            For Each dgvc As DataGridViewColumn In (From c As DataGridViewColumn In dgv.Columns Order By If(c.Tag Is Nothing, -1, If(c.Visible, chlColumnHeaders.IndexOf(chlColumnHeaders.FindByColumnId(CType(c.Tag, ScheduleColumnHeader).ColumnId)), Integer.MaxValue)), c.Index).ToList()
+                dgvc.DisplayIndex = dgv.Columns.Count
+            Next
+        End If
 
         '
         '  Turn the visual interface back on.
@@ -1785,6 +1795,9 @@ Public Class uctDalvirixSchedule
         Dim dgvr As DataGridViewRow = dgv.Rows(e.RowIndex)
         Dim dgvc As DataGridViewCell = dgvr.Cells(e.ColumnIndex)
         Dim srOldRow As ScheduleRow = New ScheduleRow(dgv.Rows(e.RowIndex))
+        ' Renumbering re-sorts the view, which rebuilds the grid's rows under the cell still being
+        ' committed (Mono then fails in EndEdit), so the move runs once the edit has ended.
+        BeginInvoke(New MethodInvoker(Sub()
         ''  Use the ScheduleRows to perform this operation
         mvarIgnoreCellValueChanged = True
         mvarIgnoreDatabinding = True
@@ -1793,14 +1806,16 @@ Public Class uctDalvirixSchedule
         bs.EndEdit()
         ' The flags keep Pos changes made during repositioning from re-entering this handler or
         ' reformatting rows one by one. A non-empty result is the position the row moved to;
-        ' dgv_CellEndEdit, which follows, selects that row and clears the value.
+        ' dgv_CellEndEdit selects that row and clears the value.
         mvarNewPos = DataManager.UpdateRowPosition(srOldRow, String.Empty)
         mvarIgnoreDatabinding = False
         If mvarNewPos <> String.Empty Then
             dgv.Refresh()
             dgv_DataBindingComplete(dgv, Nothing)
+            dgv_CellEndEdit(dgv, e)
         End If
         mvarIgnoreCellValueChanged = False
+                                      End Sub))
     End Sub
 
     Public Sub dgv_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs)
@@ -1879,7 +1894,7 @@ Public Class uctDalvirixSchedule
             ' Tag edits fall through to the price and colour update.
             Case "Tag"
             Case Else
-                Exit Sub        'Bale early
+                IgnoreDatabinding = False : Exit Sub        'Bale early
         End Select
 
         UpdateTotalPrices()
@@ -2042,19 +2057,13 @@ Public Class uctDalvirixSchedule
     Public Function GetVisibleScheduleColumnHeaders(intApplication As ScheduleTableName) As ScheduleColumnHeaderList
         Dim chl As New ScheduleColumnHeaderList
         Dim dgv As DalvirixDataGridView = GetDataGridView(intApplication)
-        ' GetFirstColumn and GetNextColumn walk in display order, so the list follows the order
-        ' LoadScheduleTable set. Untagged button columns are left out.
-        Dim dgvc As DataGridViewColumn = dgv.Columns.GetFirstColumn(System.Windows.Forms.DataGridViewElementStates.Visible)
-
-        If dgvc IsNot Nothing Then
-            Do
-                If dgvc.Tag IsNot Nothing Then
-                    chl.Add(CType(dgvc.Tag, ScheduleColumnHeader))
-                End If
-
-                dgvc = dgv.Columns.GetNextColumn(dgvc, System.Windows.Forms.DataGridViewElementStates.Visible, System.Windows.Forms.DataGridViewElementStates.None)
-            Loop Until dgvc Is Nothing
-        End If
+        ' Visible columns in display order, so the list follows the order LoadScheduleTable set
+        ' (Mono's GetFirstColumn always returns Nothing). Untagged button columns are left out.
+        For Each dgvc As DataGridViewColumn In dgv.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex)
+            If dgvc.Tag IsNot Nothing Then
+                chl.Add(CType(dgvc.Tag, ScheduleColumnHeader))
+            End If
+        Next
 
         Return chl
     End Function
@@ -2202,10 +2211,6 @@ Public Class uctDalvirixSchedule
         Next
         dgvCombined.DataSource = dt1
 
-        For Each dtc As DataColumn In dt1.Columns
-            dgvCombined.Columns(dtc.ColumnName).HeaderText = dt1.Columns(dtc.ColumnName).Caption.ToString
-        Next
-
         dgvCombined.Refresh()
         dgvCombined.Update()
 
@@ -2246,6 +2251,10 @@ Public Class uctDalvirixSchedule
         Dim bs1 As New BindingSource()
         bs1.DataSource = dt1
         dgvCombined.DataSource = bs1
+        ' Captions go on after the last binding, which generates the columns afresh.
+        For Each dtc As DataColumn In dt1.Columns
+            dgvCombined.Columns(dtc.ColumnName).HeaderText = dt1.Columns(dtc.ColumnName).Caption.ToString
+        Next
         dgvCombined.Refresh()
         dgvCombined.Update()
 
@@ -2290,24 +2299,23 @@ Public Class uctDalvirixSchedule
         Else
             ' Add tabs
             Dim blnRemovedCombined As Boolean = True
-            ' A TabControl's Controls collection holds its pages, so six here means the initial
-            ' layout. Combined at index 5 is parked as the only collection item. This is the path
-            ' taken by the call at the end of Initialize.
-            If tcSchedules.Controls.Count = 6 Then
-                Dim tabPage1 As TabPage = tcSchedules.TabPages(5)
+            ' Nothing parked yet means the call at the end of Initialize: Combined, the last page,
+            ' is parked as the only collection item (the region decides how many pages precede it).
+            If colRemovedTabs.Count = 0 Then
+                Dim tabPage1 As TabPage = tcSchedules.TabPages(tcSchedules.TabPages.Count - 1)
                 colRemovedTabs.Add(tabPage1, tabPage1.Name)
-                tcSchedules.TabPages.Remove(tcSchedules.TabPages(5))
+                tcSchedules.TabPages.Remove(tcSchedules.TabPages(tcSchedules.TabPages.Count - 1))
             Else
-                ' Items 1 to 4 go back at indexes 0 to 3, restoring the original order ahead of
-                ' Sensors and Combined. Combined is then at index 5 again and is parked.
+                ' Items 1 to 4 go back at indexes 0 to 3, restoring the original order. Combined is
+                ' then the last page again and is parked.
                 For I As Integer = 0 To 3
                     Dim tabPage1 As TabPage = colRemovedTabs(I + 1)
                     tcSchedules.TabPages.Insert(I, tabPage1)
                 Next
-                Dim tabPage2 As TabPage = tcSchedules.TabPages(5)
+                Dim tabPage2 As TabPage = tcSchedules.TabPages(tcSchedules.TabPages.Count - 1)
                 colRemovedTabs.Clear()
                 colRemovedTabs.Add(tabPage2, tabPage2.Name)
-                tcSchedules.TabPages.Remove(tcSchedules.TabPages(5))
+                tcSchedules.TabPages.Remove(tcSchedules.TabPages(tcSchedules.TabPages.Count - 1))
             End If
 
         End If

@@ -75,11 +75,12 @@ Public Class ExtrasTests
             Assert.Equal("ls", g.IniFile.ReadEntry("Locale", DalvirixUnits.FLOW_UNIT_FIELD))
             Assert.Equal("bar", g.IniFile.ReadEntry("Locale", DalvirixUnits.PRESSURE_UNIT_FIELD))
 
-            Dim units As New DalvirixUnits
-            units.LoadUnitsForWin(g)
-            Assert.Equal(1, units.ConvertFlowForDisplay(3.6, ValveApplicationMode.Water), 6)
-            Assert.Equal(2.5, units.ConvertPressureForDisplay(250), 6)
-            Assert.Equal(250, units.ConvertPressureForInternal(2.5), 6)
+            ' As after a restart: the stored choice is read back, and flows are shown and entered in l/s.
+            Dim restarted As New DalvirixGlobals(DalvirixGlobals.ApplicationLocale.Windows, True, Program.INI_FILE_NAME)
+            Assert.Equal(DalvirixFlowUnit.ls, restarted.GetFlowUnits())
+            Assert.Equal(1, restarted.Units.ConvertFlowForDisplay(3.6, ValveApplicationMode.Water), 6)
+            Assert.Equal(2.5, restarted.Units.ConvertPressureForDisplay(250), 6)
+            Assert.Equal(250, restarted.Units.ConvertPressureForInternal(2.5), 6)
         Finally
             g.Units.SaveFlowUnits(intOldFlow)
             g.Units.SavePressureUnits(intOldPressure)

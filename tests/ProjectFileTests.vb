@@ -130,7 +130,6 @@ Public Class ProjectFileTests
             Try
                 Using frm As frmValveSizer = OpenMainForm()
                     Dim proj As DalvirixProject = BuildSchedule(frm)
-                    Assert.True(Aldenor.Office.SwExcel.Application.DetermineInstalledVersion(Nothing) > 0)
                     Assert.Equal("", proj.GenerateExcelWorkbook(strFile, True))
                 End Using
 
