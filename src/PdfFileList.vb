@@ -137,15 +137,15 @@ Public Class PdfFileList
         Next
     End Sub
 
-    Public Shared Function GetServerFileList() As PdfFileList
-        Return GetServerFileList(DalvirixGlobals.Current.Language)
+    Public Shared Function GetServerFileList(Optional ByRef strError As String = "") As PdfFileList
+        Return GetServerFileList(DalvirixGlobals.Current.Language, strError)
     End Function
 
-    Public Shared Function GetServerFileList(intLanguage As DalvirixLanguage) As PdfFileList
+    Public Shared Function GetServerFileList(intLanguage As DalvirixLanguage, Optional ByRef strError As String = "") As PdfFileList
         Dim strUrl As String = IO.SwFile.AppSetting("DalvirixPdfServerUrl", "") & "/PdfFiles.aspx?GetFileList=true&RegionLanguage="
         strUrl &= GetServerFolder(intLanguage)
 
-        Return GetServerFileList(strUrl)
+        Return GetServerFileList(strUrl, strError)
     End Function
 
     ''' <summary>
@@ -160,8 +160,7 @@ Public Class PdfFileList
         Return "EU-Global"
     End Function
 
-    Private Shared Function GetServerFileList(strUrl As String) As PdfFileList
-        Dim strError As String = String.Empty
+    Private Shared Function GetServerFileList(strUrl As String, ByRef strError As String) As PdfFileList
         Dim lstPdfFiles As New PdfFileList
 
         Dim params As New SwWebRequestParameters(strUrl, String.Empty, String.Empty, 30000, String.Empty, Nothing, Nothing, False)

@@ -30,7 +30,8 @@ Public Class frmEditTags
   End Property
 
   Private Sub txtTags_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtTags.TextChanged
-    Dim arrTags As String() = Me.txtTags.Text.Split(New String() {";", vbNewLine}, StringSplitOptions.RemoveEmptyEntries)
+    ' Lines end in CR LF on Windows and in LF alone under Mono.
+    Dim arrTags As String() = Me.txtTags.Text.Split(New String() {";", vbNewLine, vbLf}, StringSplitOptions.RemoveEmptyEntries)
     Dim intTagCount As Integer = arrTags.Length
     Me.txtTagCount.Text = intTagCount.ToString()
 
@@ -49,7 +50,7 @@ Public Class frmEditTags
 
   Public Function GetTag() As String
     ' The " ; " separator is the one Initialize splits on.
-    Return String.Join(" ; ", Me.txtTags.Text.Split(New String() {";", vbNewLine}, StringSplitOptions.RemoveEmptyEntries))
+    Return String.Join(" ; ", Me.txtTags.Text.Split(New String() {";", vbNewLine, vbLf}, StringSplitOptions.RemoveEmptyEntries))
   End Function
 
   Private Sub btnOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOk.Click

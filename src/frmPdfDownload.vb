@@ -24,7 +24,7 @@ Public Class frmPdfDownload
 
         fnbPdfPath.FolderName = SwFile.FileSpecWithoutTrailingSlash(DalvirixGlobals.Current.PdfFilesFolder)
 
-        DalvirixGlobals.Current.PdfFileList = PdfFileList.GetServerFileList()
+        DalvirixGlobals.Current.PdfFileList = PdfFileList.GetServerFileList(strError)
 
         If DalvirixGlobals.Current.DeveloperMode Then
             Dim sbFiles As New Text.StringBuilder

@@ -2583,6 +2583,7 @@ Public Class uctDalvirixSchedule
         ' the media folder.
         If Not ValveSizer.ProjectName.ToString = "" Then strZipName = ValveSizer.ProjectName.ToString
 
+        SwDirectory.DirectoryEnsureExists(DalvirixGlobals.Current.MediaFilesFolder)
         strError = zf.ZipCreate(DalvirixGlobals.Current.MediaFilesFolder & strZipName & ".zip")
         If Not strError = String.Empty Then GoTo ErrorExit
 
@@ -2606,7 +2607,7 @@ Public Class uctDalvirixSchedule
         strError = DalvirixTextTranslations.GetText("msgZipped1", "") & vbCrLf & vbCrLf & DalvirixGlobals.Current.MediaFilesFolder & strZipName & ".zip" & vbCrLf & vbCrLf & DalvirixTextTranslations.GetText("msgZipped2", "")
 
         If SwMessageBox.ShowConfirmMessage(strError, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            System.Diagnostics.Process.Start(DalvirixGlobals.Current.MediaFilesFolder)
+            SwFile.FileLaunch(DalvirixGlobals.Current.MediaFilesFolder, "")
         End If
         Exit Sub
 

@@ -547,6 +547,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         Me.IgnoreCvInputChanges = False
         FilterValves()
         SelectValve(sRow.ValveRow)
+        ' Selecting the cell in code does not raise SelectionChanged everywhere (Mono), so the
+        ' valve's actuators are loaded here.
+        LoadActuators()
         ' For LA valve parts the actuator settings are not restored and the update button is not
         ' enabled here.
         If sRow.IsLaValvePart Then Exit Sub

@@ -25,6 +25,8 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 Case WaterText.ToLower
                     strFilter = "ValveMediumLiquid <> 0"
 
+                    ' Shows the water unit in use again after steam set m3/h.
+                    cbxFlowUnits.SelectedItem = DalvirixGlobals.Current.FlowUnitsText(ValveApplicationMode.Water)
                     cbxFlowUnits.Visible = True
                     lblFlowUnits.Visible = False
                 Case SteamText.ToLower
@@ -302,13 +304,13 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 Dim dblCalcFlow As Double
                 Dim dblCalcFlowWithDp As Double
 
-                ' Despite the names, the first value holds the flow converted to L/s and the
-                ' second holds it in USgpm.
-                Dim dblCalcFlowFromUnitM3h As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.ls), 4)
+                ' Each flow is compared in the unit of its columns, as the recommendations (V3.9)
+                ' and range messages (V3.6) convert: l/h for PIQCV/PIFLV, l/s for ValveFlow, l/min for PI6WCCV.
+                Dim dblCalcFlowFromUnitM3h As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lh), 4)
                 Dim dblCalcFlowFromUnitLSec As Double = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.GPM), 4)
 
                 If DalvirixGlobals.Current.Region = DalvirixRegion.EU Then
-                    dblCalcFlow = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lh), 4)
+                    dblCalcFlow = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.ls), 4)
                     dblCalcFlowWithDp = 3 * Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lh), 4)
                 Else
                     ' Outside the EU the compared flow is piecewise. Up to 115 it is a third of
@@ -356,8 +358,8 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                         ' Unless PI6WCCV is the only selected type, both bounds stay 0 and the
                         ' clause becomes ValveVNomPi6wccv >= 0 AND ValveV0 <= 0.
                         If Pi6wccvTypeSelected AndAlso CountOfSelectedValveTypes = 1 Then
-                            dblCalcFlowFromSmallerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Min(dblFlow, dblFlowS2), FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.GPM), 4)
-                            dblCalcFlowFromBiggerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Max(dblFlow, dblFlowS2), FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.GPM), 4)
+                            dblCalcFlowFromSmallerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Min(dblFlow, dblFlowS2), FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lm), 4)
+                            dblCalcFlowFromBiggerFlowUnitFordV0 = Math.Round(DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(Math.Max(dblFlow, dblFlowS2), FlowWaterUnits.Units.m3h, FlowWaterUnits.Units.lm), 4)
                         End If
 
                         strFilter = "(" & strFilter

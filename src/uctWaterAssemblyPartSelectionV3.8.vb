@@ -351,6 +351,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         ' or later calls return at the top.
         IgnoreEffectiveDpv += 1
 
+        ' Unbound first, so no row is left without its columns while the grids are rebuilt.
+        dgvValvesEffectiveDpv.DataSource = Nothing
+        dgvValvesEffectiveDpvS2.DataSource = Nothing
         dgvValvesEffectiveDpv.Columns.Clear()
         dgvValvesEffectiveDpvS2.Columns.Clear()
         Dim dt As New DataTable

@@ -56,7 +56,9 @@ Namespace Aldenor.Office
                 Dim app As New Xl.Application()
                 Try
                     Track(app)
-                    Return app.Workbooks.Open(SwFile.LocalPath(strFileName), [ReadOnly]:=boolReadOnly)
+                    Dim strPath As String = SwFile.LocalPath(strFileName)
+                    Dim strDelimiter As String = If(strPath.EndsWith(".csv", StringComparison.OrdinalIgnoreCase), CsvSeparator(System.IO.File.ReadAllText(strPath)), Nothing)
+                    Return app.Workbooks.Open(strPath, [ReadOnly]:=boolReadOnly, Delimiter:=strDelimiter)
                 Catch ex As Exception
                     strError = ex.Message
                     Return Nothing

@@ -68,7 +68,8 @@ Namespace Aldenor.Xml
         Public Shared Sub SaveDataRowToXml(el As XmlElement, row As DataRow)
             For Each col As DataColumn In row.Table.Columns
                 Dim value As Object = row(col)
-                If value Is DBNull.Value Then Continue For
+                ' Object columns hold references (rows, controls), which have no text form.
+                If value Is DBNull.Value OrElse col.DataType Is GetType(Object) Then Continue For
                 Dim text As String
                 If TypeOf value Is DateTime Then
                     text = CDate(value).ToString("o", CultureInfo.InvariantCulture)
