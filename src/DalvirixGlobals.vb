@@ -376,10 +376,11 @@ Public Class DalvirixGlobals
     End Enum
 
     ''' <summary>
-    ''' Flow unit codes for FlowWaterUnits.ConvertBetweenUnits (enum FlowWaterUnits.Units).
+    ''' Flow unit codes for FlowWaterUnits.ConvertBetweenUnits (enum FlowWaterUnits.Units), as the
+    ''' catalogue columns hold them: the USGPM columns are shown with the l/min label.
     ''' </summary>
     Public Enum FlowUnitsCode
-        USGPM = FlowWaterUnits.Units.GPM
+        USGPM = FlowWaterUnits.Units.lm
         M3h = FlowWaterUnits.Units.m3h
         LPS = FlowWaterUnits.Units.ls
         KGPS = FlowWaterUnits.Units.lh

@@ -234,7 +234,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
             ClearFormFilters()
         End If
 
+        ' Both unit boxes follow the chosen units; held off so that they are not taken as a new choice.
+        IgnoreValveFilter += 1
         cbxFlowUnits.SelectedItem = DalvirixGlobals.Current.FlowUnitsText(ValveApplicationMode.Water)
+        cbxPressureUnits.SelectedItem = DalvirixGlobals.Current.PressureUnitsText
+        IgnoreValveFilter -= 1
 
         lblCvUnits.Text = DalvirixGlobals.Current.CvKvsUnitsText & " " & DalvirixTextTranslations.GetText("lblFlowUnitsM3h", "")
         lblCvUnitsS2.Text = DalvirixGlobals.Current.CvKvsUnitsText & " " & DalvirixTextTranslations.GetText("lblFlowUnitsM3h", "")
