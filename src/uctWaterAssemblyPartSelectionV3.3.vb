@@ -97,6 +97,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         AddToSchedule(SelectedValveRow, SelectedActuatorRow, ScheduleTableName)
     End Sub
 
+    ''' <summary>A header sort moves the grid's selection, so the add button follows it.</summary>
+    Private Sub dgvActuators_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvActuators.ColumnHeaderMouseClick
+        dgvActuators_SelectionChanged(Nothing, Nothing)
+    End Sub
+
     Private Sub dgvActuators_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvActuators.CellDoubleClick
         If e.RowIndex < 0 Then Return
         btnAddToSchedule_Click(Nothing, Nothing)
@@ -104,7 +109,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
     Private Sub btnUpdateSchedule_Click(sender As Object, e As EventArgs) Handles btnUpdateSchedule.Click
         If SelectedValveRow Is Nothing OrElse SelectedActuatorRow Is Nothing Then Return
-        ScheduleManager.UpdateCurrentValveAssemblyScheduleRow(SelectedValveRow, SelectedActuatorRow, GetApplicationParameters())
+        ScheduleManager.UpdateCurrentValveAssemblyScheduleRow(SelectedValveRow, PricedActuatorRow(SelectedValveRow, SelectedActuatorRow, ScheduleTableName), GetApplicationParameters())
     End Sub
 
     Private Sub btnAddAssemblyManually_Click(sender As Object, e As EventArgs) Handles btnAddAssemblyManually.Click
@@ -135,8 +140,22 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
             End If
         End If
         btnUpdateSchedule.Enabled = False
-        ScheduleManager.AddValveAssemblyToSchedule(valveRow, actuatorRow, GetApplicationParameters(), intScheduleTableName)
+        ScheduleManager.AddValveAssemblyToSchedule(valveRow, PricedActuatorRow(valveRow, actuatorRow, intScheduleTableName), GetApplicationParameters(), intScheduleTableName)
     End Sub
+
+    ''' <summary>
+    ''' The schedule line is priced from the actuator row's ListPrice, which the actuator grid's
+    ''' query does not carry. A copy of the grid row gets the assembly's price as FindActuator reads it.
+    ''' </summary>
+    Private Function PricedActuatorRow(valveRow As DataRow, actuatorRow As DataRow, intScheduleTableName As ScheduleTableName) As DataRow
+        If actuatorRow.Table.Columns.Contains("ListPrice") Then Return actuatorRow
+        Dim dt As DataTable = actuatorRow.Table.Clone()
+        dt.Columns.Add("ListPrice", GetType(Double))
+        dt.ImportRow(actuatorRow)
+        Dim drPriced As DataRow = ActuatorTable.FindActuator(SwDataRow.GetStringValue(valveRow, "MfgPartNumber", "", ""), SwDataRow.GetStringValue(actuatorRow, "ActuatorMfgPartNumber", "", ""), DalvirixGlobals.Current.Region, intScheduleTableName)
+        dt.Rows(0)("ListPrice") = SwDataRow.GetDoubleValue(drPriced, "ListPrice", 0, 0)
+        Return dt.Rows(0)
+    End Function
 
     ''' <summary>
     ''' The sizing inputs stored with a schedule row, in internal units. For steam the pressure box

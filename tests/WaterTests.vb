@@ -1,0 +1,144 @@
+Imports Aldenor.Dalvirix
+
+''' <summary>
+''' The water/steam/pressure independent selector as a user runs it: inputs typed, the valve and
+''' actuator grids clicked, the assembly added to the schedule.
+''' </summary>
+<Collection("Program")>
+Public Class WaterTests
+
+    ''' <summary>Types the inputs and waits for the selector's one-second input timer.</summary>
+    Private Shared Sub Enter(sel As uctWaterAssemblyPartSelectionV3, mode As ValveApplicationMode, strFlow As String, strDp As String, Optional strKvs As String = Nothing)
+        sel.ApplicationMode = mode
+        Find(Of TextBox)(sel, "txtFlow").Text = strFlow
+        Find(Of TextBox)(sel, "txtDiffPressure").Text = strDp
+        If strKvs IsNot Nothing Then Find(Of TextBox)(sel, "txtCv").Text = strKvs
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < 4600
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        ThrowUiError()
+    End Sub
+
+    ''' <summary>Clicks the first valve cell that lists actuators, then the first actuator.</summary>
+    Private Shared Sub ChooseFirst(sel As uctWaterAssemblyPartSelectionV3)
+        Dim dgvValves As DataGridView = Find(Of DataGridView)(sel, "dgvValves")
+        Dim dgvActuators As DataGridView = Find(Of DataGridView)(sel, "dgvActuators")
+        For Each cell As DataGridViewCell In dgvValves.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell))
+            If cell.Value Is Nothing OrElse cell.Value.ToString = String.Empty OrElse cell.Value.ToString.Contains(",") Then Continue For
+            dgvValves.CurrentCell = cell
+            Application.DoEvents()
+            If sel.SelectedValveMfgPartNumber <> String.Empty AndAlso dgvActuators.Rows.Count > 0 Then Exit For
+        Next
+        dgvActuators.CurrentCell = dgvActuators.Rows(0).Cells(0)
+        Application.DoEvents()
+        ThrowUiError()
+    End Sub
+
+    Private Shared Function AddChosen(frm As frmValveSizer, intTable As ScheduleTableName) As ScheduleRow
+        Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+        Dim strValve As String = sel.SelectedValveMfgPartNumber
+        Dim strActuator As String = sel.SelectedActuatorMfgPartNumber
+        Guard(Sub() Find(Of Button)(sel, "btnAddToSchedule").PerformClick())
+        Dim dgv As DataGridView = frm.uctDalvirixSchedule.GetDataGridView(intTable)
+        Assert.Equal(1, dgv.Rows.Count)
+        Dim sr As New ScheduleRow(dgv.Rows(0))
+        Assert.Equal(strValve, sr.ValveMfgPartNumber)
+        Assert.Equal(strActuator, sr.ActuatorMfgPartNumber)
+        Return sr
+    End Function
+
+    <Fact>
+    Public Sub WaterSizedAtTwoCubicMetresAndTwentyKpaLandsInTheWaterScheduleWithItsPrice()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Enter(sel, ValveApplicationMode.Water, "2", "20")
+            Assert.Equal("4.47", Find(Of TextBox)(sel, "txtCv").Text)
+            ChooseFirst(sel)
+            Dim sr As ScheduleRow = AddChosen(frm, ScheduleTableName.Water)
+            Assert.Equal(2.0, sr.Row("Flow"))
+            Assert.True(sr.ListPrice > 0, "no list price")
+            Assert.Equal(sr.ValveMfgPartNumber & "+" & sr.ActuatorMfgPartNumber, sr.RowMfgPartNumber)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SteamAndPressureIndependentAssembliesLandInTheirOwnSchedules()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Enter(sel, ValveApplicationMode.Steam, "", "", "4")
+            Assert.Equal(ScheduleTableName.Steam, sel.ScheduleTableName)
+            ChooseFirst(sel)
+            AddChosen(frm, ScheduleTableName.Steam)
+
+            Enter(sel, ValveApplicationMode.PressureIndependent, "0.5", "")
+            Assert.Equal(ScheduleTableName.PressureIndependent, sel.ScheduleTableName)
+            ChooseFirst(sel)
+            AddChosen(frm, ScheduleTableName.PressureIndependent)
+            Assert.Equal(0, frm.uctDalvirixSchedule.GetDataGridView(ScheduleTableName.Water).Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KvsIsFlowOverRootOfBarsAndValvesAreListedFromSixtyToOneHundredTwentyPercent()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            For Each c In {({"5", "25", "10.00", 6.0, 12.0}), ({"2", "20", "4.47", 2.6, 5.4})}
+                Enter(sel, ValveApplicationMode.Water, CStr(c(0)), CStr(c(1)))
+                Assert.Equal(CStr(c(2)), Find(Of TextBox)(sel, "txtCv").Text)
+                Dim kvs As Double() = sel.Valves.ValveDataView.Cast(Of DataRowView).Select(Function(r) CDbl(r("ValveCvRating"))).ToArray()
+                Assert.NotEmpty(kvs)
+                Assert.All(kvs, Sub(k) Assert.InRange(k, CDbl(c(3)), CDbl(c(4))))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyOrUnreadableFlowGivesNoKvsAndNoKvsWindowButATypedKvsIsKept()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Enter(sel, ValveApplicationMode.Water, "2", "20")
+            Dim intSized As Integer = sel.Valves.ValveDataView.Count
+            For Each strFlow As String In {"", "abc"}
+                Enter(sel, ValveApplicationMode.Water, strFlow, "20")
+                Assert.Equal(0.0, sel.Flow)
+                Assert.Equal("0.00", Find(Of TextBox)(sel, "txtCv").Text)
+                Assert.True(sel.Valves.ValveDataView.Count > intSized)
+            Next
+            Enter(sel, ValveApplicationMode.Water, "", "", "6")
+            Assert.Equal("6", Find(Of TextBox)(sel, "txtCv").Text)
+            Assert.All(sel.Valves.ValveDataView.Cast(Of DataRowView), Sub(r) Assert.InRange(CDbl(r("ValveCvRating")), 3.6, 7.2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditedLineComesBackIntoTheSelectorAndUpdateTakesTheNewActuatorAndPrice()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Enter(sel, ValveApplicationMode.Water, "2", "20")
+            ChooseFirst(sel)
+            Dim sr As ScheduleRow = AddChosen(frm, ScheduleTableName.Water)
+            Dim btnUpdate As Button = Find(Of Button)(sel, "btnUpdateSchedule")
+            Assert.False(btnUpdate.Enabled)
+
+            Dim dgv As DataGridView = frm.uctDalvirixSchedule.GetDataGridView(ScheduleTableName.Water)
+            dgv.Rows(0).Selected = True
+            ClickCell(frm.uctDalvirixSchedule, dgv, 0, "Edit")
+            Assert.Equal(sr.ValveMfgPartNumber, sel.SelectedValveMfgPartNumber)
+            Assert.True(btnUpdate.Enabled)
+
+            Dim dgvValves As DataGridView = Find(Of DataGridView)(sel, "dgvValves")
+            dgvValves.CurrentCell = dgvValves.SelectedCells(0)
+            Dim dgvActuators As DataGridView = Find(Of DataGridView)(sel, "dgvActuators")
+            dgvActuators.CurrentCell = dgvActuators.Rows(dgvActuators.Rows.Count - 1).Cells(0)
+            Dim strActuator As String = sel.SelectedActuatorMfgPartNumber
+            Guard(Sub() btnUpdate.PerformClick())
+            Assert.Equal(1, dgv.Rows.Count)
+            Dim srNew As New ScheduleRow(dgv.Rows(0))
+            Assert.Equal(strActuator, srNew.ActuatorMfgPartNumber)
+            Assert.True(srNew.ListPrice > 0, "no list price")
+        End Using
+    End Sub
+
+End Class
