@@ -473,6 +473,7 @@ Public Class ScheduleTests
             Application.DoEvents()
             Assert.Equal({"1 CV2-15-1+AR24-3", "2 CV2-20-6.3+AR24-SR-S", "3 CV3-15-1+AR24-SR"}, Lines(dgv))
             Assert.Equal("AR24-SR-S", New ScheduleRow(dgv.Rows(1)).ActuatorMfgPartNumber)
+            Assert.True(New ScheduleRow(dgv.Rows(1)).ListPrice > 0, "no list price")
         End Using
     End Sub
 

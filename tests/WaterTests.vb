@@ -112,33 +112,4 @@ Public Class WaterTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub EditedLineComesBackIntoTheSelectorAndUpdateTakesTheNewActuatorAndPrice()
-        Using frm As frmValveSizer = OpenSchedule()
-            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
-            Enter(sel, ValveApplicationMode.Water, "2", "20")
-            ChooseFirst(sel)
-            Dim sr As ScheduleRow = AddChosen(frm, ScheduleTableName.Water)
-            Dim btnUpdate As Button = Find(Of Button)(sel, "btnUpdateSchedule")
-            Assert.False(btnUpdate.Enabled)
-
-            Dim dgv As DataGridView = frm.uctDalvirixSchedule.GetDataGridView(ScheduleTableName.Water)
-            dgv.Rows(0).Selected = True
-            ClickCell(frm.uctDalvirixSchedule, dgv, 0, "Edit")
-            Assert.Equal(sr.ValveMfgPartNumber, sel.SelectedValveMfgPartNumber)
-            Assert.True(btnUpdate.Enabled)
-
-            Dim dgvValves As DataGridView = Find(Of DataGridView)(sel, "dgvValves")
-            dgvValves.CurrentCell = dgvValves.SelectedCells(0)
-            Dim dgvActuators As DataGridView = Find(Of DataGridView)(sel, "dgvActuators")
-            dgvActuators.CurrentCell = dgvActuators.Rows(dgvActuators.Rows.Count - 1).Cells(0)
-            Dim strActuator As String = sel.SelectedActuatorMfgPartNumber
-            Guard(Sub() btnUpdate.PerformClick())
-            Assert.Equal(1, dgv.Rows.Count)
-            Dim srNew As New ScheduleRow(dgv.Rows(0))
-            Assert.Equal(strActuator, srNew.ActuatorMfgPartNumber)
-            Assert.True(srNew.ListPrice > 0, "no list price")
-        End Using
-    End Sub
-
 End Class
