@@ -91,7 +91,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         CalculateKvCvS2()
     End Sub
 
-    Private Sub btnCalcDifferentialPressure_Click(sender As Object, e As EventArgs)
+    Private Sub btnCalcDifferentialPressure_Click(sender As Object, e As EventArgs) Handles btnCalcDifferentialPressure.Click
         Dim frmCdp As New frmCalcDifferentialPressure
         frmCdp.Initialize(DifferentialPressure)
         If frmCdp.ShowDialog = DialogResult.OK Then
