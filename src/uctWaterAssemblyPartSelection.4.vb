@@ -530,10 +530,9 @@ Partial Public Class uctWaterAssemblyPartSelection
 End Class
 
 ''' <summary>
-''' The valve grid steps uctWaterAssemblyPartSelection and uctWaterAssemblyPartSelectionV2 share: paging
+''' The valve grid steps uctWaterAssemblyPartSelection, V2 and V3 share: paging
 ''' the size columns, colouring the recommended sizes and picking a part inside a linked cell. Each
 ''' selector fills a new instance with its grids (ValveGrid) and, for the recommendation, its inputs.
-''' The column steps are those of uctWaterAssemblyPartSelectionV3.10.
 ''' </summary>
 Friend Class WaterValveGrid
     Public dgvValves, dgvValvesEffectiveDpv As DataGridView
@@ -785,7 +784,7 @@ Friend Class WaterValveGrid
             drvGroup.Cells(strBackColor).Style.BackColor = Drawing.Color.LightGreen
         Next
     End Sub
-    Private Sub CenterRecommendColumn()
+    Public Sub CenterRecommendColumn()
         If IsPressureIndependent Then
             ' For pressure-independent valves in the EU region, nothing is recentred or hidden.
             If DalvirixGlobals.Current.Region = DalvirixRegion.EU Then

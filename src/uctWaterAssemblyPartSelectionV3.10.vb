@@ -41,151 +41,15 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     End Sub
 
     Private Sub CenterRecommendColumn()
-        If IsPressureIndependent Then
-            ' For pressure-independent valves in the EU region, nothing is recentred or hidden.
-            If DalvirixGlobals.Current.Region = DalvirixRegion.EU Then
-                Exit Sub
-            End If
-        End If
-
-        Dim current As Integer = FindCenterColumn()
-
-        If current < 0 Then
-            Exit Sub
-        End If
-
-        Dim dgcCenter As DataGridViewColumn = dgvValves.Columns(current)
-
-        If IsPressureIndependent Then
-            Dim intCount2 As Integer = 0
-
-            ' Counting starts at the centre column, so the centre plus the next three visible
-            ' columns stay shown and every later column is hidden. For example, with the centre at
-            ' 10 and columns 10 to 20 visible, columns 10 to 13 stay and 14 to 20 are hidden.
-            For i As Integer = current To dgvValves.Columns.Count - 1
-                If intCount2 > 3 Then
-                    dgvValves.Columns(i).Visible = False
-                Else
-                    If dgvValves.Columns(i).Visible = True Then intCount2 += 1
-                End If
-            Next
-
-            intCount2 = 0
-
-            ' This mirrors the loop above, going leftwards. It stops at index 6, so the first six
-            ' columns are never hidden here. This matches the six data columns skipped when
-            ' looking for a recommended cell.
-            For i As Integer = current To 6 Step -1
-                If intCount2 > 3 Then
-                    dgvValves.Columns(i).Visible = False
-                Else
-                    If dgvValves.Columns(i).Visible = True Then intCount2 += 1
-                End If
-            Next
-        End If
-
-        Dim dgcFirst As DataGridViewColumn = dgvValves.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
-        Dim dgcPrevious = dgvValves.Columns.GetPreviousColumn(dgcCenter, DataGridViewElementStates.Visible, DataGridViewElementStates.None)
-        ' This scrolls so the visible column just before the centre is the first one shown,
-        ' keeping one column of context on the left. It is done only when at least four columns
-        ' are visible and the centre is not already first.
-        If dgvValves.Columns.GetColumnCount(DataGridViewElementStates.Visible) >= 4 AndAlso Not dgcCenter.Equals(dgcFirst) AndAlso Not dgcPrevious.Equals(dgcCenter) Then
-            dgvValves.FirstDisplayedScrollingColumnIndex = dgcPrevious.Index
-            ' A step of 0 leaves the scroll position as it is. It only copies the offset to the
-            ' effective Dpv grid and refreshes the previous and next buttons.
-            IncrementDisplayedValveColumn(0)
-        End If
+        With ValveGrid()
+            .IsPressureIndependent = IsPressureIndependent : .ApplicationMode = ApplicationMode : .CvKvs = CvKvs
+            .CenterRecommendColumn()
+        End With
     End Sub
-
-    Private Function FindCenterColumn() As Integer
-        Dim intCenter As Integer = -1
-
-        If ApplicationMode = ValveApplicationMode.PressureIndependent Then
-            For Each dgvr As DataGridViewRow In dgvValves.Rows
-                Dim rec As Integer = FindRecommendedColumnIndex(dgvr)
-
-                If rec > -1 Then Return rec
-            Next
-
-            Return intCenter
-        Else
-            Dim cLeftIndex As Integer = 0
-            Dim cRightIndex As Integer = 0
-            Dim strLeft As String = String.Empty
-            Dim strRight As String = String.Empty
-
-            'Find the nearest column
-            Dim dvalue As Double = CvKvs
-
-            ' Headers are read in display order and assumed to rise in value. The last visible
-            ' header below CvKvs becomes the left candidate, and the first at or above it becomes
-            ' the right candidate.
-            For Each dgc As DataGridViewColumn In dgvValves.Columns
-                'Skip hidden columns
-                If dgc.Visible = False Then
-                    Continue For
-                End If
-
-                If Valves.GetValueFromHeaderText(dgc.HeaderText) < dvalue Then
-                    strLeft = dgc.HeaderText
-                    cLeftIndex = dgc.Index
-                Else
-                    strRight = dgc.HeaderText
-                    cRightIndex = dgc.Index
-                    Exit For
-                End If
-            Next
-
-            ' Index 0 is treated as "not found", so column 0 is never returned as the centre.
-            If cRightIndex > 0 AndAlso cLeftIndex > 0 Then
-                ' The closer of the two wins, and a tie goes to the left. For example, with CvKvs
-                ' 5 and headers 4 and 6.3, the right is 1.3 away and the left is 1 away, so the
-                ' left column is returned.
-                If Valves.GetValueFromHeaderText(strRight) - dvalue < dvalue - Valves.GetValueFromHeaderText(strLeft) Then
-                    Return cRightIndex
-                Else
-                    Return cLeftIndex
-                End If
-            ElseIf cLeftIndex > 0 Then
-                Return cLeftIndex
-            ElseIf cRightIndex > 0 Then
-                Return cRightIndex
-            Else
-                Return intCenter
-            End If
-        End If
-    End Function
 
 #End Region 'Valve Helper Functions
 
 #Region "Valve Events"
-
-    Private Function FindRecommendedColumnIndex(ByVal dgvrGroup As DataGridViewRow) As Integer
-        Dim dr As DataRow = CType(dgvrGroup.DataBoundItem, DataRowView).Row
-
-        For i As Integer = 0 To dr.Table.Columns.Count - 1
-            ' The first six data columns are never treated as size columns. Grid cells are looked
-            ' up by the data column's name, so grid column names must equal the table column
-            ' names.
-            If i < 6 Then Continue For
-
-            Dim strName As String = dr.Table.Columns(i).ColumnName
-            Dim strText As String = dr(strName).ToString
-            If strText = String.Empty Then Continue For
-            ' A cell counts as recommended only by its LightGreen back colour. The first such
-            ' non-empty cell wins.
-            If dgvrGroup.Cells(strName).Style.BackColor = Color.LightGreen Then Return dgvrGroup.Cells(strName).ColumnIndex
-        Next
-
-        Return -1
-    End Function
-
-    Private Function GetPipeSizeFromColumnName(ByVal strColumnName As String) As Double
-        Dim strText As String = strColumnName.Split(New String() {vbCrLf}, StringSplitOptions.None)(1).Trim
-        ' The header must hold two lines split by a CR/LF pair, with the size on the second line.
-        ' A header without that line break makes the index 1 throw.
-        Return DalvirixCalculations.ParseSize(strText)
-    End Function
 
     Private Sub dgvValves_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dgvValves.Scroll
         ' Only vertical scrolling is mirrored into the group grid. Horizontal position is handled
@@ -205,32 +69,16 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     End Sub
 
     Private Sub IncrementDisplayedValveColumn(ByVal intAmount As Integer)
-        Dim blnTimeToStop As Boolean = False
-        Dim iColIndex As Integer = dgvValves.FirstDisplayedScrollingColumnIndex
-
-        If iColIndex > -1 Then
-            Do
-                ' This steps by the given amount and skips hidden columns. Reaching index 0 or
-                ' below does not scroll, and it disables the previous button instead.
-                iColIndex += intAmount
-            Loop While iColIndex > 0 AndAlso Not dgvValves.Columns.Item(iColIndex).Visible
-
-            If iColIndex > 0 Then
-                dgvValves.FirstDisplayedScrollingColumnIndex = iColIndex
-            Else
-                blnTimeToStop = True
-            End If
-        End If
-
-        If dgvValvesEffectiveDpv.Enabled And Not dgvValvesEffectiveDpv.DataSource Is Nothing Then
-            dgvValvesEffectiveDpv.HorizontalScrollingOffset = dgvValves.HorizontalScrollingOffset
-        End If
-
-        btnPreviousValveColumn.Enabled = dgvValves.HorizontalScrollingOffset > 0 AndAlso Not blnTimeToStop
-        Dim dgvc As DataGridViewColumn = dgvValves.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
-        ' The next button stays enabled only while the last visible column is not on screen.
-        btnNextValveColumn.Enabled = Not dgvc Is Nothing AndAlso Not dgvc.Displayed
+        ValveGrid().IncrementDisplayedValveColumn(intAmount)
     End Sub
+
+    ''' <summary>
+    ''' The shared valve grid steps (WaterValveGrid) on this selector's grids.
+    ''' </summary>
+    Private Function ValveGrid() As WaterValveGrid
+        Return New WaterValveGrid With {.dgvValves = dgvValves, .dgvValvesEffectiveDpv = dgvValvesEffectiveDpv,
+            .btnPreviousValveColumn = btnPreviousValveColumn, .btnNextValveColumn = btnNextValveColumn, .Valves = Valves}
+    End Function
 
     Private Sub dgvValvesGroup_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvValvesGroup.SelectionChanged
         '********************************************************************************
@@ -258,116 +106,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     End Function
 
     Private Sub dgvValves_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvValves.CellClick
-        If e.RowIndex < 0 Then Exit Sub
-        Dim dgvc As DataGridViewTextBoxCell = CType(dgvValves.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewTextBoxCell)
-
-        If dgvValves.Cursor.Equals(Cursors.Hand) Then
-            Dim strPdfSheet As String = Valves.GetDataSheetForValve(SelectedValveMfgPartNumber)
-            If strPdfSheet <> String.Empty Then
-                DalvirixGlobals.Current.ShowPdfFile(strPdfSheet)
-            End If
-        ElseIf Not (dgvc.Style.Font Is Nothing) Then
-            If Not dgvc.Style.Font.Underline Then
-                Exit Sub
-            End If
-
-            Dim dtValvesOx As DataTable = CType(Me.dgvValves.DataSource, DataTable)
-
-            Dim slValveMfgPartNumbers As String = String.Empty
-            ' The cell holds comma-separated part numbers, and the current choice is wrapped in
-            ' square brackets. The brackets are stripped and single quotes doubled so each part
-            ' can go into a DataTable.Select filter.
-            Dim arrstrCellValue() As String = dgvc.Value.ToString.Split(","c)
-
-            For Each strValveMfgPartNumber As String In arrstrCellValue
-                If slValveMfgPartNumbers <> String.Empty Then
-                    slValveMfgPartNumbers &= " OR "
-                End If
-                slValveMfgPartNumbers &= " MfgPartNumber = '" & strValveMfgPartNumber.Replace("[", "").Replace("]", "").Replace("'", "''") & "'"
-            Next
-
-            ' The matching rows are sorted by ValveCvRating60 before they are shown in the
-            ' selection dialog.
-            Dim drValves As DataRow() = Valves.ValveDataView.Table.Select(slValveMfgPartNumbers, "ValveCvRating60")
-
-            If DalvirixGlobals.Current.Region = DalvirixRegion.EU AndAlso drValves.Length > 0 AndAlso SwDataRow.GetIntegerValue(drValves(0), "ValvePattern", 0, 0) = 8 AndAlso SwDataRow.GetIntegerValue(drValves(0), "ValveBodyStyle", 0, 0) = 19 Then
-
-                ' For these EU valves, the dialog gets a two-column table instead: the part number
-                ' and a combined "Kvs1 / Kvs2" text.
-                Dim valvesAfterGroup As New DataTable
-                valvesAfterGroup.Columns.Add("MfgPartNumber")
-                Dim ColumnName As String = DalvirixTextTranslations.GetText("lblFlowUnitsM3h", "") 'm3/h
-                Dim HeaderName As String = "Kvs1 / Kvs2 " & vbCrLf & "[" & ColumnName & "] / [" & ColumnName & "]"
-                valvesAfterGroup.Columns.Add(HeaderName)
-
-
-                For Each drow As DataRow In drValves
-                    Dim newRow As DataRow = valvesAfterGroup.NewRow
-                    newRow("MfgPartNumber") = drow("MfgPartNumber")
-                    newRow(HeaderName) = SwDataRow.GetStringValue(drow, "ValveCvRating", "", "") & " / " & SwDataRow.GetStringValue(drow, "ValveCvRating60", "", "")
-                    valvesAfterGroup.Rows.Add(newRow)
-                Next
-
-
-                ' Select("1=1") returns every row of the new table as an array, so the dialog
-                ' receives the same type as before.
-                drValves = valvesAfterGroup.Select("1=1")
-
-
-            End If
-
-            If DalvirixGlobals.Current.Region = DalvirixRegion.EU AndAlso drValves.Length > 0 AndAlso SwDataRow.GetIntegerValue(drValves(0), "ValveBodyStyle", 0, 0) = 17 Then
-
-                Dim valvesAfterGroup2 As New DataTable
-                valvesAfterGroup2.Columns.Add("MfgPartNumber")
-                Dim HeaderName2 = DalvirixTextTranslations.GetText("lblMeasuringPorts", "") 'Messports T-Stueck or ME-AC??
-                valvesAfterGroup2.Columns.Add(HeaderName2)
-
-                For Each drow As DataRow In drValves
-                    Dim newRow2 As DataRow = valvesAfterGroup2.NewRow
-                    newRow2("MfgPartNumber") = drow("MfgPartNumber")
-                    Dim varMfgPn As String = SwDataRow.GetStringValue(drow, "MfgPartNumber", "", "")
-                    If varMfgPn.Contains("T-") Then
-                        newRow2(HeaderName2) = DalvirixTextTranslations.GetText("lblYes", "")
-                    Else
-                        newRow2(HeaderName2) = DalvirixTextTranslations.GetText("lblNo", "")
-                    End If
-                    valvesAfterGroup2.Rows.Add(newRow2)
-                Next
-
-                ' The replacement tables keep MfgPartNumber, which is why the rebuild loop below
-                ' can still read it.
-                drValves = valvesAfterGroup2.Select("1=1")
-            End If
-
-            Dim sf As New frmValveSelection
-            sf.Initialize(drValves)
-            sf.ShowDialog()
-
-            Dim strValue As String = sf.SelectedPartNumber
-            If strValue <> String.Empty Then
-                Dim s As String = String.Empty
-
-                ' The list is rebuilt in the same order, with brackets moved to the chosen part.
-                ' For example, "A,[B],C" with C chosen becomes "A,B,[C]".
-                For Each dr1 As DataRow In drValves
-                    If s <> String.Empty Then
-                        s &= ","
-                    End If
-                    Dim s1 As String = SwDataRow.GetStringValue(dr1, "MfgPartNumber", "", "")
-                    If s1 = strValue Then
-                        s1 = "[" & s1 & "]"
-                    End If
-                    s &= s1
-                Next
-
-                dgvc.Value = s
-            End If
-
-            ' These run even when the dialog returns no part number.
+        If ValveGrid().ValveCellClick(e, SelectedValveMfgPartNumber) Then
             CalculateEffectiveDpv()
             LoadActuators()
-
         End If
     End Sub
 
