@@ -132,6 +132,8 @@ Public Class PdfTests
                 WhenDialogShows(Of frmPdfDownload)(
                     Sub(dlg)
                         Assert.Equal({"ar_en.pdf", "cv2_en.pdf"}, dlg.PdfFilesToDownload.Select(Function(f) f.PdfFileName).ToArray)
+                        ' The prompt names the number of new files and their size, rounded up to whole MB.
+                        Assert.StartsWith("There are 2 new or updated datasheets available for download. The total size is approximately 1 MB.", dlg.Controls.Find("lblPdfDownloadMessage", True)(0).Text)
                         WhenDialogShows(Of Form)(Sub(f) f.Close(), listShown)
                         CType(dlg.Controls.Find("btnDownloadAndInstall", True)(0), Button).PerformClick()
                     End Sub)
@@ -315,9 +317,11 @@ Public Class PdfTests
             Directory.Delete(strMedia)
             Using frm As frmValveSizer = OpenMainFormWithAssembly()
                 Dim listShown As New List(Of String)
-                WhenDialogShows(Of Form)(Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text = "No" OrElse b.Text = "OK").PerformClick(), listShown)
-                frm.uctDalvirixSchedule.btnMediaDownload.PerformClick()
+                WhenDialogShows(Of Form)(Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick(), listShown)
+                ' Yes to the question hands the media folder to the viewer.
+                Assert.Equal(strMedia & Path.DirectorySeparatorChar, TestEnvironment.OpenedInViewer(Sub() frm.uctDalvirixSchedule.btnMediaDownload.PerformClick()))
                 Assert.StartsWith(DalvirixTextTranslations.GetText("msgZipped1", "") & vbCrLf & vbCrLf & Path.Combine(strMedia, "Plant Room.zip"), listShown.Single)
+                Assert.EndsWith("Do you want to open the folder?", listShown.Single)
             End Using
             Using zip As New ZipArchive(File.OpenRead(Path.Combine(strMedia, "Plant Room.zip")))
                 Assert.Equal({"ar_en.pdf", "cv2_en.pdf"}, zip.Entries.Select(Function(e) e.FullName).OrderBy(Function(s) s).ToArray)

@@ -576,9 +576,6 @@ Public Class ScheduleTests
 
     <Fact>
     Public Sub DatasheetLinkOpensTheLinesPdfInTheViewer()
-        Dim strBin As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "schedviewer" & Guid.NewGuid.ToString("N"))
-        Dim strLog As String = System.IO.Path.Combine(strBin, "opened.txt")
-        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
         Dim pdfList As PdfFileList = Nothing
         Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
             Dim strFolder As String = DalvirixGlobals.Current.PdfFilesFolder.Replace("\", "/")
@@ -586,27 +583,16 @@ Public Class ScheduleTests
             Dim boolCreated As Boolean = Not System.IO.File.Exists(strPdf)
             pdfList = DalvirixGlobals.Current.PdfFileList
             Try
-                System.IO.Directory.CreateDirectory(strBin)
-                System.IO.File.WriteAllText(System.IO.Path.Combine(strBin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & strLog & "'" & vbLf)
-                Process.Start("chmod", "+x """ & System.IO.Path.Combine(strBin, "xdg-open") & """").WaitForExit()
-                Environment.SetEnvironmentVariable("PATH", strBin & System.IO.Path.PathSeparator & strPath)
                 System.IO.Directory.CreateDirectory(strFolder)
                 If boolCreated Then System.IO.File.WriteAllText(strPdf, "%PDF-1.4")
                 DalvirixGlobals.Current.PdfFileList = Nothing
 
                 Dim dgv As DataGridView = Water(frm)
                 Assert.True(IsLink(dgv.Rows(2).Cells("AssemblyDatasheet")))
-                ClickCell(frm.uctDalvirixSchedule, dgv, 2, "AssemblyDatasheet")
-                Dim waited As Integer = 0
-                While Not System.IO.File.Exists(strLog) AndAlso waited < 15000
-                    Threading.Thread.Sleep(100) : waited += 100
-                End While
-                Assert.EndsWith("cv3_ar24.pdf", System.IO.File.ReadAllText(strLog).Trim())
+                Assert.EndsWith("cv3_ar24.pdf", TestEnvironment.OpenedInViewer(Sub() ClickCell(frm.uctDalvirixSchedule, dgv, 2, "AssemblyDatasheet")))
             Finally
-                Environment.SetEnvironmentVariable("PATH", strPath)
                 DalvirixGlobals.Current.PdfFileList = pdfList
                 If boolCreated AndAlso System.IO.File.Exists(strPdf) Then System.IO.File.Delete(strPdf)
-                If System.IO.Directory.Exists(strBin) Then System.IO.Directory.Delete(strBin, True)
             End Try
         End Using
     End Sub

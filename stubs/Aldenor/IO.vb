@@ -96,10 +96,10 @@ Namespace Aldenor.IO
             End Try
         End Function
 
-        ''' <summary>Opens a file or URL in the desktop's viewer.</summary>
+        ''' <summary>Opens a file, folder or URL in the desktop's viewer.</summary>
         Public Shared Function FileLaunch(path As String, Optional s As String = "") As String
             If path.Contains("://") Then Return RunProgram("xdg-open", path)
-            If Not FileExists(path) Then Return "File not found: " & path
+            If Not FileExists(path) AndAlso Not SwDirectory.DirectoryExists(path) Then Return "File not found: " & path
             Return RunProgram("xdg-open", LocalPath(path))
         End Function
 
