@@ -47,6 +47,7 @@ Public Module Program
         End If
 
         Dim frmUpdate As New frmDownloadLatestVersion
+        frmUpdate.UpdateUpdater()
         If frmUpdate.CheckForUpdates() AndAlso frmUpdate.ShowDialog(splash) = DialogResult.OK Then
             splash.Close()
             Exit Sub

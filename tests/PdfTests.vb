@@ -280,6 +280,39 @@ Public Class PdfTests
     End Sub
 
     <Fact>
+    Public Sub StartAfterAnUpdateTakesTheNewUpdaterAndClearsTheFlagBeforeTheUpdateCheck()
+        StartServer()
+        Dim strUpdateApp As String = Path.Combine(DalvirixGlobals.Current.ApplicationPath(False), "UpdateApp")
+        Try
+            ' As the updater leaves the program folder after Download: the new version unpacked and the flag set.
+            Dim strNewUpdater As String = Path.Combine(strUpdateApp, "Unzipped", "Dalvirix SelectPro", "UpdateApp")
+            Directory.CreateDirectory(strNewUpdater)
+            File.WriteAllText(Path.Combine(strNewUpdater, "Dalvirix SelectPro Updater.exe.config"), "new")
+            DalvirixGlobals.Current.IniFile.WriteEntry("Download", "NewVersionDownloaded", "true")
+            DalvirixGlobals.Current.IniFile.WriteEntry("Application", "TrapExceptions", "False")
+            PutFile(strServerDownloads, "Dalvirix SelectPro EU v3.11.2.zip", #6/1/2024#)
+
+            Dim lstAtPrompt As New List(Of String)
+            WhenDialogShows(Of frmDisclaimer)(Sub(dlg) CType(dlg.Controls.Find("btnAccept", True)(0), Button).PerformClick())
+            WhenDialogShows(Of frmDownloadLatestVersion)(
+                Sub(dlg)
+                    lstAtPrompt.Add(DalvirixGlobals.Current.IniFile.ReadEntry("Download", "NewVersionDownloaded"))
+                    lstAtPrompt.Add(File.Exists(Path.Combine(strUpdateApp, "Dalvirix SelectPro Updater.exe.config")).ToString)
+                    ' The updater itself is not beside the tests: Download reports it missing and still closes the program.
+                    WhenDialogShows(Of Form)(Sub(f) f.Close())
+                    CType(dlg.Controls.Find("btnDownload", True)(0), Button).PerformClick()
+                End Sub)
+            Program.Main()
+
+            Assert.Equal({"false", "True"}, lstAtPrompt.ToArray)
+            Assert.Equal("true", DalvirixGlobals.Current.IniFile.ReadEntry("Download", "NewVersionDownloaded"))
+        Finally
+            Directory.Delete(strUpdateApp, True)
+            ResetProgram()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EmailButtonWritesAMailWithTheScheduleAndWorkbookAttached()
         StartServer()
         Try

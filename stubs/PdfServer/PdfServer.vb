@@ -1,5 +1,5 @@
-' Stand-in for the PDF and update web server: answers the PDF file list, the PDF files of folder EU-Global and the
-' version list of the downloads folder, from real folders on disk.
+' Stand-in for the PDF and update web server: answers the PDF file list, the PDF files of folder EU-Global, and the
+' version list and files (the update zips) of the downloads folder, from real folders on disk.
 ' Usage: mono PdfServer.exe <port> <pdfFolder> [<downloadsFolder>]   (downloadsFolder defaults to <pdfFolder>/Downloads;
 ' its folder name is the URL segment, so app.config DalvirixDownloadsFolder must match it)
 Imports System.Globalization
