@@ -131,6 +131,14 @@ Public Class frmReportPreview
         mvarSectionLayouts.Clear()
     End Sub
 
+    Private Sub pdReport_QueryPageSettings(sender As Object, e As QueryPageSettingsEventArgs) Handles pdReport.QueryPageSettings
+        ' Mono's preview draws each page on an upright image of the paper, so the preview gets the paper turned instead.
+        If Not pdReport.PrintController.IsPreview Then Exit Sub
+        Dim psPaper As PaperSize = e.PageSettings.PaperSize
+        e.PageSettings.Landscape = False
+        e.PageSettings.PaperSize = New PaperSize(psPaper.PaperName, psPaper.Height, psPaper.Width)
+    End Sub
+
     Private Sub pdReport_EndPrint(sender As Object, e As PrintEventArgs) Handles pdReport.EndPrint
         For Each layout As ReportSectionLayout In mvarSectionLayouts.Values
             layout.Font.Dispose()
@@ -141,6 +149,12 @@ Public Class frmReportPreview
 
     Private Sub pdReport_PrintPage(sender As Object, e As PrintPageEventArgs) Handles pdReport.PrintPage
         Dim g As Graphics = e.Graphics
+        ' The layout is in e.MarginBounds' 1/100 inch. Mono's printer graphics draw text in points whatever their
+        ' page unit, so they draw in points scaled to 1/100 inch (set, not added: they keep it from page to page).
+        If Not pdReport.PrintController.IsPreview Then
+            g.PageUnit = GraphicsUnit.Point
+            g.Transform = New Drawing2D.Matrix(0.72!, 0, 0, 0.72!, 0, 0)
+        End If
         Dim rectPage As Rectangle = e.MarginBounds
         Dim sngY As Single = rectPage.Top
 
@@ -156,9 +170,9 @@ Public Class frmReportPreview
 
             Dim intSectionStart As Integer = mvarSectionStarts(mvarNextLine)
             Dim layout As ReportSectionLayout = GetSectionLayout(g, intSectionStart, rectPage.Width)
-            Dim sngLineHeight As Single = layout.Font.GetHeight(g) + 2 * CellPadding
+            Dim sngLineHeight As Single = layout.Font.GetHeight(100) + 2 * CellPadding
             ' Headings may wrap onto a second line.
-            Dim sngHeadingHeight As Single = 2 * layout.Font.GetHeight(g) + 2 * CellPadding
+            Dim sngHeadingHeight As Single = 2 * layout.Font.GetHeight(100) + 2 * CellPadding
             Dim boolHeading As Boolean = IsHeadingLine(mvarNextLine)
 
             ' A schedule continued from the previous page repeats its heading line.
@@ -186,8 +200,7 @@ Public Class frmReportPreview
 
     Private Sub DrawReportLine(g As Graphics, listCells As List(Of String), layout As ReportSectionLayout,
                                sngLeft As Single, sngTop As Single, sngHeight As Single, boolHeading As Boolean)
-        ' NoClip: Mono's printer graphics clip in device units and would drop every cell's text.
-        Using sfCell As New StringFormat(If(boolHeading, 0, StringFormatFlags.NoWrap) Or StringFormatFlags.NoClip)
+        Using sfCell As New StringFormat(If(boolHeading, 0, StringFormatFlags.NoWrap))
             sfCell.Trimming = StringTrimming.EllipsisCharacter
             sfCell.LineAlignment = StringAlignment.Center
 

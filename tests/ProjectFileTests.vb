@@ -124,6 +124,33 @@ Public Class ProjectFileTests
     End Sub
 
     <Fact>
+    Public Sub PrintedReportStartsAtTheMarginAndKeepsEveryColumnOnThePage()
+        Using frm As frmValveSizer = OpenMainForm()
+            Dim proj As DalvirixProject = BuildSchedule(frm)
+            Using frmReport As New frmReportPreview
+                If Not frmReport.pdReport.PrinterSettings.IsValid Then WhenDialogShows(Of Form)(Sub(f) f.Close())
+                frmReport.Initialize(proj)
+                ' An A4 landscape page as Mono's printer draws it: one pixel a point, text in points whatever the page unit.
+                Using bmpPage As New Drawing.Bitmap(842, 595)
+                    bmpPage.SetResolution(72, 72)
+                    Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmpPage)
+                        g.Clear(Drawing.Color.White)
+                        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                        GetType(Drawing.Printing.PrintDocument).GetMethod("OnBeginPrint", flags).Invoke(frmReport.pdReport, {New Drawing.Printing.PrintEventArgs})
+                        Dim e As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(100, 100, 969, 627), New Drawing.Rectangle(0, 0, 1169, 827), Nothing)
+                        GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", flags).Invoke(frmReport.pdReport, {e})
+                        Assert.False(e.HasMorePages)
+                    End Using
+                    ' The report starts at the 1-inch margin (72 pt) and its last column (Note) ends on the page.
+                    Dim hasInk As Func(Of Integer, Boolean) = Function(x) Enumerable.Range(0, bmpPage.Height).Any(Function(y) bmpPage.GetPixel(x, y).R < 128)
+                    Assert.InRange(Enumerable.Range(0, bmpPage.Width).First(hasInk), 70, 74)
+                    Assert.False(hasInk(bmpPage.Width - 1))
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExportedWorkbookOpensWithTheScheduleRows()
         For Each strExtension As String In {".xls", ".xlsx"}
             Dim strFile As String = TempFile(strExtension)
