@@ -2251,15 +2251,23 @@ Public Class uctDalvirixSchedule
         Dim bs1 As New BindingSource()
         bs1.DataSource = dt1
         dgvCombined.DataSource = bs1
-        ' Captions go on after the last binding, which generates the columns afresh.
-        For Each dtc As DataColumn In dt1.Columns
-            dgvCombined.Columns(dtc.ColumnName).HeaderText = dt1.Columns(dtc.ColumnName).Caption.ToString
-        Next
+        SetCombinedCaptions()
         dgvCombined.Refresh()
         dgvCombined.Update()
 
         UpdateApplicationPrice()
 
+    End Sub
+
+    ''' <summary>
+    ''' Captions go on after the last binding, which generates the columns afresh. Under Mono the grid
+    ''' binds again when the Combined page is first shown, so the tab switch puts them on once more.
+    ''' </summary>
+    Private Sub SetCombinedCaptions()
+        Dim dt1 As DataTable = CType(dgvCombined.DataSource, BindingSource).DataSource
+        For Each dtc As DataColumn In dt1.Columns
+            dgvCombined.Columns(dtc.ColumnName).HeaderText = dt1.Columns(dtc.ColumnName).Caption.ToString
+        Next
     End Sub
 
     ''' <summary>
@@ -2691,7 +2699,10 @@ ErrorExit:
                 chkMergeSchedules.Checked = False
                 chkMergeSchedules.Visible = False
                 cbxShowSelection.Visible = False
+            Case tpCombined.Name
+                SetCombinedCaptions()
         End Select
+        UpdateApplicationPrice()
 
     End Sub
 

@@ -560,6 +560,34 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub LineCountFollowsTheTabShown()
+        Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
+            Dim sched As uctDalvirixSchedule = frm.uctDalvirixSchedule
+            sched.tcSchedules.SelectedTab = sched.tpSteam
+            Application.DoEvents()
+            Assert.Equal("0", sched.txtApplicationLineItemTotal.Text)
+            sched.tcSchedules.SelectedTab = sched.tpWater
+            Application.DoEvents()
+            Assert.Equal("3", sched.txtApplicationLineItemTotal.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CombinedPageShowsTheCaptionsAndCountsTheMergedLines()
+        Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
+            AddAssembly(frm, "SV2-15-2.5", "LV24-SR", ScheduleTableName.Steam)
+            Application.DoEvents()
+            Dim sched As uctDalvirixSchedule = frm.uctDalvirixSchedule
+            sched.chkMergeSchedules.Checked = True
+            ' Showing the page binds the grid again under Mono.
+            sched.tcSchedules.SelectedTab = sched.tpCombined
+            Application.DoEvents()
+            Assert.Equal("Part number", sched.dgvCombined.Columns("RowMfgPartNumber").HeaderText)
+            Assert.Equal("4", sched.txtApplicationLineItemTotal.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CtrlCCopiesTheSelectedLineAsShown()
         Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
             Dim sched As uctDalvirixSchedule = frm.uctDalvirixSchedule
