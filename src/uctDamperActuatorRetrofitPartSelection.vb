@@ -136,6 +136,7 @@ Public Class uctDamperActuatorRetrofitPartSelection
     End Sub
 
     Private Sub btnUpdateSchedule_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUpdateSchedule.Click
+        If GetSelectedDataRow() Is Nothing Then Exit Sub
         ScheduleManager.UpdateCurrentRetrofitScheduleRow(GetSelectedDataRow, GetRetrofitParameters)
     End Sub
 

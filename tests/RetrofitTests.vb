@@ -216,6 +216,23 @@ Public Class RetrofitTests
     End Sub
 
     <Fact>
+    Public Sub UpdateAfterEditingALinkageOnlyLineLeavesTheLineAsItWas()
+        Using frm As frmValveSizer = OpenRetrofit()
+            Dim sel As uctDamperActuatorRetrofitPartSelection = frm.RetrofitPartSelector
+            ChooseValve(sel, "Butterfly Valve", "Ambrin", "KB-300", "6""", "2-way")
+            PickReplacement(sel, "RB230-3")
+            Find(Of Button)(sel, "btnAddLinkageOnly").PerformClick()
+            Application.DoEvents()
+
+            Dim dgv As DataGridView = Retrofit(frm)
+            ClickCell(frm.uctDalvirixSchedule, dgv, 0, "Edit")
+            Find(Of Button)(sel, "btnUpdateSchedule").PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"1 ZLK-B10"}, Lines(dgv))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ValveLookupsNarrowStepByStep()
         TestEnvironment.EnsureStarted()
         Assert.Equal({"Butterfly Valve", "Globe Valve"}, Column(RetrofitTables.LoadValveRetroTypes(), "ValveType"))
