@@ -837,8 +837,8 @@ Partial Class uctDamperActuatorRetrofitPartSelection
         '
         'uctDamperActuatorRetrofitPartSelection
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.btnQuickQuote)
         Me.Controls.Add(Me.btnRetrofitManualSelection)
         Me.Controls.Add(Me.grpValveRetrofitApplication)
