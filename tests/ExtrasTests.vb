@@ -118,6 +118,36 @@ Public Class ExtrasTests
 
 #End Region
 
+#Region " Language "
+
+    <Fact>
+    Public Sub ChangeLanguageToDeutschGivesGermanTextsAndALanguageWithoutRowsEnglish()
+        TestEnvironment.EnsureStarted()
+        Dim g As DalvirixGlobals = DalvirixGlobals.Current
+        Dim intOldLanguage As DalvirixLanguage = g.Language
+        Dim intOldCountry As DalvirixCountry = g.Country
+        Dim boolOldLaParts As Boolean = g.IncludeLaParts
+        Try
+            For Each choice In {(DalvirixLanguage.DE, "Datei", "Menge"), (DalvirixLanguage.IT, "File", "Qty")}
+                Using frm As New frmSelectRegionLanguage
+                    frm.Initialize(True)
+                    frm.Show()
+                    Aldenor.Windows.Forms.SwComboBox.SelectSwListBoxItemIntegerValue(Find(Of ComboBox)(frm, "cbxLanguage"), CInt(choice.Item1))
+                    Find(Of Button)(frm, "btnOK").PerformClick()
+                End Using
+                Assert.Equal(choice.Item1.ToString, g.IniFile.ReadEntry("Locale", "Language"))
+                Assert.Equal(choice.Item2, DalvirixTextTranslations.GetText("mnuFile"))
+                Assert.Equal(choice.Item3, DalvirixTextTranslations.GetText("scheduleQty"))
+            Next
+        Finally
+            g.Language = intOldLanguage
+            g.Country = intOldCountry
+            g.SetLaParts(boolOldLaParts)
+        End Try
+    End Sub
+
+#End Region
+
 #Region " Discount rule "
 
     <Fact>
