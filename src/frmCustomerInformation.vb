@@ -153,7 +153,8 @@ Public Class frmCustomerInformation
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        ' Hidden rather than closed, so the form instance stays alive.
+        ' Hidden rather than closed, so the form instance stays alive. The result ends the dialog under Mono too.
+        Me.DialogResult = DialogResult.Cancel
         Hide()
     End Sub
 

@@ -56,6 +56,31 @@ Public Class ExtrasTests
 
 #End Region
 
+#Region " Customer information "
+
+    <Fact>
+    Public Sub CustomerInformationCancelGivesTheMainWindowBack()
+        TestEnvironment.EnsureStarted()
+        Using frm As frmValveSizer = Program.CreateMainForm()
+            frm.AlreadyPromptUserToSave = True
+            frm.Show()
+            Dim tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick,
+                Sub()
+                    Dim dlg As frmCustomerInformation = Application.OpenForms.OfType(Of frmCustomerInformation).FirstOrDefault
+                    If dlg Is Nothing OrElse Not dlg.Visible Then Return
+                    tmr.Stop()
+                    Find(Of Button)(dlg, "btnCancel").PerformClick()
+                End Sub
+            tmr.Start()
+            frm.mnuCustomerInformation.PerformClick()
+            Application.DoEvents()
+            Assert.True(frm.Enabled)
+        End Using
+    End Sub
+
+#End Region
+
 #Region " Unit choice "
 
     <Fact>
