@@ -112,4 +112,20 @@ Public Class WaterTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FlowRetypedAfterAnAddRaisesNoError()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Enter(sel, ValveApplicationMode.Water, "2.5", "20")
+            ChooseFirst(sel)
+            AddChosen(frm, ScheduleTableName.Water)
+            Find(Of TextBox)(sel, "txtFlow").Focus()
+            Find(Of TextBox)(sel, "txtFlow").Text = "3"
+            Find(Of TextBox)(sel, "txtDiffPressure").Focus()
+            Application.DoEvents()
+            ThrowUiError()
+            Assert.Equal("6.71", Find(Of TextBox)(sel, "txtCv").Text)
+        End Using
+    End Sub
+
 End Class
