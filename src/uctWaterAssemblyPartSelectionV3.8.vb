@@ -287,6 +287,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         IncrementDisplayedValveColumn(0)
 
         If dgvValves.SelectedCells.Count > 0 Then dgvValves.SelectedCells(0).Selected = False
+        ' Clearing the selection in code does not raise SelectionChanged everywhere (Mono), so the
+        ' actuators of the valve no longer selected are dropped here.
+        LoadActuators()
 
         If Not Current.IgnoreSplashScreenProgress Then SwProgressBar.SetValue(Current.SplashScreenProgressBar, 100)
         ' After the first full load the splash progress bar is no longer updated.

@@ -128,4 +128,16 @@ Public Class WaterTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub NewFlowAndPressureTypedAfterAnAddRaiseNoError()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Enter(sel, ValveApplicationMode.Water, "2.5", "20")
+            ChooseFirst(sel)
+            AddChosen(frm, ScheduleTableName.Water)
+            Enter(sel, ValveApplicationMode.Water, "4", "25")
+            Assert.Equal("8.00", Find(Of TextBox)(sel, "txtCv").Text)
+        End Using
+    End Sub
+
 End Class
