@@ -705,7 +705,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     cbxMedium.Items.Add(WaterText)
     cbxMedium.Items.Add(SteamText)
     ' The defaults are set before the handlers below are attached, so the initial selection raises
-    ' no change handling.
+    ' no filtering (the medium's own handler only configures the layout).
     cbxMedium.SelectedIndex = 0
 
     cbxMediumS2.Items.Add(WaterText)

@@ -535,6 +535,14 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         boolIgnoreIndexChanged = False
     End Sub
 
+    Private Sub cbxMedium_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxMedium.SelectedIndexChanged
+        ConfigureApplicationMode(False, False)
+    End Sub
+
+    Private Sub cbxPressureIndependent_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxApplication.SelectedIndexChanged
+        ConfigureApplicationMode(False, True)
+    End Sub
+
     Private Sub cbxOperatingMode_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxOperatingMode.SelectedIndexChanged
         ' Only the third entry selects diverting mode. ActuatorValveCloseOffProperty then
         ' names the close-off column to use for diverting.

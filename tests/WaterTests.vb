@@ -113,6 +113,28 @@ Public Class WaterTests
     End Sub
 
     <Fact>
+    Public Sub SteamChosenAsMediumIsSizedOnInletAndOutletPressureAndPiccvGetsThePiLayout()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            sel.ApplicationMode = ValveApplicationMode.Steam
+            Assert.True(Find(Of TextBox)(sel, "txtOutletPressure").Visible)
+            Find(Of TextBox)(sel, "txtOutletPressure").Text = "300"
+            Enter(sel, ValveApplicationMode.Steam, "230", "400")
+            Assert.Equal("5.83", Find(Of TextBox)(sel, "txtCv").Text)
+            ChooseFirst(sel)
+            Dim sr As ScheduleRow = AddChosen(frm, ScheduleTableName.Steam)
+            Assert.Equal("SV2-25-6.3", sr.ValveMfgPartNumber)
+            Assert.Equal(5.83, CDbl(sr.Row("RequiredCvKvs")), 2)
+
+            Dim chkPiccv As CheckBox = sel.PreselectionItems.First(Function(p) p.Style = ValveBodyStyle.PICCV).CheckBox
+            chkPiccv.Checked = True
+            Assert.True(Find(Of TextBox)(sel, "txtDiffPressure").ReadOnly)
+            Assert.False(Find(Of TextBox)(sel, "txtCv").Visible)
+            chkPiccv.Checked = False
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FlowRetypedAfterAnAddRaisesNoError()
         Using frm As frmValveSizer = OpenSchedule()
             Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
