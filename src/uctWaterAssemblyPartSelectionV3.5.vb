@@ -781,9 +781,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     Else
       ctrl.Parent.Focus()
     End If
-    ' Windows Forms raises MouseWheel with HandledMouseEventArgs, which makes this cast valid.
-    Dim hme As HandledMouseEventArgs = CType(e, HandledMouseEventArgs)
-    hme.Handled = True
+    ' Windows Forms raises MouseWheel with HandledMouseEventArgs; Mono raises plain MouseEventArgs.
+    Dim hme As HandledMouseEventArgs = TryCast(e, HandledMouseEventArgs)
+    If hme IsNot Nothing Then hme.Handled = True
   End Sub
 
 

@@ -162,4 +162,13 @@ Public Class WaterTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WheelOverTheValveGridRaisesNoError()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim dgvValves As DataGridView = Find(Of DataGridView)(frm.WaterAssemblyPartSelector, "dgvValves")
+            ' Mono raises MouseWheel with plain MouseEventArgs.
+            GetType(Control).GetMethod("OnMouseWheel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgvValves, {New MouseEventArgs(MouseButtons.None, 0, 10, 10, -120)})
+        End Using
+    End Sub
+
 End Class
