@@ -1033,6 +1033,10 @@ prcEnd:
 
         'Set the splitter position.
         scPartsAndSchedule.SplitterDistance = bpsPartSelection.Size.Height - 25
+        ' The panel takes the selector's size, as in Initialize, once the holder has laid out the new
+        ' split: its bottom anchor follows the holder's scroll area and would shrink it afterwards.
+        pnlPartAndScheduleHolder.PerformLayout()
+        pnlPartSelection.Size = bpsPartSelection.Size
 
         SwForm.HourglassOn(Me)
 

@@ -32,6 +32,21 @@ Public Class SensorTests
     End Function
 
     <Fact>
+    Public Sub SensorModuleLeavesTheScheduleBelowItInSight()
+        TestEnvironment.EnsureStarted()
+        Using frm As frmValveSizer = Program.CreateMainForm()
+            frm.Show()
+            frm.Size = New Drawing.Size(1600, 1200)
+            frm.mnuModuleSensorSelector.PerformClick()
+            Application.DoEvents()
+            Assert.Same(frm.SensorSelector, frm.ActivePartSelector)
+            ' The selector's panel ends where the schedule's half of the split begins.
+            Dim intScheduleTop As Integer = frm.scPartsAndSchedule.Top + frm.scPartsAndSchedule.Panel2.Top
+            Assert.InRange(frm.pnlPartSelection.Bottom, intScheduleTop - 5, intScheduleTop)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChosenSensorLandsInSensorsScheduleWithItsTextsAndEditsBack()
         Using frm As frmValveSizer = OpenSensorModule()
             Dim sel As uctSensorSelector = frm.SensorSelector
