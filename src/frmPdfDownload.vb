@@ -180,6 +180,7 @@ exit_Sub:
 
     Private Sub btnOpenWithOutDownload_Click(sender As Object, e As EventArgs) Handles btnOpenWithOutDownload.Click
         DalvirixGlobals.Current.IniFile.WriteEntry("PDF Downloads", IniFileCheckAfterEntry, chkPdfDoNotAskAgain.Checked.ToString)
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
 
     End Sub

@@ -313,6 +313,36 @@ Public Class PdfTests
     End Sub
 
     <Fact>
+    Public Sub StartOpenedWithoutPdfDownloadClosesTheSplashAndKeepsTheChoice()
+        StartServer()
+        Try
+            PutFile(strServerPdfs, "cv2_en.pdf", #3/5/2024#)
+            DalvirixGlobals.Current.IniFile.WriteEntry("PDF Downloads", frmPdfDownload.IniFileCheckAfterEntry, "False")
+            DalvirixGlobals.Current.IniFile.WriteEntry("Application", "TrapExceptions", "False")
+            Dim lstSplashOpen As New List(Of Boolean)
+            WhenDialogShows(Of frmDisclaimer)(Sub(dlg) CType(dlg.Controls.Find("btnAccept", True)(0), Button).PerformClick())
+            WhenDialogShows(Of frmPdfDownload)(
+                Sub(dlg)
+                    CType(dlg.Controls.Find("chkPdfDoNotAskAgain", True)(0), CheckBox).Checked = True
+                    WhenDialogShows(Of frmValveSizer)(
+                        Sub(frm)
+                            lstSplashOpen.Add(Application.OpenForms.OfType(Of splashDalvirixV2).Any)
+                            frm.AlreadyPromptUserToSave = True
+                            frm.Close()
+                        End Sub)
+                    CType(dlg.Controls.Find("btnOpenWithOutDownload", True)(0), Button).PerformClick()
+                End Sub)
+            Program.Main()
+
+            Assert.Equal({False}, lstSplashOpen.ToArray)
+            Assert.True(DalvirixGlobals.Current.IniFile.ReadBoolean("PDF Downloads", frmPdfDownload.IniFileCheckAfterEntry, False))
+        Finally
+            DalvirixGlobals.Current.IniFile.WriteEntry("PDF Downloads", frmPdfDownload.IniFileCheckAfterEntry, "False")
+            ResetProgram()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EmailButtonWritesAMailWithTheScheduleAndWorkbookAttached()
         StartServer()
         Try
