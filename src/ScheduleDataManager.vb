@@ -153,6 +153,9 @@ Public Class ScheduleDataManager
         ' later does not update this list, so GetAllScheduleRows keeps reading the tables
         ' created here.
         ScheduleTables.Add(dt)
+        ' A row added, edited, moved or deleted leaves changes to save.
+        AddHandler dt.RowChanged, Sub() DalvirixGlobals.Current.ProjectIsDirty = True
+        AddHandler dt.RowDeleted, Sub() DalvirixGlobals.Current.ProjectIsDirty = True
     End Sub
 
     ''' <summary>

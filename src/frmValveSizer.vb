@@ -43,6 +43,10 @@ Partial Public Class frmValveSizer
         End Set
     End Property
 
+    Private Sub txtProject_TextChanged(sender As Object, e As EventArgs) Handles txtProjectName.TextChanged, txtProjectReference.TextChanged, txtProjectCreatedBy.TextChanged
+        DalvirixGlobals.Current.ProjectIsDirty = True
+    End Sub
+
 #Region " Part Selection Controls "
 
     Public Property DamperActuatorPartSelector As uctDamperActuatorPartSelection

@@ -225,6 +225,38 @@ Public Class ProjectFileTests
     End Sub
 
     <Fact>
+    Public Sub OpenAsksToSaveOnlyAfterTheScheduleOrAProjectFieldChanged()
+        Dim strFile As String = TempFile(".bel")
+        Try
+            Using frm As frmValveSizer = OpenMainForm()
+                frm.mnuFileNew.PerformClick()
+                Assert.False(DalvirixGlobals.Current.ProjectIsDirty)
+                Dim sr As ScheduleRow = AddAssembly(frm, "CV2-15-1", "AR24-SR", "V-101", 1)
+                Assert.True(DalvirixGlobals.Current.ProjectIsDirty)
+                ' Cancel on the question keeps the line and opens no file.
+                Dim listShown As New List(Of String)
+                WhenDialogShows(Of Form)(Sub(f) CType(f.CancelButton, Button).PerformClick(), listShown)
+                frm.mnuFileOpen.PerformClick()
+                Assert.Single(listShown)
+                Assert.Single(frm.uctDalvirixSchedule.DataManager.GetAllScheduleRows)
+
+                DalvirixGlobals.Current.SaveAsFullPath = strFile
+                frm.uctDalvirixSchedule.btnSaveProject.PerformClick()
+                Assert.False(DalvirixGlobals.Current.ProjectIsDirty)
+                sr.Qty = 2
+                Assert.True(DalvirixGlobals.Current.ProjectIsDirty)
+                frm.LoadBelFile(strFile)
+                Assert.False(DalvirixGlobals.Current.ProjectIsDirty)
+                frm.ProjectName = "Plant Room"
+                Assert.True(DalvirixGlobals.Current.ProjectIsDirty)
+            End Using
+        Finally
+            File.Delete(strFile)
+            DalvirixGlobals.Current.SaveAsFullPath = String.Empty
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintAllPdfsSendsEachChosenDatasheetOnce()
         Using frm As frmValveSizer = OpenMainForm()
             BuildSchedule(frm)
