@@ -828,13 +828,14 @@ Friend Class WaterValveGrid
             Next
         End If
 
-        Dim dgcFirst As DataGridViewColumn = dgvValves.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
-        Dim dgcPrevious = dgvValves.Columns.GetPreviousColumn(dgcCenter, DataGridViewElementStates.Visible, DataGridViewElementStates.None)
+        Dim lstVisible As List(Of DataGridViewColumn) = VisibleColumns()
+        Dim dgcFirst As DataGridViewColumn = lstVisible.FirstOrDefault
+        Dim dgcPrevious = lstVisible.LastOrDefault(Function(c) c.Index < dgcCenter.Index)
         ' This scrolls so the visible column just before the centre is the first one shown,
         ' keeping one column of context on the left. It is done only when at least four columns
         ' are visible and the centre is not already first.
-        If dgvValves.Columns.GetColumnCount(DataGridViewElementStates.Visible) >= 4 AndAlso Not dgcCenter.Equals(dgcFirst) AndAlso Not dgcPrevious.Equals(dgcCenter) Then
-            dgvValves.FirstDisplayedScrollingColumnIndex = dgcPrevious.Index
+        If lstVisible.Count >= 4 AndAlso Not dgcCenter.Equals(dgcFirst) AndAlso Not dgcPrevious.Equals(dgcCenter) Then
+            FirstDisplayedColumnIndex = dgcPrevious.Index
             ' A step of 0 leaves the scroll position as it is. It only copies the offset to the
             ' effective Dpv grid and refreshes the previous and next buttons.
             IncrementDisplayedValveColumn(0)
@@ -926,32 +927,67 @@ Friend Class WaterValveGrid
         Return DalvirixCalculations.ParseSize(strText)
     End Function
 
+    ' Mono's grid starts its view at this field, and its FirstDisplayedScrollingColumnIndex and
+    ' HorizontalScrollingOffset setters only store the value. .NET has no such field.
+    Private Shared ReadOnly fiFirstColIndex As Reflection.FieldInfo = GetType(DataGridView).GetField("first_col_index", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+    Private Function VisibleColumns() As List(Of DataGridViewColumn)
+        Return dgvValves.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).ToList
+    End Function
+
+    ''' <summary>
+    ''' The first column in view. Under Mono it is read from the view's own field, which the arrow
+    ''' keys move too, and taken on to the first visible column at or after it (the first visible
+    ''' column when none follows), as .NET never gives a hidden one. Setting it moves the view.
+    ''' </summary>
+    Private Property FirstDisplayedColumnIndex As Integer
+        Get
+            If fiFirstColIndex Is Nothing Then Return dgvValves.FirstDisplayedScrollingColumnIndex
+            Dim lstVisible As List(Of DataGridViewColumn) = VisibleColumns()
+            Dim intFirst As Integer = CInt(fiFirstColIndex.GetValue(dgvValves))
+            Dim dgc As DataGridViewColumn = If(lstVisible.FirstOrDefault(Function(c) c.Index >= intFirst), lstVisible.FirstOrDefault)
+            Return If(dgc Is Nothing, -1, dgc.Index)
+        End Get
+        Set(value As Integer)
+            dgvValves.FirstDisplayedScrollingColumnIndex = value
+            If fiFirstColIndex Is Nothing Then Return
+            fiFirstColIndex.SetValue(dgvValves, value)
+            dgvValves.Refresh()
+        End Set
+    End Property
+
     Public Sub IncrementDisplayedValveColumn(ByVal intAmount As Integer)
         Dim blnTimeToStop As Boolean = False
-        Dim iColIndex As Integer = dgvValves.FirstDisplayedScrollingColumnIndex
+        Dim iColIndex As Integer = FirstDisplayedColumnIndex
 
         If iColIndex > -1 Then
             Do
-                ' This steps by the given amount and skips hidden columns. Reaching index 0 or
-                ' below does not scroll, and it disables the previous button instead.
+                ' This steps by the given amount and skips hidden columns. Stepping below the first
+                ' column does not scroll, and it disables the previous button instead.
                 iColIndex += intAmount
-            Loop While iColIndex > 0 AndAlso Not dgvValves.Columns.Item(iColIndex).Visible
+            Loop While iColIndex >= 0 AndAlso Not dgvValves.Columns.Item(iColIndex).Visible
 
-            If iColIndex > 0 Then
-                dgvValves.FirstDisplayedScrollingColumnIndex = iColIndex
+            If iColIndex >= 0 Then
+                FirstDisplayedColumnIndex = iColIndex
             Else
                 blnTimeToStop = True
             End If
         End If
 
+        Dim lstVisible As List(Of DataGridViewColumn) = VisibleColumns()
+        Dim intFirst As Integer = FirstDisplayedColumnIndex
         If dgvValvesEffectiveDpv.Enabled And Not dgvValvesEffectiveDpv.DataSource Is Nothing Then
             dgvValvesEffectiveDpv.HorizontalScrollingOffset = dgvValves.HorizontalScrollingOffset
+            ' Its columns are the visible valve columns, so under Mono it starts at as many as lie before the view.
+            If fiFirstColIndex IsNot Nothing Then fiFirstColIndex.SetValue(dgvValvesEffectiveDpv, lstVisible.FindAll(Function(c) c.Index < intFirst).Count) : dgvValvesEffectiveDpv.Refresh()
         End If
 
-        btnPreviousValveColumn.Enabled = dgvValves.HorizontalScrollingOffset > 0 AndAlso Not blnTimeToStop
-        Dim dgvc As DataGridViewColumn = dgvValves.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
-        ' The next button stays enabled only while the last visible column is not on screen.
-        btnNextValveColumn.Enabled = Not dgvc Is Nothing AndAlso Not dgvc.Displayed
+        btnPreviousValveColumn.Enabled = lstVisible.Count > 0 AndAlso intFirst > lstVisible(0).Index AndAlso Not blnTimeToStop
+        Dim dgvc As DataGridViewColumn = lstVisible.LastOrDefault
+        ' The next button stays enabled only while the last visible column is not on screen. Its
+        ' place in the view is read, as Mono's Displayed stays set on columns past the right edge.
+        Dim rctLast As Rectangle = If(dgvc Is Nothing, Rectangle.Empty, dgvValves.GetColumnDisplayRectangle(dgvc.Index, True))
+        btnNextValveColumn.Enabled = Not dgvc Is Nothing AndAlso (rctLast.Width = 0 OrElse rctLast.X >= dgvValves.DisplayRectangle.Width)
     End Sub
 
     ''' <summary>

@@ -163,6 +163,45 @@ Public Class WaterTests
     End Sub
 
     <Fact>
+    Public Sub ColumnButtonsStepTheValveGridToEitherEndAndAClickAfterAStepPicksTheCellUnderIt()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            sel.PreselectionItems.First(Function(p) p.Style = ValveBodyStyle.Globe).CheckBox.Checked = True
+            Application.DoEvents()
+            Dim dgvValves As DataGridView = Find(Of DataGridView)(sel, "dgvValves")
+            Dim btnPrevious As Button = Find(Of Button)(sel, "btnPreviousValveColumn")
+            Dim btnNext As Button = Find(Of Button)(sel, "btnNextValveColumn")
+            Dim ptFirstCell As New Drawing.Point(dgvValves.RowHeadersWidth + 5, dgvValves.ColumnHeadersHeight + 5)
+            Dim FirstShown = Function() dgvValves.HitTest(ptFirstCell.X, ptFirstCell.Y).ColumnIndex
+            Dim lstShown As New List(Of Integer) From {FirstShown()}
+            Assert.False(btnPrevious.Enabled)
+            While btnNext.Enabled AndAlso lstShown.Count <= dgvValves.Columns.Count
+                btnNext.PerformClick()
+                lstShown.Add(FirstShown())
+            End While
+            ' One column a click, until the last one is in view.
+            Assert.Equal(Enumerable.Range(0, lstShown.Count), lstShown)
+            Assert.InRange(lstShown.Count, 2, dgvValves.Columns.Count - 1)
+            While btnPrevious.Enabled AndAlso lstShown.Count > 0
+                btnPrevious.PerformClick()
+                lstShown.RemoveAt(0)
+            End While
+            Assert.Equal(0, FirstShown())
+
+            btnNext.PerformClick()
+            Dim onMouse = Sub(strName As String) GetType(DataGridView).GetMethod(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgvValves, {New MouseEventArgs(MouseButtons.Left, 1, ptFirstCell.X, ptFirstCell.Y, 0)})
+            onMouse("OnMouseDown")
+            onMouse("OnMouseUp")
+            Application.DoEvents()
+            Assert.Equal(CStr(dgvValves(1, 0).Value), sel.SelectedValveMfgPartNumber)
+
+            Enter(sel, ValveApplicationMode.Water, "10", "50")
+            Assert.Equal("14.14", Find(Of TextBox)(sel, "txtCv").Text)
+            Assert.True(dgvValves.Columns(FirstShown()).Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WheelOverTheValveGridRaisesNoError()
         Using frm As frmValveSizer = OpenSchedule()
             Dim dgvValves As DataGridView = Find(Of DataGridView)(frm.WaterAssemblyPartSelector, "dgvValves")
