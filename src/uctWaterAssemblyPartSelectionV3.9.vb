@@ -63,6 +63,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         dgvValvesGroup.Rows(row.Index).Visible = blnHasRec
 
       Next
+      ' Clearing the current cell in code does not raise SelectionChanged everywhere (Mono), so the
+      ' actuators of the valve no longer selected are dropped here.
+      LoadActuators()
 
     End If
 

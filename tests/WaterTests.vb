@@ -163,6 +163,29 @@ Public Class WaterTests
     End Sub
 
     <Fact>
+    Public Sub LeavingTheFlowBoxDropsThePickedValveWithItsActuatorsAndThePowerFilterStillNarrows()
+        Using frm As frmValveSizer = OpenSchedule()
+            Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
+            Dim dgvActuators As DataGridView = Find(Of DataGridView)(sel, "dgvActuators")
+            Dim cbxPowerSource As ComboBox = Find(Of ComboBox)(sel, "ActuatorPowerSourceFlags")
+            Dim PickPower = Sub(strPower As String) cbxPowerSource.SelectedIndex = cbxPowerSource.Items.Cast(Of Object).ToList.FindIndex(Function(o) cbxPowerSource.GetItemText(o) = strPower)
+            Enter(sel, ValveApplicationMode.Water, "2.5", "20")
+            ChooseFirst(sel)
+            Find(Of TextBox)(sel, "txtFlow").Focus()
+            Find(Of TextBox)(sel, "txtDiffPressure").Focus()
+            Application.DoEvents()
+            Assert.Equal("", sel.SelectedValveMfgPartNumber)
+            Assert.Equal(0, dgvActuators.Rows.Count)
+            PickPower("AC 24 V")
+            ThrowUiError()
+
+            ChooseFirst(sel)
+            PickPower("AC 230 V")
+            Assert.Equal({"AR230-3"}, dgvActuators.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ColumnButtonsStepTheValveGridToEitherEndAndAClickAfterAStepPicksTheCellUnderIt()
         Using frm As frmValveSizer = OpenSchedule()
             Dim sel As uctWaterAssemblyPartSelectionV3 = frm.WaterAssemblyPartSelector
