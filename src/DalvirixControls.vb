@@ -136,12 +136,13 @@ Public Class DalvirixDataGridView
     ''' <summary>
     ''' Repaints the whole grid so the outline drawn around previously selected cells is
     ''' cleared. IgnoreSelectionChanged suppresses this, for example during bulk selection
-    ''' changes.
+    ''' changes. The paint waits for the message loop: under Mono the selection changes while
+    ''' bound rows are being removed, before the grid has dropped them.
     ''' </summary>
     Protected Overrides Sub OnSelectionChanged(e As EventArgs)
         MyBase.OnSelectionChanged(e)
         If Not IgnoreSelectionChanged Then
-            Me.Refresh()
+            Me.Invalidate()
         End If
     End Sub
 

@@ -293,6 +293,19 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub FileNewAfterAQuantityEditEmptiesTheScheduleWithoutAnError()
+        Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
+            frm.AlreadyPromptUserToSave = True
+            Dim dgv As DataGridView = Water(frm)
+            EditCell(dgv, 0, "Qty", "3")
+            frm.mnuFileNew.PerformClick()
+            Application.DoEvents()
+            ThrowUiError()
+            Assert.Equal(0, dgv.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewPositionMovesTheLineAndRenumbersTheOthers()
         Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
             Dim dgv As DataGridView = Water(frm)
