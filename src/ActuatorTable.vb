@@ -203,6 +203,10 @@ Public Class ActuatorTable
     Dim SELECTDamperTorque As String = "SELECT * FROM ActuatorDamperTorqueChart"
     Dim strError As String = String.Empty
     Dim dtDamperTorque = DalvirixGlobals.Current.DalvirixConnection.ExecuteDataTable(SELECTDamperTorque, "ActuatorDamperTorqueChart", strError)
+    If dtDamperTorque Is Nothing Then
+      DalvirixMessageBox.ShowError("Unable to load torque chart: " & strError)
+      Return Nothing
+    End If
     Dim DvTorqueChart As New DataView(dtDamperTorque)
     Return DvTorqueChart
   End Function

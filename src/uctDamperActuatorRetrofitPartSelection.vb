@@ -103,7 +103,10 @@ Public Class uctDamperActuatorRetrofitPartSelection
         Dim dlg As New frmDamperActuatorManualSelection
         Dim act As DataRow
 
-        dlg.Initialize(ActuatorTable.LoadDamperActuators().Table, ActuatorTable.LoadTorqueChart().Table)
+        Dim dvActuators As DataView = ActuatorTable.LoadDamperActuators()
+        Dim dvTorqueChart As DataView = ActuatorTable.LoadTorqueChart()
+        If dvActuators Is Nothing OrElse dvTorqueChart Is Nothing Then Exit Sub
+        dlg.Initialize(dvActuators.Table, dvTorqueChart.Table)
         If dlg.ShowDialog() = DialogResult.OK Then
             act = dlg.SelectedActuatorRow
             If act Is Nothing Then Exit Sub
