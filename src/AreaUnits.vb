@@ -23,6 +23,7 @@ Public Class AreaUnits
 
     Public Function GetConversionFactor(intFromUnit As Units, intToUnit As Units) As Double
         If intFromUnit = intToUnit Then Return 1
+        If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then Return 0
 
         Select Case intFromUnit
             Case Units.ft2
