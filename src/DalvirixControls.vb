@@ -205,6 +205,7 @@ Public Class DalvirixDataGridView
             If e.ColumnIndex = Me.ColumnCount - 1 OrElse MyBase.SelectionMode = DataGridViewSelectionMode.CellSelect Then
                 e.Graphics.DrawLine(p, fltRightX, fltTopY, fltRightX, fltBottomY)
             End If
+            p.Dispose()
 
             e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)      ' let the grid handle this part of painting
             e.Handled = True
