@@ -123,10 +123,10 @@ Public Class DalvirixGlobals
 
             Dim strAppDataIniFileName As String = AppDataPath() & strIniFileName
 
-            ' For an MSI install the INI file is moved from the program folder to AppData. The
-            ' original is deleted only when the copy reports no error, so a failed copy leaves
-            ' both files in place.
-            If SwFile.FileExists(Me.IniFile.FileName) AndAlso InstallType = AppInstallType.Msi Then
+            ' For an MSI install the INI file is moved from the program folder to AppData, unless
+            ' AppData already has a copy. The original is deleted only when the copy reports no
+            ' error, so a failed copy leaves both files in place.
+            If SwFile.FileExists(Me.IniFile.FileName) AndAlso InstallType = AppInstallType.Msi AndAlso Not SwFile.FileExists(strAppDataIniFileName) Then
                 Dim strCopyError As String = SwFile.FileCopy(Me.IniFile.FileName, strAppDataIniFileName, True)
                 If strCopyError = String.Empty Then
                     SwFile.FileDelete(Me.IniFile.FileName)
@@ -626,7 +626,7 @@ Public Class DalvirixGlobals
         If UserAcctNumber = 0 Then
 
         Else
-            DalvirixUsersConnection.ExecuteNonQuery($"UPDATE Users SET [{strFieldName.Replace("]", "]]")}] = {dblValue.ToString} WHERE UserAcctNumber = {UserAcctNumber}", strError)
+            DalvirixUsersConnection.ExecuteNonQuery($"UPDATE Users SET [{strFieldName.Replace("]", "]]")}] = {dblValue.ToString(System.Globalization.CultureInfo.InvariantCulture)} WHERE UserAcctNumber = {UserAcctNumber}", strError)
             If UserDataRow IsNot Nothing Then UserDataRow.Item(strFieldName) = dblValue
         End If
         Return strError
@@ -736,6 +736,7 @@ Public Class DalvirixGlobals
         If strError <> String.Empty Then
             MessageBox.Show($"Unable to find or download '{strPdfFileName}': {strError}", Current.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        Return strFullPath <> String.Empty AndAlso strError = String.Empty
     End Function
     Public Sub DownloadPdfFile(strPdfFileName As String)
         Dim strError As String = String.Empty
