@@ -4,6 +4,7 @@ Imports System.Web
 Public Class DalvirixTextTranslations
     Private Shared TextDataTable As DataTable
     Private Shared TextDataView As DataView
+    Private Shared TextDataRegion As DalvirixRegion
 
     Private Shared TextLookupTable As Aldenor.Data.SwLookupTable
 
@@ -18,7 +19,7 @@ Public Class DalvirixTextTranslations
     Public Shared Function GetText(strTextId As String, strFormId As String, intLanguage As DalvirixLanguage, intRegion As DalvirixRegion) As String
         Dim row As DataRow
 
-        If TextDataTable Is Nothing Then
+        If TextDataTable Is Nothing OrElse TextDataRegion <> intRegion Then
             Dim strSql As String = "SELECT *, TextId + '-' + LanguageRegion AS RowKey FROM TextTranslations WHERE LanguageRegion LIKE '%" & intRegion.ToString & "%'"
             Dim strError As String = String.Empty
             TextDataTable = DalvirixGlobals.Current.DalvirixConnection.ExecuteDataTable(strSql, "TextTranslations", strError)
@@ -28,6 +29,7 @@ Public Class DalvirixTextTranslations
             TextLookupTable.CreateIndex("RowKey", False)
 
             TextDataView = New DataView(TextDataTable)
+            TextDataRegion = intRegion
         End If
 
         'Looking for match with Language AND Region
