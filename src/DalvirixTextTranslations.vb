@@ -19,7 +19,7 @@ Public Class DalvirixMessageBox
                 System.Windows.Forms.MessageBox.Show(strMessage, Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Case Types.SwMessageType.eError
-                System.Windows.Forms.MessageBox.Show(strMessage, Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                System.Windows.Forms.MessageBox.Show(strMessage, Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Select
     End Sub
@@ -323,6 +323,7 @@ Public Class DalvirixPartSelector
     Public Sub cbx_DrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs, currentFilteredLookUpTable As Data.LookUpTable)
         Dim ctlComboBox As ComboBox = DirectCast(sender, ComboBox)
         e.DrawBackground()
+        If e.Index < 0 Then Exit Sub
         Dim lvItem As Data.LookUpValue = DirectCast(ctlComboBox.Items(e.Index), Data.LookUpValue)
 
         Dim brs As SolidBrush
