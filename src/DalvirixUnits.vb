@@ -335,13 +335,16 @@ Public Class FlowAirUnits
 
     ''' <summary>
     ''' Only the CFM to l/s factor is stored; the reverse direction uses its reciprocal.
-    ''' Example: 10 CFM gives 4.719474 l/s, and 1 l/s gives about 2.1189 CFM. Both units must be
-    ''' set: a pair not listed, such as Unknown against CFM, never reaches a factor.
+    ''' Example: 10 CFM gives 4.719474 l/s, and 1 l/s gives about 2.1189 CFM. A pair with
+    ''' Unknown, such as Unknown against CFM, gives 0.
     ''' </summary>
     Public Function GetConversionFactor(intFromUnit As Units, intToUnit As Units) As Double
         Const ftm_ls_FACTOR As Double = 0.4719474
         If intFromUnit = intToUnit Then
             Return 1
+        End If
+        If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then
+            Return 0
         End If
         Select Case intFromUnit
             Case Units.CFM
@@ -388,6 +391,9 @@ Public Class ForceUnits
         Const lb_N_FACTOR As Double = 4.448222
         If intFromUnit = intToUnit Then
             Return 1
+        End If
+        If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then
+            Return 0
         End If
         Select Case intFromUnit
             Case Units.lbf
@@ -439,6 +445,9 @@ Public Class TorqueUnits
         If intFromUnit = intToUnit Then
             Return 1
         End If
+        If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then
+            Return 0
+        End If
         Select Case intFromUnit
             Case Units.inlbs
                 Select Case intToUnit
@@ -486,6 +495,9 @@ Public Class VelocityAirUnits
         Const ms_FPM_FACTOR As Double = 0.00508
         If intFromUnit = intToUnit Then
             Return 1
+        End If
+        If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then
+            Return 0
         End If
         Select Case intFromUnit
             Case Units.FPM
