@@ -88,8 +88,9 @@ Public Class DalvirixWebUsers
             strEmailBody = strEmailBody.Replace("[AdminContact]", strAdminContact)
 
             'Send e-mail to user at their email address specified in the Users database
-            Dim message As New System.Net.Mail.MailMessage(strEmailFrom, strEmail, "Your Dalvirix Password", strEmailBody)
-            strError = Aldenor.Net.SwMail.SendMail(message, String.Empty)
+            Using message As New System.Net.Mail.MailMessage(strEmailFrom, strEmail, "Your Dalvirix Password", strEmailBody)
+                strError = Aldenor.Net.SwMail.SendMail(message, String.Empty)
+            End Using
             If strError <> String.Empty Then
                 Return False
             Else
@@ -119,7 +120,9 @@ Public Class DalvirixWebUsers
         'Deserialize columns ID and what they are actually referring to and in which order they should be displayed from the database
         strSql = "SELECT CustomScheduleColumns FROM Users WHERE UserAcctNumber = " & DalvirixGlobals.Current.UserAcctNumber
         strCustomColumnsJSON = DalvirixGlobals.Current.DalvirixUsersConnection.ExecuteScalarString(strSql, strError, "")
+        If strError <> String.Empty Then Return New List(Of String)
         Dim jsoributes As Newtonsoft.Json.JavaScriptArray = Newtonsoft.Json.JavaScriptConvert.DeserializeObject(strCustomColumnsJSON)
+        If jsoributes Is Nothing Then Return New List(Of String)
 
         'Find the columns for the requested table
         Dim obj As Newtonsoft.Json.JavaScriptObject = Nothing
@@ -129,11 +132,14 @@ Public Class DalvirixWebUsers
                 Exit For
             End If
         Next
+        If obj Is Nothing Then Return New List(Of String)
 
         'Deserialize columns ID and what they are actually referring to and in which order they should be displayed from the database
         strSql = "SELECT DisplayOrderColumns FROM Users WHERE UserAcctNumber = " & DalvirixGlobals.Current.UserAcctNumber
         Dim strDisplayOrderColumnsJSON As String = DalvirixGlobals.Current.DalvirixUsersConnection.ExecuteScalarString(strSql, strError, "")
+        If strError <> String.Empty Then Return New List(Of String)
         Dim jsoDisplayOrder As Newtonsoft.Json.JavaScriptArray = Newtonsoft.Json.JavaScriptConvert.DeserializeObject(strDisplayOrderColumnsJSON)
+        If jsoDisplayOrder Is Nothing Then Return New List(Of String)
 
         'Find the display order for the requested table
         Dim objDisplayOrder As Newtonsoft.Json.JavaScriptObject = Nothing
@@ -143,6 +149,7 @@ Public Class DalvirixWebUsers
                 Exit For
             End If
         Next
+        If objDisplayOrder Is Nothing Then Return New List(Of String)
 
         Dim intCount As Integer = 0
         For Each thing As Newtonsoft.Json.JavaScriptObject In CType(objDisplayOrder("Columns"), Newtonsoft.Json.JavaScriptArray)
