@@ -126,6 +126,9 @@ Public Class LookUpValue
 
     Public Function ExistsInRegion(ByVal intRegion As DalvirixRegion) As Boolean
         Select Case intRegion
+            Case DalvirixRegion.AM
+                Return ExistsInAm
+
             Case DalvirixRegion.EU
                 Return ExistsInEu
 
@@ -143,6 +146,13 @@ Public Class LookUpValue
         If strValue.ToLower = DefaultDisplayText.ToLower Then Return True
 
         Select Case region
+            Case DalvirixRegion.AM
+                If AmAlternateImportText Is Nothing Then Return False
+
+                For Each s As String In AmAlternateImportText
+                    If strValue.ToLower = s.ToLower Then Return True
+                Next
+
             Case DalvirixRegion.EU
                 If EuAlternateImportText Is Nothing Then Return False
 
