@@ -31,7 +31,7 @@ Public Class DataGridVewPdfCell
         Dim nCol As Integer = e.ColumnIndex
         Dim cell As DataGridViewCell = Me.DataGridView.Rows(nRow).Cells(nCol)
         If Not cell.Value Is Nothing AndAlso cell.Value.ToString <> String.Empty AndAlso _
-            HasPdfDelegate(Me.FormattedValue.ToString) Then
+            Not Me.FormattedValue.ToString.EndsWith("...") AndAlso HasPdfDelegate(Me.FormattedValue.ToString) Then
 
             ' e.Location is relative to the cell. The rightmost 20 pixels match where Paint
             ' draws the icon.

@@ -53,7 +53,8 @@ Public Class DataGridVewPdfCell
 
     MyBase.OnMouseMove(e)
     Dim currentCell As DataGridViewCell = Me.DataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex)
-    If currentCell.Value Is Nothing OrElse currentCell.Value.ToString = String.Empty Then
+    If currentCell.Value Is Nothing OrElse currentCell.Value.ToString = String.Empty OrElse
+      currentCell.FormattedValue.ToString.EndsWith("...") OrElse Not HasPdfDelegate(currentCell.FormattedValue.ToString) Then
       Return
     End If
     ' The hand cursor covers the rightmost 20 pixels, the same strip where Paint draws the icon.
