@@ -24,14 +24,14 @@ Public Class FlowCoefficientUnits
 
     ''' <summary>
     ''' Only Cv to Kvs is in the table. Kvs to Cv falls to the reciprocal, about 1 / 0.8620689 ≈
-    ''' 1.16. A pair with neither direction listed, such as one with Unknown, keeps the two calls
-    ''' recursing.
+    ''' 1.16. A pair with neither direction listed, such as one with Unknown, gives 0.
     ''' </summary>
     Public Function GetConversionFactor(ByVal intFromUnit As Units, ByVal intToUnit As Units) As Double
         If intFromUnit = intToUnit Then
             Return 1
 
         Else
+            If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then Return 0
             Select Case intFromUnit
                 Case Units.Cv
                     Select Case intToUnit
