@@ -28,13 +28,14 @@ Public Class FlowSteamUnits
 
     ''' <summary>
     ''' Only the lbshr to Kghr direction is listed. Kghr to lbshr returns 1 / 2.2046. Equal units
-    ''' return 1 before any lookup. A pair with no listed direction recurses without end.
+    ''' return 1 before any lookup. A pair with Unknown gives 0.
     ''' </summary>
     Public Function GetConversionFactor(ByVal intFromUnit As Units, ByVal intToUnit As Units) As Double
         If intFromUnit = intToUnit Then
             Return 1
 
         Else
+            If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then Return 0
             Select Case intFromUnit
                 Case Units.lbshr
                     Select Case intToUnit

@@ -103,6 +103,7 @@ Public Class FlowWaterUnits
             ' Reached when the inner Select finds no target. A new unit must have at least one
             ' direction listed for each other unit; otherwise this call and its reverse recurse
             ' until the stack runs out.
+            If intFromUnit = Units.Unknown OrElse intToUnit = Units.Unknown Then Return 0
             Return 1 / GetConversionFactor(intToUnit, intFromUnit)
 
         End If
