@@ -39,7 +39,9 @@ Public Class PipingPackageImage
         Dim hRatio As Double = intHeight * 1 / orgPicture.Height
 
         ' The background is drawn first so that components paint over it.
-        picDrawer.DrawImage(ResizeImage(orgPicture, wRatio, hRatio), New Point(0, 0))
+        Using bgImage As Image = ResizeImage(orgPicture, wRatio, hRatio)
+            picDrawer.DrawImage(bgImage, New Point(0, 0))
+        End Using
         ' Image.FromFile keeps the file locked until the image is disposed.
         orgPicture.Dispose()
 
@@ -202,7 +204,9 @@ Public Class PipingPackageImage
         Dim wRatio As Double = width * 1 / orgPicture.Width
         Dim hRatio As Double = height * 1 / orgPicture.Height
 
-        picBP.DrawImage(ResizeImage(orgPicture, wRatio, hRatio), New Point(0, 0))
+        Using bgImage As Image = ResizeImage(orgPicture, wRatio, hRatio)
+            picBP.DrawImage(bgImage, New Point(0, 0))
+        End Using
         orgPicture.Dispose()
 
         'add component piping images
@@ -229,7 +233,9 @@ Public Class PipingPackageImage
         Try
             imgSplash.Save(imagePath, Drawing.Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
-            Dim test As String = String.Empty
+            Throw
+        Finally
+            imgSplash.Dispose()
         End Try
 
         Return filename     'return the "name" of the file (name and extension)
