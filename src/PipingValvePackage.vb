@@ -63,8 +63,10 @@ Public Class PipingValvePackage
 
         ' Quotes are doubled for the filter expression. If no part matches, Box2PtPort stays
         ' False.
-        Dim thisRow = thisView.Table.Select("Nomenclature = '" & strValveParts.Replace("'", "''") & "'")
-        If thisRow.Length > 0 Then thisPackage.Box2PtPort = SwDataRow.GetBooleanValue(thisRow(0), "PtPort", False, False)
+        If thisView IsNot Nothing Then
+            Dim thisRow = thisView.Table.Select("Nomenclature = '" & strValveParts.Replace("'", "''") & "'")
+            If thisRow.Length > 0 Then thisPackage.Box2PtPort = SwDataRow.GetBooleanValue(thisRow(0), "PtPort", False, False)
+        End If
 
         Return thisPackage
 
