@@ -471,7 +471,7 @@ Public Class QuickQuoteQueries
                     dim n As Integer = 1
                     For Each value As Integer in values1
                         dr = lutSignalRange.FindByValue(value)
-                        allItems &= dr.DisplayText & IIf(values1.Count > 1 And Not (values1.Count = n), "; ", "").ToString
+                        If Not (dr Is Nothing) Then allItems &= dr.DisplayText & IIf(values1.Count > 1 And Not (values1.Count = n), "; ", "").ToString
                         n += 1
                     Next
                     drDestination("ActuatorSignalRange") = allItems
@@ -495,30 +495,30 @@ Public Class QuickQuoteQueries
 
                     'damper preselect
                     dr = lutValvesDamperSelection.FindByValue(SwDataRow.GetIntegerValue(srcRow, "ActuatorDamperPreselect", 0, 0))
-                    drDestination("PartType") = dr.DisplayText
+                    If Not (dr Is Nothing) Then drDestination("PartType") = dr.DisplayText
 
                     dr = lutPowerSupplyType.FindByValue(SwDataRow.GetIntegerValue(srcRow, "ActuatorPowerSupplyType", 0, 0))
-                    drDestination("PowerSupplyType") = dr.DisplayText
+                    If Not (dr Is Nothing) Then drDestination("PowerSupplyType") = dr.DisplayText
                     Dim allItems As String = String.Empty
                     Dim values As List(Of Integer) = Types.SwString.StrSplitToIntegerList(SwDataRow.GetStringValue(srcRow, "ActuatorSignalRange", "", ""), "|")
                     Dim i As Integer = 1
                     For Each value In values
                         dr = lutSignalRange.FindByValue(value)
-                        allItems &= dr.DisplayText & IIf(values.Count > 1 And Not (values.Count = i), "; ", "").ToString
+                        If Not (dr Is Nothing) Then allItems &= dr.DisplayText & IIf(values.Count > 1 And Not (values.Count = i), "; ", "").ToString
                         i += 1
                     Next
                     drDestination("ActuatorSignalRange") = allItems
 
                     dr = lutAuxSwitches.FindByValue(SwDataRow.GetIntegerValue(srcRow, "ActuatorAuxSwitches", 0, 0))
-                    drDestination("ActuatorAuxSwitches") = dr.DisplayText
+                    If Not (dr Is Nothing) Then drDestination("ActuatorAuxSwitches") = dr.DisplayText
 
                     dr = lutNemaRating.FindByValue(SwDataRow.GetIntegerValue(srcRow, "ActuatorNemaRating", 0, 0))
-                    drDestination("ActuatorNemaRating") = dr.DisplayText
+                    If Not (dr Is Nothing) Then drDestination("ActuatorNemaRating") = dr.DisplayText
 
                     ' The fail-safe text is looked up with the ActuatorDamperPreselect code, the
                     ' same code used for PartType above.
                     dr = lutValveFailSafe.FindByValue(SwDataRow.GetIntegerValue(srcRow, "ActuatorDamperPreselect", 0, 0))
-                    drDestination("ActuatorFailSafe") = dr.DisplayText
+                    If Not (dr Is Nothing) Then drDestination("ActuatorFailSafe") = dr.DisplayText
 
                 Case "ValveBodies"
                     'damper preselect
