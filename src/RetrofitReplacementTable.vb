@@ -16,11 +16,11 @@ Public Class RetrofitReplacementTable
 		Dim strReplacement As String = RetrofitCompetitorTable.GetListOfReplacementParts(strCompetitorPartNumber)
 		' The semicolon-separated part list becomes a quoted SQL IN list, with single quotes
 		' doubled so they stay inside the literals; "A;B" gives "('A','B')".
-		strReplacement = "('" & strReplacement.Replace("'", "''").Replace(";", "','") & "')"
-		If strReplacement = String.Empty Then
+		If String.IsNullOrEmpty(strReplacement) Then
 			ReplacementTableDataView = Nothing
 			Exit Sub
 		End If
+		strReplacement = "('" & strReplacement.Replace("'", "''").Replace(";", "','") & "')"
 
 		Dim command As String = "SELECT * FROM RetrofitReplacementProducts " _
 								& "LEFT JOIN RetrofitRelationships ON " _
@@ -66,6 +66,7 @@ Public Class RetrofitReplacementTable
 			End If
 		Next
 
+		ReplacementTableFilter = Nothing
 		ReplacementTableDataView = New DataView(dt)
 	End Sub
 
