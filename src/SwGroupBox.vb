@@ -103,19 +103,23 @@ Public Class SwGroupBox
         textRec.Height = FormatSize.Height
 
         'Backgound for format rectangle
-        e.Graphics.FillRectangle(
-                       New SolidBrush(Me.BackColor),
-                       textRec
-                       )
+        Using backBrush As New SolidBrush(Me.BackColor)
+            e.Graphics.FillRectangle(
+                           backBrush,
+                           textRec
+                           )
+        End Using
 
         'Text format
         textRec.X += 2
-        e.Graphics.DrawString(
-                      Me.Text,
-                      FormatFont,
-                      New SolidBrush(Me.ForeColor),
-                      textRec
-                      )
+        Using textBrush As New SolidBrush(Me.ForeColor)
+            e.Graphics.DrawString(
+                          Me.Text,
+                          FormatFont,
+                          textBrush,
+                          textRec
+                          )
+        End Using
         'Dispose font object
         FormatFont.Dispose()
     End Sub
