@@ -589,8 +589,9 @@ Public Class ValveTable
     Public Function GetBodySizeFromHeaderText(ByVal strHeaderText As String, ByVal intRegion As DalvirixRegion) As Integer
         Dim strValue As String = String.Empty
         If intRegion = DalvirixRegion.AP Then
-            ' Index 1 requires the separator to be present; a header without it throws.
-            strValue = strHeaderText.Split({vbCrLf}, StringSplitOptions.None)(1).Trim()
+            ' The body size is the last line of the header.
+            Dim arrStrLines As String() = strHeaderText.Split({vbCrLf}, StringSplitOptions.None)
+            strValue = arrStrLines(arrStrLines.Length - 1).Trim()
         Else
             strValue = strHeaderText.Split({"DN ="}, StringSplitOptions.None)(1).Trim()
         End If
