@@ -45,6 +45,10 @@ Public Class frmAddAccessory
         For Each dr As DataRow In dt.Rows
             Dim lvi As New ListViewItem(SwDataRow.GetStringValue(dr, "MfgPartNumber"))
             lvi.SubItems.Add(SwDataRow.GetStringValue(dr, "Description" & Current.Language.ToString))
+            If intRegion <> DalvirixRegion.EU Then
+                lvi.SubItems.Add(SwDataRow.GetStringValue(dr, "Datasheet"))
+                lvi.SubItems.Add(SwDataRow.GetStringValue(dr, "Price"))
+            End If
             If sRow.ScheduleName = ScheduleTableName.Sensors Then
                 lvi.SubItems.Add(SwDataRow.GetStringValue(dr, "AccessoryIncludedInDelivery"))
                 lvi.SubItems.Add(SwDataRow.GetStringValue(dr, "AccessoryRecommended"))
