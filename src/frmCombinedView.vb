@@ -48,7 +48,7 @@ Public Class frmCombinedView
             Dim dtCurrent As DataTable = dvSchedule.ToTable
             Dim intCurrentRow As Integer = 0
             For Each drSchedule As DataRow In dtCurrent.Rows
-                If Not dtCurrent.Columns("RowMfgPartNumber").ToString = String.Empty Then
+                If Not drSchedule("RowMfgPartNumber").ToString = String.Empty Then
                     Dim drNew As DataRow = dtSchedule.NewRow
                     ' Takes the formatted text shown in the MarketDescription cell, not the raw
                     ' field value.
@@ -61,8 +61,8 @@ Public Class frmCombinedView
                     drNew("ProductType") = GetProductType(drNew("RowMfgPartNumber").ToString)
                     drNew("ListPrice") = dgvCurrent.Rows(intCurrentRow).Cells("ListPrice").FormattedValue.ToString
                     dtSchedule.Rows.Add(drNew)
-                    intCurrentRow += 1
                 End If
+                intCurrentRow += 1
             Next
 
         Next
@@ -143,7 +143,7 @@ Public Class frmCombinedView
         Dim strMappedTable As String = String.Empty
         Dim drRow As DataRow = Nothing
 
-        If dtValveAssemblies Is Nothing Then
+        If ltAccessories Is Nothing Then
             InitializeDataTables(strError)
             If Not strError = String.Empty Then
                 Return strError
