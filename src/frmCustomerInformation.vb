@@ -24,7 +24,7 @@ Public Class frmCustomerInformation
 
         'Use data from the local project if form is being used to edit that project.
         'If form is not being used to edit a project then use data from global ini file
-        Return (CurrentProject IsNot Nothing AndAlso chkOverride.Checked) OrElse DalvirixGlobals.Current.Project.OverrideCustomerInformationFields
+        Return CurrentProject IsNot Nothing AndAlso chkOverride.Checked
 
     End Function
 
@@ -44,7 +44,7 @@ Public Class frmCustomerInformation
 
         'Hide checkbox
         chkOverride.Visible = False
-        ' Unchecked so only the global project flag can make UseProjectFields true here.
+        ' Unchecked so UseProjectFields stays false here.
         chkOverride.Checked = False
 
         LoadCustomerFields()
