@@ -139,7 +139,7 @@ Partial Class frmEvSetup
         Me.lblEvVoltage.Name = "lblEvVoltage"
         Me.lblEvVoltage.Size = New System.Drawing.Size(78, 13)
         Me.lblEvVoltage.TabIndex = 10
-        Me.lblEvVoltage.Text = "Actuator Setup"
+        Me.lblEvVoltage.Text = "Voltage"
         '
         'btnCancel
         '
