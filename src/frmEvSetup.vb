@@ -14,7 +14,7 @@ Public Class frmEvSetup
         ' A flow of zero or less lists every flow code for the size; otherwise only rows with at
         ' least the required GPM are offered.
         If dblFlow > 0 Then
-            strSql &= " AND GPM >= " & dblFlow
+            strSql &= " AND GPM >= " & dblFlow.ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
 
         Dim strErr As String = String.Empty
