@@ -58,7 +58,7 @@ Public Class frmExportBuilder
         " FROM Actuators" &
         vbCrLf & JoinPriceList & "Actuators.MfgPartNumber" &
         vbCrLf & " WHERE ActuatorDamper <> 0 AND Region=1" &
-        vbCrLf & " AND (ActuatorObsoleteDate IS NULL OR ActuatorObsoleteDate <= " & DalvirixTable.StrSqlDate(Date.Now, DalvirixGlobals.Current.Locale = DalvirixGlobals.ApplicationLocale.Windows) & ")" &
+        vbCrLf & " AND (ActuatorActiveDate IS NULL OR ActuatorActiveDate <= " & DalvirixTable.StrSqlDate(Date.Now, DalvirixGlobals.Current.Locale = DalvirixGlobals.ApplicationLocale.Windows) & ")" &
         vbCrLf & " AND (ActuatorObsoleteDate IS NULL OR ActuatorObsoleteDate >= " & DalvirixTable.StrSqlDate(Date.Now, DalvirixGlobals.Current.Locale = DalvirixGlobals.ApplicationLocale.Windows) & ")",
         " FROM ValveRetrofit" &
         vbCrLf & JoinPriceList & "ValveRetrofit.Linkage" &
@@ -188,8 +188,8 @@ Public Class frmExportBuilder
             ' boolean IsDamperActuator column. Each item's ValueText is used as the filter value.
             cbxType.Tag = "IsDamperActuator"
             cbxType.Items.Add(New SwListBoxItem("", ""))
-            cbxType.Items.Add(New SwListBoxItem("Valve", "True"))
-            cbxType.Items.Add(New SwListBoxItem("Actuator", "False"))
+            cbxType.Items.Add(New SwListBoxItem("Valve", "False"))
+            cbxType.Items.Add(New SwListBoxItem("Actuator", "True"))
 
             'force columns to be hidden
             Columnlists(5).Find("Is Damper Actuator").Hidden = True
@@ -404,6 +404,7 @@ exit_function:
         OpenWorkbookFromDataTables(listDTs, strTempFileName, "", listSheets, True, strError)
 
         Windows.Forms.SwForm.HourglassOff(Me, False)
+        If strError <> String.Empty Then MessageBox.Show(Me, strError, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Function IsCheckboxUseInExportChecked(tp As TabPage) As Boolean
@@ -575,11 +576,20 @@ exit_function:
             Dim strCsv As String = SwDataTable.ToCsvString(listDt(intCount), False, Nothing, False, 0, -1, False, "; ")
             ' All CSVs open in the same Excel instance, so sheets can be copied between workbooks.
             Dim wbCsv As Microsoft.Office.Interop.Excel.Workbook = SwExcel.Application.OpenCsvFromString(strCsv, strCsvFileName, strError, app)
-            If wbCsv Is Nothing Then Return Nothing
+            If wbCsv Is Nothing Then
+                If wb IsNot Nothing Then wb.Close(False)
+                app.Quit()
+                Return Nothing
+            End If
 
             ' Bold the header row and autofit the cells.
             Dim wshCsv As Microsoft.Office.Interop.Excel.Worksheet = SwExcel.Workbook.GetActiveWorksheet(wbCsv)
-            If wshCsv Is Nothing Then Return Nothing
+            If wshCsv Is Nothing Then
+                wbCsv.Close(False)
+                If wb IsNot Nothing Then wb.Close(False)
+                app.Quit()
+                Return Nothing
+            End If
 
             SwFile.FileDelete(strTempFileName, False, "")
             wbCsv.SaveAs(strTempFileName)
