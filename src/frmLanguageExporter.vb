@@ -168,8 +168,7 @@ Public Class frmLanguageExporter
     Dim lMainDT As DataTable = lMainConn.ExecuteDataTable("SELECT * FROM TextTranslations WHERE LanguageRegion = '" & lLangRegion & "'", lError)
 
     If lError <> String.Empty Then
-      DalvirixMessageBox.ShowError(lError)
-      Exit Sub
+      GoTo _End
     End If
 
     ' Progress advances before each row is processed, so the bar is full when the last row is
