@@ -57,8 +57,8 @@ Public Class frmManuallySelectSensor
             Dim strErr As String = DalvirixTextTranslations.GetText("errSelectSensor", "")
             If (strErr = String.Empty) Then
                 strErr = "Please select a sensor."
-                DalvirixMessageBox.ShowError(strErr)
             End If
+            DalvirixMessageBox.ShowError(strErr)
 
             Exit Sub
 

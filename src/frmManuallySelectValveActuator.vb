@@ -138,8 +138,8 @@ Public Class frmManuallySelectValveActuator
 
             If (errMessageText = String.Empty) Then
                 errMessageText = "Both a valve and actuator need to be selected."
-                DalvirixMessageBox.ShowError(errMessageText)
             End If
+            DalvirixMessageBox.ShowError(errMessageText)
         End If
     End Sub
 
