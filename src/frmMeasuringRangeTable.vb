@@ -20,6 +20,7 @@ Public Class frmMeasuringRangeTable
         Dim dt As New DataTable
         Dim settings As New List(Of String)
         Dim row = 0
+        HighlightRowIndex = -1
         dt.Columns.Add("MeasuringRangeSetting", GetType(String))
         dt.Columns.Add("MeasuringRange", GetType(String))
         dt.Columns.Add("MeasuringRangeMetric", GetType(String))
@@ -116,8 +117,8 @@ Public Class frmMeasuringRangeTable
     End Sub
     Private Sub HighlightFactorySettingRow() Handles Me.Shown
         ' An empty table gives Rows.Count 0, so nothing is highlighted. If no entry says "Yes",
-        ' the index keeps its default of 0.
-        If HighlightRowIndex < dgvMeasuringRange.Rows.Count Then
+        ' the index stays -1 and nothing is highlighted.
+        If HighlightRowIndex >= 0 AndAlso HighlightRowIndex < dgvMeasuringRange.Rows.Count Then
             dgvMeasuringRange.Rows(HighlightRowIndex).DefaultCellStyle.BackColor = Color.Moccasin
         End If
     End Sub
