@@ -236,7 +236,7 @@ Public Class frmSelectPCode
                 Dim dt As DataTable = DalvirixGlobals.Current.DalvirixConnection.ExecuteDataTable(sql, msgError)
                 ' A list of a different length can never match, so it is skipped without comparing
                 ' codes.
-                If dt.Rows.Count <> Me.lvProgrammingCodes.Items.Count Then
+                If dt Is Nothing OrElse dt.Rows.Count <> Me.lvProgrammingCodes.Items.Count Then
                     'has a different Pcode list
                 Else
                     Dim currentListItems As New List(Of ListViewItem)()
