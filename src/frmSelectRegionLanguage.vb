@@ -100,7 +100,7 @@ Public Class frmSelectRegionLanguage
         For iLoop = CInt(DalvirixCountry.AlandIslandsFinland) To iLast
             cbxCountry.Items.Add(New Windows.Forms.SwListBoxItem(SwString.StrUncram(CType(iLoop, DalvirixCountry).ToString), iLoop))
         Next
-        cbxLanguage.SelectedIndex = 0
+        cbxCountry.SelectedIndex = 0
 
     End Sub
 
@@ -156,6 +156,7 @@ Public Class frmSelectRegionLanguage
         ff.Icon = Me.Icon
         ff.Initialize()
         ff.ShowDialog()
+        ff.Dispose()
     End Sub
 
     Private Sub cbxLanguage_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxLanguage.SelectedIndexChanged
