@@ -58,6 +58,7 @@ Public Class frmShippingInformation
                 frm.ShowDialog()
                 ' Anything but OK abandons the whole e-mail before any file is written.
                 If frm.DialogResult <> DialogResult.OK Then Exit Sub
+                frm.Dispose()
             End If
 
             'OK, all required fields filled in and the user clicked the OK button. Now get the customer number and
@@ -65,8 +66,8 @@ Public Class frmShippingInformation
         Loop While completeInfo
 
         Dim customerNumber As String = frm.txtCustomerNumber.Text
-        frm.Dispose()
         Dim dalvirixEmail As String = frm.txtDalvirixEmail.Text.ToString
+        frm.Dispose()
 
         ' If the cleaned project name is empty, the files fall back to "Schedule.bel" and
         ' "Schedule.xls" in the temp folder.
@@ -114,6 +115,7 @@ Public Class frmShippingInformation
                 'OK, try sending the email using the Default (Browser based) email program.
                 Dim body = "mailto:" & dalvirixEmail & "?subject=" & Uri.EscapeDataString(subject) & "&attachment=" & Chr(34) & attachSchedule & Chr(34)
                 Process.Start(body)
+                Exit Sub
             Catch ex2 As Exception
                 ' Both messages are shown, so the user sees why Outlook and the fallback each
                 ' failed.
@@ -123,8 +125,8 @@ Public Class frmShippingInformation
             End Try
         End Try
 
-        ' This is reached only when one of the two mail paths started; every earlier exit skips
-        ' these deletes.
+        ' This is reached only when Outlook opened the message; the fallback and every earlier exit
+        ' skip these deletes.
         Aldenor.IO.SwFile.FileDelete(attachSchedule, False, "")
         Aldenor.IO.SwFile.FileDelete(attachExcel, False, "")
     End Sub
@@ -223,7 +225,7 @@ Public Class frmShippingInformation
     Private Sub btnOK_Click(sender As System.Object, e As System.EventArgs) Handles btnOK.Click
 
         For Each ctrl As Control In Aldenor.Windows.Forms.SwForm.GetAllControls(Me)
-            If Me.Enabled = False Then Continue For
+            If ctrl.Enabled = False Then Continue For
             Dim types = New List(Of Type) From {GetType(System.Windows.Forms.TextBox), GetType(System.Windows.Forms.ComboBox), GetType(System.Windows.Forms.DateTimePicker), GetType(System.Windows.Forms.RadioButton),
                 GetType(System.Windows.Forms.CheckBox)}
             ' This is the same type set as LoadCustomerFields, so every loaded field is saved
