@@ -64,6 +64,7 @@ Public Class frmValveSelection
             optPart.TextAlign = ContentAlignment.BottomCenter
             optPart.Font = New Font(optPart.Font, FontStyle.Bold)
             optPart.AutoSize = True
+            optPart.TabStop = False
             AddHandler optPart.CheckedChanged, AddressOf opt_Changed
 
             ' SelectedPartNumber scans this list, so every button must be added here.
@@ -95,7 +96,10 @@ Public Class frmValveSelection
                 If row.Table.Columns.Contains(uniquePropertyName & "Text") Then
                     val = row.GetStringValue(uniquePropertyName & "Text", "", "")
                 ElseIf Not lookup Is Nothing Then
-                    val = lookup.FindByValue(CInt(val)).DefaultDisplayText
+                    Dim dblVal As Double
+                    If Double.TryParse(val, dblVal) AndAlso Not lookup.FindByValue(CInt(dblVal)) Is Nothing Then
+                        val = lookup.FindByValue(CInt(dblVal)).DefaultDisplayText
+                    End If
                 End If
 
                 Dim lblVal As Label = CreateLabel(val, False)
