@@ -280,6 +280,8 @@ Partial Public Class frmValveSizer
 
     Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click
 
+        If Not PromptAndSaveIfDirty() Then Exit Sub
+
         'Reset the form back to blank.
         ResetFormAndSchedules()
         uctDalvirixSchedule.UpdatePrices()
@@ -666,8 +668,10 @@ prcEnd:
         End If
 
         'Lets set the current working filespec in the beliom global object.
-        DalvirixGlobals.Current.SaveAsFullPath = strFileFullPath
-        DalvirixGlobals.Current.ProjectIsDirty = False
+        If strError = String.Empty Then
+            DalvirixGlobals.Current.SaveAsFullPath = strFileFullPath
+            DalvirixGlobals.Current.ProjectIsDirty = False
+        End If
 
     End Sub
 
@@ -1211,6 +1215,7 @@ prcEnd:
                 Else
                     SaveAsFile()
                 End If
+                If DalvirixGlobals.Current.ProjectIsDirty Then e.Cancel = True
         End Select
         frmConfirmSave.Close()
 

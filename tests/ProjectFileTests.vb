@@ -45,7 +45,7 @@ Public Class ProjectFileTests
     ''' Answers the next dialog of type T (a MessageBox when T is Form) the moment it shows: the timer ticks inside the
     ''' dialog's own message loop.
     ''' </summary>
-    Private Shared Sub WhenDialogShows(Of T As Form)(answer As Action(Of T), Optional listShown As List(Of String) = Nothing)
+    Friend Shared Sub WhenDialogShows(Of T As Form)(answer As Action(Of T), Optional listShown As List(Of String) = Nothing)
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick,
             Sub()
@@ -60,6 +60,11 @@ Public Class ProjectFileTests
                 Next
             End Sub
         tmr.Start()
+    End Sub
+
+    ''' <summary>Clicks No on a Yes/No/Cancel MessageBox.</summary>
+    Friend Shared Sub AnswerNo(f As Form)
+        f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick()
     End Sub
 
     Private Shared Function ScheduleTags(frm As frmValveSizer) As String()
@@ -96,6 +101,15 @@ Public Class ProjectFileTests
                 Assert.Equal(0.8, DalvirixGlobals.Current.CurrentWaterDiscountMultiplier)
                 Assert.Equal(strFile, DalvirixGlobals.Current.SaveAsFullPath)
                 Assert.False(DalvirixGlobals.Current.ProjectIsDirty)
+
+                ' A file that loads only in part is not taken as the project's file, so Save cannot overwrite it.
+                frm.mnuFileNew.PerformClick()
+                File.WriteAllText(strFile, File.ReadAllText(strFile).Replace("name=""Water""", "name=""Bogus"""))
+                Dim listShown As New List(Of String)
+                WhenDialogShows(Of Form)(Sub(f) f.Close(), listShown)
+                frm.LoadBelFile(strFile)
+                Assert.Single(listShown)
+                Assert.Equal("", DalvirixGlobals.Current.SaveAsFullPath)
             End Using
         Finally
             File.Delete(strFile)
@@ -212,7 +226,17 @@ Public Class ProjectFileTests
                 Assert.True(frm.Visible)
                 Assert.False(File.Exists(strFile))
 
+                ' Yes with a save that fails keeps the form and its changes.
+                DalvirixGlobals.Current.SaveAsFullPath = Path.Combine(strFile, "missing.bel")
                 frm.mnuFileSave.Enabled = True
+                WhenDialogShows(Of frmConfirmSave)(Sub(f)
+                                                       WhenDialogShows(Of Form)(Sub(m) m.Close())
+                                                       f.btnYes.PerformClick()
+                                                   End Sub)
+                frm.Close()
+                Assert.True(frm.Visible)
+
+                DalvirixGlobals.Current.SaveAsFullPath = strFile
                 WhenDialogShows(Of frmConfirmSave)(Sub(f) f.btnYes.PerformClick())
                 frm.Close()
                 Assert.True(frm.IsDisposed OrElse Not frm.Visible)
@@ -225,19 +249,22 @@ Public Class ProjectFileTests
     End Sub
 
     <Fact>
-    Public Sub OpenAsksToSaveOnlyAfterTheScheduleOrAProjectFieldChanged()
+    Public Sub OpenAndNewAskToSaveOnlyAfterTheScheduleOrAProjectFieldChanged()
         Dim strFile As String = TempFile(".bel")
         Try
             Using frm As frmValveSizer = OpenMainForm()
+                If DalvirixGlobals.Current.ProjectIsDirty Then WhenDialogShows(Of Form)(Sub(f) AnswerNo(f))
                 frm.mnuFileNew.PerformClick()
                 Assert.False(DalvirixGlobals.Current.ProjectIsDirty)
                 Dim sr As ScheduleRow = AddAssembly(frm, "CV2-15-1", "AR24-SR", "V-101", 1)
                 Assert.True(DalvirixGlobals.Current.ProjectIsDirty)
-                ' Cancel on the question keeps the line and opens no file.
+                ' Cancel on the question keeps the line and opens no file, or starts no new project.
                 Dim listShown As New List(Of String)
                 WhenDialogShows(Of Form)(Sub(f) CType(f.CancelButton, Button).PerformClick(), listShown)
                 frm.mnuFileOpen.PerformClick()
-                Assert.Single(listShown)
+                WhenDialogShows(Of Form)(Sub(f) CType(f.CancelButton, Button).PerformClick(), listShown)
+                frm.mnuFileNew.PerformClick()
+                Assert.Equal(2, listShown.Count)
                 Assert.Single(frm.uctDalvirixSchedule.DataManager.GetAllScheduleRows)
 
                 DalvirixGlobals.Current.SaveAsFullPath = strFile

@@ -293,12 +293,15 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
-    Public Sub FileNewAfterAQuantityEditEmptiesTheScheduleWithoutAnError()
+    Public Sub FileNewAfterAQuantityEditAsksToSaveAndNoEmptiesTheScheduleWithoutAnError()
         Using frm As frmValveSizer = OpenSchedule(ThreeAssemblies)
             frm.AlreadyPromptUserToSave = True
             Dim dgv As DataGridView = Water(frm)
             EditCell(dgv, 0, "Qty", "3")
+            Dim listShown As New List(Of String)
+            ProjectFileTests.WhenDialogShows(Of Form)(Sub(f) ProjectFileTests.AnswerNo(f), listShown)
             frm.mnuFileNew.PerformClick()
+            Assert.Single(listShown)
             Application.DoEvents()
             ThrowUiError()
             Assert.Equal(0, dgv.Rows.Count)
