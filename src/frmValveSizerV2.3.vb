@@ -203,7 +203,7 @@ Partial Public Class frmValveSizerV2
         ' file.
         ResetFormAndSchedules()
         LoadBelFile(strFileToOpen)
-        mnuFileSave.Enabled = True
+        mnuFileSave.Enabled = (DalvirixGlobals.Current.SaveAsFullPath <> String.Empty)
     End Sub
 
     Private Sub mnuFileSave_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileSave.Click
@@ -245,7 +245,7 @@ Partial Public Class frmValveSizerV2
         blnSaved = SaveBelFile(strFileToSaveAs, False)
 
         mnuFileSave.Enabled = blnSaved
-        Return False
+        Return blnSaved
     End Function
 
     Private Sub mnuFileExportToExcel_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileExportToExcel.Click
@@ -264,6 +264,7 @@ Partial Public Class frmValveSizerV2
                 frmError.Initialize(strExcelError)
                 frmError.ShowDialog()
                 boolUseExcel = False
+                strExcelError = String.Empty
             End If
 
             strExportFileName = GetExportFileNameFromUser(boolUseExcel, False)
@@ -301,7 +302,7 @@ Partial Public Class frmValveSizerV2
                 ' The intermediate workbook always has the same name in the temp folder, and each
                 ' PDF export overwrites it.
                 Dim fileName As String = DalvirixGlobals.Current.TempFilePath & "\ExportTemp.xls"
-                SaveExportFile(fileName, boolUseExcel, True)
+                If Not SaveExportFile(fileName, boolUseExcel, True) Then Exit Sub
                 strError = CurrentProject.GeneratePdfFromXls(strExportFileName, fileName)
             End If
         End If
@@ -559,16 +560,20 @@ Partial Public Class frmValveSizerV2
                 dblSavedEMAAirDiscountMultiplier = SwXml.GetChildNodeTextAsDouble(xeProperties, "AirDiscountMultiplier", 0)
                 ' A saved multiplier of 0, or a missing element (read with default 0), never
                 ' raises the prompt. Saved 0.450 against a current 0.500 does. Answering No copies
-                ' only the saved water multiplier into the current setting; the air multiplier is
-                ' compared but never restored.
+                ' the saved water multiplier, and a saved air multiplier above 0, into the current
+                ' settings.
                 If (dblSavedAMWaterDiscountMultiplier <> DalvirixGlobals.Current.WaterDiscountMultiplier AndAlso dblSavedAMWaterDiscountMultiplier > 0) OrElse
                      (dblSavedEMAAirDiscountMultiplier <> DalvirixGlobals.Current.AirDiscountMultiplier AndAlso dblSavedEMAAirDiscountMultiplier > 0) Then
                     strDiscountMultiplierWarningMessage = "The discount multiplier used for this schedule is different from the currently set discount multiplier.  " & vbNewLine & vbNewLine
                     strDiscountMultiplierWarningMessage += "Current Discount Multiplier: " & DalvirixGlobals.Current.WaterDiscountMultiplier.ToString("0.000") & vbNewLine & vbNewLine
+                    strDiscountMultiplierWarningMessage += "Current Air Discount Multiplier: " & DalvirixGlobals.Current.AirDiscountMultiplier.ToString("0.000") & vbNewLine & vbNewLine
                     strDiscountMultiplierWarningMessage += "If you keep the current multiplier, the schedule will be updated to use the current multiplier. Do you want to keep the current multiplier?" & vbNewLine
 
                     If SwMessageBox.ShowConfirmMessage(strDiscountMultiplierWarningMessage, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         DalvirixGlobals.Current.WaterDiscountMultiplier = dblSavedAMWaterDiscountMultiplier
+                        If dblSavedEMAAirDiscountMultiplier > 0 Then
+                            DalvirixGlobals.Current.AirDiscountMultiplier = dblSavedEMAAirDiscountMultiplier
+                        End If
                     End If
                 End If
 
@@ -579,8 +584,7 @@ Partial Public Class frmValveSizerV2
             aryScheduleRowsWithMissingCharFields = New List(Of ScheduleRow)
             strError = Me.uctDalvirixSchedule.LoadSchedulesFromXml(Me.WaterAssemblyPartSelector.Valves, xmlDoc, DalvirixGlobals.Current.Region, aryChildWaterValves, aryChildAirDevices, aryScheduleRowsWithMissingCharFields)
             ' Jumps past missing-part handling, the multiplier update and the databinding refresh.
-            ' Only the hourglass reset, the error message and the path and dirty-flag settings
-            ' after ExitPoint still run.
+            ' Only the hourglass reset and the error message after ExitPoint still run.
             If Not strError = String.Empty Then GoTo ExitPoint
 
             If aryScheduleRowsWithMissingCharFields.Count > 0 Then
@@ -613,8 +617,10 @@ ExitPoint:
             DalvirixMessageBox.ShowError(strError)
         End If
 
-        DalvirixGlobals.Current.SaveAsFullPath = strFileFullPath
-        DalvirixGlobals.Current.ProjectIsDirty = False
+        If strError = String.Empty Then
+            DalvirixGlobals.Current.SaveAsFullPath = strFileFullPath
+            DalvirixGlobals.Current.ProjectIsDirty = False
+        End If
     End Sub
 
     Private Sub UpdateDiscountMultipliers()
@@ -650,8 +656,8 @@ ExitPoint:
             filter = "PDF (*.pdf)|*.pdf"
         End If
 
-        ' The counter is found from existing "ScheduleN.ext" files, starting at 1 and ignoring an
-        ' unnumbered "Schedule.ext". If Schedule1.xls and Schedule2.xls exist, the count is 3. It
+        ' The counter is found from existing "iPortal Import N.ext" files, starting at 1. If
+        ' "iPortal Import 1.xls" and "iPortal Import 2.xls" exist, the count is 3. It
         ' is only used in the default name when the project has no name.
         intExportFile = 1
         Dim strFileName As String
@@ -659,7 +665,7 @@ ExitPoint:
             intExportFile = 1
             Dim i As Integer
             For i = 1 To 10000
-                strFileName = strOriginalPath & "\" & "Schedule" & intExportFile.ToString & "." & strFileExt
+                strFileName = strOriginalPath & "\" & "iPortal Import " & intExportFile.ToString & "." & strFileExt
                 If Not SwFile.FileExists(strFileName) Then
                     Exit For
                 Else
@@ -693,6 +699,7 @@ ExitPoint:
             MessageBox.Show(strError, DalvirixGlobals.Current.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
+        Return True
 
     End Function
 
