@@ -721,6 +721,7 @@ prcEnd:
     Private Sub mnuExtrasCustomerInformation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cForm As New frmCustomerInformation()
         cForm.ShowDialog()
+        cForm.Dispose()
 
         'After we close the form we need to update price discounts.
         UpdateDiscountMultipliers()
@@ -816,6 +817,7 @@ prcEnd:
         Dim frmOptions As New frmOptions
         frmOptions.Initialize()
         frmOptions.ShowDialog()
+        frmOptions.Dispose()
 
     End Sub
 
@@ -824,6 +826,7 @@ prcEnd:
         Dim frmCustomerInfo As New frmCustomerInformation
         frmCustomerInfo.Initialize()
         frmCustomerInfo.ShowDialog()
+        frmCustomerInfo.Dispose()
 
         'After we close the form we need to update price discounts.
         UpdateDiscountMultipliers()
@@ -835,6 +838,7 @@ prcEnd:
         Dim frmCustomerInfo As New frmCustomerInformation
         frmCustomerInfo.InitializeForProject(CurrentProject)
         frmCustomerInfo.ShowDialog()
+        frmCustomerInfo.Dispose()
 
         'After we close the form we need to update price discounts.
         UpdateDiscountMultipliers()
@@ -845,6 +849,7 @@ prcEnd:
         Dim frmShippingInfo As New frmShippingInformation
         frmShippingInfo.Initialize(CurrentProject)
         frmShippingInfo.ShowDialog()
+        frmShippingInfo.Dispose()
 
     End Sub
 
@@ -1171,6 +1176,7 @@ prcEnd:
         frmExportBuilder.Initialize()
         SwForm.HourglassOff(Me, False)
         frmExportBuilder.ShowDialog()
+        frmExportBuilder.Dispose()
 
     End Sub
 
@@ -1186,6 +1192,7 @@ prcEnd:
         Dim cForm As New frmCustomerInformation()
         cForm.InitializeForProject(CurrentProject)
         cForm.ShowDialog()
+        cForm.Dispose()
 
         'After we close the form we need to update price discounts.
         UpdateDiscountMultipliers()

@@ -29,12 +29,14 @@ Partial Public Class frmValveSizerV2
         Dim frm As New frmOptions
         frm.Initialize()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub mnuCustomerInformation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCustomerInformation.Click
         Dim frmCustomerInfo As New frmCustomerInformation
         frmCustomerInfo.Initialize()
         frmCustomerInfo.ShowDialog()
+        frmCustomerInfo.Dispose()
         ' Discount multipliers are recalculated after the dialog closes, however it was closed, so
         ' edits to customer data take effect at once.
         UpdateDiscountMultipliers()
@@ -44,6 +46,7 @@ Partial Public Class frmValveSizerV2
         Dim frmCustomerInfo As New frmCustomerInformation
         frmCustomerInfo.InitializeForProject(CurrentProject)
         frmCustomerInfo.ShowDialog()
+        frmCustomerInfo.Dispose()
         UpdateDiscountMultipliers()
     End Sub
 
@@ -51,6 +54,7 @@ Partial Public Class frmValveSizerV2
         Dim frmShipInfo As New frmShippingInformation
         frmShipInfo.Initialize(CurrentProject)
         frmShipInfo.ShowDialog()
+        frmShipInfo.Dispose()
     End Sub
 
     Private Sub mnuShippingEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShippingEmail.Click
@@ -184,6 +188,7 @@ Partial Public Class frmValveSizerV2
     Private Sub mnuHelpContactUs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpContactUs.Click
         Dim frmContactUs As New frmContactUs
         frmContactUs.ShowDialog()
+        frmContactUs.Dispose()
     End Sub
 
     Private Sub mnuHelpCheckPrice_Click(sender As System.Object, e As System.EventArgs) Handles mnuHelpCheckPrice.Click
@@ -367,6 +372,7 @@ Partial Public Class frmValveSizerV2
         frmExportBuilder.Initialize()
         SwForm.HourglassOff(Me)
         frmExportBuilder.ShowDialog()
+        frmExportBuilder.Dispose()
     End Sub
 #End Region
 
@@ -383,6 +389,7 @@ Partial Public Class frmValveSizerV2
         Dim frmCustomerInfo As New frmCustomerInformation
         frmCustomerInfo.InitializeForProject(CurrentProject)
         frmCustomerInfo.ShowDialog()
+        frmCustomerInfo.Dispose()
         UpdateDiscountMultipliers()
     End Sub
 
@@ -491,6 +498,7 @@ Partial Public Class frmValveSizerV2
                 activeModules.Close()
         End Select
         activeModules.Close()
+        activeModules.Dispose()
 
     End Sub
 
