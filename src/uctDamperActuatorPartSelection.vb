@@ -701,20 +701,23 @@ Partial Public Class uctDamperActuatorPartSelection
     End Sub
 
     Private Sub lnkFormulas_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDamperFormulas.LinkClicked
-        Dim thisForm As New frmFormulasDialog
-        thisForm.Initialize()
-        thisForm.ShowDialog()
+        Using thisForm As New frmFormulasDialog
+            thisForm.Initialize()
+            thisForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub lnkRecommendations_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDamperRecommendations.LinkClicked
-        Dim thisForm As New frmRecommendationsDialog
-        thisForm.ShowDialog()
+        Using thisForm As New frmRecommendationsDialog
+            thisForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub lnkTorque_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDamperTorque.LinkClicked
-        Dim thisForm As New frmTorqueLoadingDialog
-        thisForm.Initialize()
-        thisForm.ShowDialog()
+        Using thisForm As New frmTorqueLoadingDialog
+            thisForm.Initialize()
+            thisForm.ShowDialog()
+        End Using
 
     End Sub
 
@@ -765,13 +768,14 @@ Partial Public Class uctDamperActuatorPartSelection
         ' if level is higher, warn and recalculate
         If intFpmLevel > 0 AndAlso Not DalvirixIgnoredSettings.IgnoreFpmLevelChanged Then
 
-            Dim thisForm As New frmMessageWithIgnore
-            thisForm.Message = DalvirixTextTranslations.GetText("lblTorqueValueChanged", "")
-            thisForm.ShowCancel = False
-            Dim result As DialogResult = thisForm.ShowDialog
+            Using thisForm As New frmMessageWithIgnore
+                thisForm.Message = DalvirixTextTranslations.GetText("lblTorqueValueChanged", "")
+                thisForm.ShowCancel = False
+                Dim result As DialogResult = thisForm.ShowDialog
 
-            ' The dialog's checkbox decides whether later level changes warn again.
-            DalvirixIgnoredSettings.IgnoreFpmLevelChanged = thisForm.chkConfirmAsk.Checked
+                ' The dialog's checkbox decides whether later level changes warn again.
+                DalvirixIgnoredSettings.IgnoreFpmLevelChanged = thisForm.chkConfirmAsk.Checked
+            End Using
 
         End If
 
@@ -1303,8 +1307,8 @@ Partial Public Class uctDamperActuatorPartSelection
                     ' in a 60 to 90 band.
                     drs = Me.TorqueChartTable.Select(
                     "ActuatorFamily = " & productLine &
-                    " AND (MinTorque < " & Value &
-                    " And MaxTorque >= " & Value & ")" &
+                    " AND (MinTorque < " & Value.ToString(System.Globalization.CultureInfo.InvariantCulture) &
+                    " And MaxTorque >= " & Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")" &
                     " AND ActiveDate <= " & SwString.StrSqlParam(DateTime.Now, False, True))
 
 
@@ -1719,12 +1723,12 @@ Partial Public Class uctDamperActuatorPartSelection
                     Select Case strValue
                         Case "1"
                             ' Run time bands on stored seconds: 1 is 23 or less, 2 is above 23 up
-                            ' to 41, and 3 is the listed values or above 41.
+                            ' to 42, and 3 is the listed values or above 42.
                             Return AppendFilter(strFilter, strColumnName & " <= 23")
                         Case "2"
-                            Return AppendFilter(strFilter, "(" & strColumnName & " > 23 AND " & strColumnName & " <= 41)")
+                            Return AppendFilter(strFilter, "(" & strColumnName & " > 23 AND " & strColumnName & " <= 42)")
                         Case "3"
-                            Return AppendFilter(strFilter, "(" & strColumnName & " IN (28,31,34,36,37) OR " & strColumnName & " > 41)")
+                            Return AppendFilter(strFilter, "(" & strColumnName & " IN (28,31,34,36,37) OR " & strColumnName & " > 42)")
                     End Select
 
             End Select
@@ -2003,23 +2007,25 @@ Partial Public Class uctDamperActuatorPartSelection
             If Not DalvirixIgnoredSettings.IgnoreZgBracket AndAlso (productLine = "AF" OrElse productLine = "AFB" _
             OrElse productLine = "GM") Then
 
-                Dim thisForm As New frmDamperActuatorZgBracket
-                Dim result As DialogResult = thisForm.ShowDialog()
+                Using thisForm As New frmDamperActuatorZgBracket
+                    Dim result As DialogResult = thisForm.ShowDialog()
 
-                DalvirixIgnoredSettings.IgnoreZgBracket = thisForm.chkConfirmAsk.Checked
-                addZg102 = thisForm.chkAddZg102.Checked
+                    DalvirixIgnoredSettings.IgnoreZgBracket = thisForm.chkConfirmAsk.Checked
+                    addZg102 = thisForm.chkAddZg102.Checked
+                End Using
             End If
         End If
 
         Dim damperActuatorParams As DamperActuatorParameters = GetParameters()
         If chkJackshaft.Checked Then
-            Dim jackshaftForm As New frmDamperActuatorJackshaft
-            jackshaftForm.Initialize(drAct)
-            ' Cancelling the jackshaft dialog stops the add.
-            If jackshaftForm.ShowDialog = DialogResult.Cancel Then
-                Exit Sub
-            End If
-            damperActuatorParams.JackshaftConfiguration = jackshaftForm.JackshaftConfiguration()
+            Using jackshaftForm As New frmDamperActuatorJackshaft
+                jackshaftForm.Initialize(drAct)
+                ' Cancelling the jackshaft dialog stops the add.
+                If jackshaftForm.ShowDialog = DialogResult.Cancel Then
+                    Exit Sub
+                End If
+                damperActuatorParams.JackshaftConfiguration = jackshaftForm.JackshaftConfiguration()
+            End Using
         End If
 
         ScheduleManager.AddDamperActuatorToSchedule(drAct, damperActuatorParams, addZg102)
@@ -2029,7 +2035,8 @@ Partial Public Class uctDamperActuatorPartSelection
 
     Private Sub btnUpdateSchedule_Click(ByVal sender As Object, e As EventArgs) Handles btnDamperUpdateSchedule.Click
         ' This needs a selected row. The button is enabled only after EditScheduleRow.
-        Dim dr As DataRow = DirectCast(dgvActuators.SelectedRows(0).DataBoundItem, DataRowView).Row
+        Dim dr As DataRow = Me.GetDamperActuatorRow()
+        If dr Is Nothing Then Exit Sub
         ScheduleManager.UpdateCurrentDamperActuatorScheduleRow(dr, GetParameters())
     End Sub
 
