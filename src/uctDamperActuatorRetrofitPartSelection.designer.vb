@@ -725,7 +725,7 @@ Partial Class uctDamperActuatorRetrofitPartSelection
         Me.lblValveModelNumber.Name = "lblValveModelNumber"
         Me.lblValveModelNumber.Size = New System.Drawing.Size(176, 13)
         Me.lblValveModelNumber.TabIndex = 9
-        Me.lblValveModelNumber.Text = "Número de modelo de la válvula"
+        Me.lblValveModelNumber.Text = "Valve Model Number:"
         Me.lblValveModelNumber.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'txtValveDescAndConfig
