@@ -229,6 +229,7 @@ Partial Public Class uctPipingPackagePartSelector
                 ' wide.
                 Dim tempObj As New Bitmap(bmpThis, Convert.ToInt32(bmpThis.Width * mvarWRatio), _
                 Convert.ToInt32(bmpThis.Height * mvarHRatio))
+                bmpThis.Dispose()
                 Return tempObj
             Else
                 Return Nothing
@@ -717,9 +718,8 @@ Partial Public Class uctPipingPackagePartSelector
     End Sub
 
     ''' <summary>
-    ''' The same parameter object is reused for every checked component. Fields that a later
-    ''' component does not set keep the earlier component's values; for example, a hose keeps
-    ''' the previous tail size and venturi number.
+    ''' A new parameter object is built for every checked component, so no component
+    ''' carries values set for an earlier one.
     ''' </summary>
     Private Function AddComponentsToSchedule(boolAddNewRow As Boolean) As Boolean
         Dim dblGpm As Double = 0
@@ -785,6 +785,7 @@ Partial Public Class uctPipingPackagePartSelector
             End Select
 
             If chkComponent.Checked Then
+                ppp = New PipingPackageParameters
                 Dim item As PipingComboItem = DirectCast(cbxBody.SelectedItem, PipingComboItem)
                 Dim item2 As PipingComboItem = DirectCast(cbxTail.SelectedItem, PipingComboItem)
                 ' The loop index becomes the box number for separate components: 1 isolation
@@ -807,7 +808,7 @@ Partial Public Class uctPipingPackagePartSelector
                         "TailType = '" & item2.FittingType & "' AND " & _
                         "PTPort = " & System.Convert.ToByte(chkPtPort.Checked) & " AND " & _
                         "Extension = " & System.Convert.ToByte(chkExtensions.Checked) & " AND " & _
-                         "Venturi = " & thisVenturi.ToString("F2")
+                         "Venturi = " & thisVenturi.ToString("F2", System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         dvPiping.RowFilter = "Region = 1 AND PartType = '" & pcType.ToString() & "'" & " AND " & _
                         "BodySize = " & item.SizeInt & " AND " & _
@@ -820,19 +821,21 @@ Partial Public Class uctPipingPackagePartSelector
                 End If
 
                 ' This message is shown for any component type, not only the balance valve.
-                ' Exit Function returns False, and components already added on earlier passes
-                ' stay in the schedule.
+                ' The function returns whether any part added on earlier passes is fabricated,
+                ' and those components stay in the schedule.
                 If dvPiping.Count = 0 Then
                     Dim strError As String = DalvirixTextTranslations.GetText("errNoMbv", "No matching Manual Balance Valve found for query parameters")
                     DalvirixMessageBox.ShowMessage(strError)
-                    Exit Function
+                    Return boolNonStandard
                 End If
 
                 'Fill the piping package parameter class with the appropriate
                 'values, then add those elements to the schedule as either 
                 'standard or as custom transactional records
                 ppp.PipingComponentType = CStr(dvPiping(0)("PartType"))
-                ppp.PipingComponentUnitPrice = CDbl(dvPiping(0)("ListPrice"))
+                If Not IsDBNull(dvPiping(0)("ListPrice")) Then
+                    ppp.PipingComponentUnitPrice = CDbl(dvPiping(0)("ListPrice"))
+                End If
                 If boolIsHose Then
                     ppp.PipingComponentBodySize = CInt(dvPiping(0)("PipeSize"))
                     ppp.PipingComponentHoseSize = CInt(dvPiping(0)("PipeLength"))
