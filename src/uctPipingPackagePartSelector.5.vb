@@ -191,7 +191,9 @@ Partial Public Class uctPipingPackagePartSelector
         cbxCoilSize.Items.Clear()
         cbxCoilSize.Text = String.Empty
 
-        SelectedRunOutPipeSize = CType(cbxRunOutPipeSize.SelectedItem, PipingComboItem).SizeInt ' Set the valve component's box1 size reference
+        If cbxRunOutPipeSize.SelectedIndex > -1 Then
+            SelectedRunOutPipeSize = CType(cbxRunOutPipeSize.SelectedItem, PipingComboItem).SizeInt ' Set the valve component's box1 size reference
+        End If
 
         Dim EndRange As ComponentEndSizeRanges
         ' The coil size range follows the position of the run-out pipe in its list. For example,
@@ -543,6 +545,9 @@ Partial Public Class uctPipingPackagePartSelector
     Private Sub ComponentOnlyBodyEndChanged(ByVal intComponentType As PipingComponentTypes, ByVal cbxBodyEnd As ComboBox, ByVal cbxTailEnd As ComboBox, ByVal chkExtensions As CheckBox, ByVal chkPtPort As CheckBox)
         cbxTailEnd.Items.Clear()
         cbxTailEnd.Text = ""
+        If cbxBodyEnd.SelectedIndex < 0 Then
+            Exit Sub
+        End If
         Dim intSelectedBodyEndSize As Integer = CType(cbxBodyEnd.SelectedItem, PipingComboItem).SizeInt
 
         ' Tail end choices depend on the selected body end size, which is passed both as the base
