@@ -528,7 +528,7 @@ Partial Public Class uctPipingPackagePartSelector
         If InStrRev(thisValvePartNumber, "B") = thisValvePartNumber.Length Then thisValvePartNumber = Strings.Left(thisValvePartNumber, thisValvePartNumber.Length - 1)
         ' Single quotes are doubled so a part number containing one still forms a valid DataView
         ' RowFilter literal.
-        Dim filterString As String = "ValveMfgPartNumber = '" + Replace(thisValvePartNumber, "'", "''") + "' AND mbvSize = " + CStr(thisMbvSize) + " AND (GpmMin <= " + CStr(userGPM) + " AND GpmMax >= " + CStr(userGPM) + ")"
+        Dim filterString As String = "ValveMfgPartNumber = '" + Replace(thisValvePartNumber, "'", "''") + "' AND mbvSize = " + CStr(thisMbvSize) + " AND (GpmMin <= " + userGPM.ToString(System.Globalization.CultureInfo.InvariantCulture) + " AND GpmMax >= " + userGPM.ToString(System.Globalization.CultureInfo.InvariantCulture) + ")"
         Dim dv As DataView = MbvVenturiDataTable.DefaultView
         dv.RowFilter = filterString
         ' No venturi row for this part, MBV size and flow returns 0.0; when several ranges cover

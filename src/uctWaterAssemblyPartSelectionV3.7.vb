@@ -87,9 +87,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 If ButterflyControlSelected Then
                     ' Rows match when their control rating is in the window. Rows with
                     ' ValveBodyStyle other than 10 still qualify on ValveCvRating.
-                    strCVFilter = "((" & cstrCvControlField & " >= " & dblMinCVCalc & " AND " & cstrCvControlField & " <= " & dblMaxCVCalc & ") OR (ValveBodyStyle <> 10 AND " & cstrCVField & " >= " & dblMinCVCalc & " AND " & cstrCVField & " <= " & dblMaxCVCalc & "))"
+                    strCVFilter = "((" & cstrCvControlField & " >= " & dblMinCVCalc.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND " & cstrCvControlField & " <= " & dblMaxCVCalc.ToString(System.Globalization.CultureInfo.InvariantCulture) & ") OR (ValveBodyStyle <> 10 AND " & cstrCVField & " >= " & dblMinCVCalc.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND " & cstrCVField & " <= " & dblMaxCVCalc.ToString(System.Globalization.CultureInfo.InvariantCulture) & "))"
                 Else
-                    strCVFilter = "(" & cstrCVField & " >= " & dblMinCVCalc & " AND " & cstrCVField & " <= " & dblMaxCVCalc & ")"
+                    strCVFilter = "(" & cstrCVField & " >= " & dblMinCVCalc.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND " & cstrCVField & " <= " & dblMaxCVCalc.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                 End If
 
                 strFilter = AppendFilter(strFilter, strCVFilter)
@@ -100,7 +100,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                     ' The second circuit's upper bound uses the same 120% rule rounded up to one
                     ' decimal, so CvS2 5 gives 6.0.
                     Dim dblMaxCvCalcS2 As Double = Math.Ceiling(dblCvS2 * 1.2 * 10) / 10
-                    strCVS2Filter = "(" & cstrValveCv60 & " >= " & dblCalcFlowS2 & " And " & cstrValveCv60 & " <= " & dblMaxCvCalcS2 & ")"
+                    strCVS2Filter = "(" & cstrValveCv60 & " >= " & dblCalcFlowS2.ToString(System.Globalization.CultureInfo.InvariantCulture) & " And " & cstrValveCv60 & " <= " & dblMaxCvCalcS2.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                     strFilter = AppendFilter(strFilter, strCVS2Filter)
                 End If
             End If
@@ -110,8 +110,8 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         If SelectedMedium = ValveMedium.Steam And DifferentialPressure > 0 Then
             ' A zero or NULL maximum inlet pressure passes the filter, so rows without a rating
             ' are not dropped.
-            strFilter = AppendFilter(strFilter, "(ActuatorValveMaxInletPressure = 0 Or ActuatorValveMaxInletPressure Is NULL Or ActuatorValveMaxInletPressure >= " & DifferentialPressure & ")")
-            strFilter = AppendFilter(strFilter, "(ValveMaxInletPressure = 0 Or ValveMaxInletPressure Is NULL Or ValveMaxInletPressure >= " & DifferentialPressure & ")")
+            strFilter = AppendFilter(strFilter, "(ActuatorValveMaxInletPressure = 0 Or ActuatorValveMaxInletPressure Is NULL Or ActuatorValveMaxInletPressure >= " & DifferentialPressure.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")")
+            strFilter = AppendFilter(strFilter, "(ValveMaxInletPressure = 0 Or ValveMaxInletPressure Is NULL Or ValveMaxInletPressure >= " & DifferentialPressure.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")")
         End If
 
         If SelectedMedium = ValveMedium.Water AndAlso DifferentialPressure > 0 Then
@@ -124,7 +124,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
             ' This expression is evaluated per row: the required limit is coefficient × (flow /
             ' ValveCvRating)². For flow 10 and Cv 5 that is 4, or 400 in the EU where the
             ' coefficient is 100. Rows with a zero limit always pass.
-            strFilter = AppendFilter(strFilter, "(ValveMaxDiffPressureLiquid >= " & coefficient & "*(" & dblCalcFlow & "/ValveCvRating * " & dblCalcFlow & "/ValveCvRating) Or ValveMaxDiffPressureLiquid = 0)")
+            strFilter = AppendFilter(strFilter, "(ValveMaxDiffPressureLiquid >= " & coefficient & "*(" & dblCalcFlow.ToString(System.Globalization.CultureInfo.InvariantCulture) & "/ValveCvRating * " & dblCalcFlow.ToString(System.Globalization.CultureInfo.InvariantCulture) & "/ValveCvRating) Or ValveMaxDiffPressureLiquid = 0)")
         End If
 
         Return strFilter
@@ -333,11 +333,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
                 If valveType = ValveBodyStyle.PIQCV Then
                         strFilter = "(" & strFilter
-                        strFilter = AppendFilter(strFilter, "(ValveVNomPiqcv >= " & dblCalcFlowFromUnitM3h & " AND (ValveVMaxPos1) <=" & dblCalcFlowFromUnitM3h & "))")
+                        strFilter = AppendFilter(strFilter, "(ValveVNomPiqcv >= " & dblCalcFlowFromUnitM3h.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND (ValveVMaxPos1) <=" & dblCalcFlowFromUnitM3h.ToString(System.Globalization.CultureInfo.InvariantCulture) & "))")
 
                     ElseIf valveType = ValveBodyStyle.PIFLV Then
                         strFilter = "(" & strFilter
-                        strFilter = AppendFilter(strFilter, "(" & dblCalcFlowFromUnitM3h & " >= ValvePiflvExtended) AND (" & dblCalcFlowFromUnitM3h & " <= ValveVnomPiqcv * 1.1))")
+                        strFilter = AppendFilter(strFilter, "(" & dblCalcFlowFromUnitM3h.ToString(System.Globalization.CultureInfo.InvariantCulture) & " >= ValvePiflvExtended) AND (" & dblCalcFlowFromUnitM3h.ToString(System.Globalization.CultureInfo.InvariantCulture) & " <= ValveVnomPiqcv * 1.1))")
                         ' Within two L/s bands, this one part number is excluded.
                         If (1140 <= dblCalcFlowFromUnitM3h AndAlso dblCalcFlowFromUnitM3h <= 1234) Or (1425 <= dblCalcFlowFromUnitM3h AndAlso dblCalcFlowFromUnitM3h <= 1430) Then
                             strFilter = AppendFilter(strFilter, "MfgPartNumber <> 'C215QFL-F'")
@@ -363,13 +363,13 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                         End If
 
                         strFilter = "(" & strFilter
-                        strFilter = AppendFilter(strFilter, "(ValveVNomPi6wccv >= " & dblCalcFlowFromBiggerFlowUnitFordV0 & " AND ValveV0 <= " & dblCalcFlowFromSmallerFlowUnitFordV0 & "))")
+                        strFilter = AppendFilter(strFilter, "(ValveVNomPi6wccv >= " & dblCalcFlowFromBiggerFlowUnitFordV0.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND ValveV0 <= " & dblCalcFlowFromSmallerFlowUnitFordV0.ToString(System.Globalization.CultureInfo.InvariantCulture) & "))")
                     Else
                         strFilter = "(" & strFilter
                         ' A valve fits when the compared flow lies between ValveVnomCoefficient ×
                         ' ValveFlow and ValveFlow.
-                        strFilter = AppendFilter(strFilter, "(ValveFlow >= " & dblCalcFlow _
-                                                     & " AND " & "(ValveVnomCoefficient * ValveFlow) <= " & dblCalcFlow & "))")
+                        strFilter = AppendFilter(strFilter, "(ValveFlow >= " & dblCalcFlow.ToString(System.Globalization.CultureInfo.InvariantCulture) _
+                                                     & " AND " & "(ValveVnomCoefficient * ValveFlow) <= " & dblCalcFlow.ToString(System.Globalization.CultureInfo.InvariantCulture) & "))")
                     End If
 
             End If
@@ -542,7 +542,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
         'check the MAX Pressure when selecting steam
         If ApplicationMode = ValveApplicationMode.Steam And DifferentialPressure > 0 Then
-            strFilter = AppendFilter(strFilter, "(MaxInletPressure = 0 OR MaxInletPressure IS NULL OR MaxInletPressure >= " & DifferentialPressure & ")")
+            strFilter = AppendFilter(strFilter, "(MaxInletPressure = 0 OR MaxInletPressure IS NULL OR MaxInletPressure >= " & DifferentialPressure.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")")
         End If
 
         'check the MAX Pressure when selecting water of EU 
@@ -552,7 +552,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
             ' The minimum differential pressure is (Flow / ValveCvRating)² × 100 for the selected
             ' valve row. For Flow 8 and Cv 4 that is 400.
             Dim dblMinDPValue As Double = (Flow / dblValveCvRating) ^ 2 * 100
-            strFilter = AppendFilter(strFilter, "(ValveMaxDifferentialPressure = 0 OR ValveMaxDifferentialPressure IS NULL OR ValveMaxDifferentialPressure >= " & dblMinDPValue & " )")
+            strFilter = AppendFilter(strFilter, "(ValveMaxDifferentialPressure = 0 OR ValveMaxDifferentialPressure IS NULL OR ValveMaxDifferentialPressure >= " & dblMinDPValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " )")
         End If
 
         Return strFilter
