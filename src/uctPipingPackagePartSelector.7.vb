@@ -386,7 +386,6 @@ Partial Public Class uctPipingPackagePartSelector
                     Case 0
                         Me.pnlBox6a.Enabled = False
                         Me.pnlBox6a.Visible = False
-                        Me.pnlBox6a.Visible = True
 
                     Case 1
                         Me.pnlBox6a.Enabled = True
