@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports Aldenor.Dalvirix.Data
 Imports Aldenor.Windows.Forms
@@ -70,7 +71,7 @@ Public Class uctQuickQuote
         ' a schedule row. Clear is only useful while a filter is applied.
         Me.btnQuickQuoteAdd.Enabled = (SwDataGridView.SelectedRowIndex(Me.dgvQuickQuote) > -1)
         Me.btnUpdate.Enabled = (Me.drSRow IsNot Nothing)
-        Me.btnClear.Enabled = (Me.vwQuickQuoteView.RowFilter <> String.Empty)
+        Me.btnClear.Enabled = (Me.vwQuickQuoteView IsNot Nothing AndAlso Me.vwQuickQuoteView.RowFilter <> String.Empty)
     End Sub
 
     Private Sub RefilterDataGridView(ByVal strFilter As String)
@@ -85,6 +86,7 @@ Public Class uctQuickQuote
             If word <> "" Then
                 ' Inside a DataView LIKE pattern, % and * are wildcards; wrapping them in brackets
                 ' makes them match literally, so "50%" becomes "50[%]".
+                word = Regex.Replace(word, "[\[\]]", "[$0]")
                 If word.Contains("%") Then
                     word = word.Replace("%", "[%]")
                 End If
@@ -264,6 +266,7 @@ Public Class uctQuickQuote
             Case Else
                 Return
         End Select
+        If Me.dgvQuickQuote.SelectedRows.Count = 0 Then Return
         Me.dgvQuickQuote.FirstDisplayedScrollingRowIndex = Me.dgvQuickQuote.SelectedRows(0).Index
 
         ' Must be set before EnableDisableControls so that Update becomes enabled.
