@@ -493,6 +493,7 @@ Partial Public Class uctWaterAssemblyPartSelection
                 Continue For
             Else
                 intGridIndex = row.Index
+                Exit For
             End If
         Next
         ' If our first row is -1, we didn't find our group key anywhere, so quit
