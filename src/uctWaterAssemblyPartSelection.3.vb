@@ -470,9 +470,10 @@ Partial Public Class uctWaterAssemblyPartSelection
 
         ' Text is written only when the value differs, because each write raises
         ' txtCv_TextChanged.
-        If Kvs <> recalculatedCv Then
+        Dim displayedCv As Double = Math.Round(DalvirixGlobals.Current.Units.ConvertFlowCoefficientForDisplay(recalculatedCv), 2, MidpointRounding.AwayFromZero)
+        If Kvs <> displayedCv Then
             ' The value is converted for display and written with two decimals.
-            txtCv.Text = DalvirixGlobals.Current.Units.ConvertFlowCoefficientForDisplay(recalculatedCv).ToString("F2")
+            txtCv.Text = displayedCv.ToString("F2")
         End If
     End Sub
 
