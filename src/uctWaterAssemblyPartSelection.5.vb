@@ -295,6 +295,7 @@ Partial Public Class uctWaterAssemblyPartSelection
             Dim ret As System.Windows.Forms.DialogResult = dlg.ShowDialog()
             ' The "don't ask" choice is saved even when the user cancels.
             DalvirixIgnoredSettings.IgnoreNoDiscWarning = dlg.chkConfirmAsk.Checked
+            dlg.Dispose()
             ' Cancel stops the add, so nothing reaches the schedule.
             If ret = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
           End If
@@ -318,6 +319,7 @@ Partial Public Class uctWaterAssemblyPartSelection
 
             ' update settings
             DalvirixIgnoredSettings.IgnorePipingInfo = dlg.chkConfirmAsk.Checked
+            dlg.Dispose()
           End If
         End If
 
@@ -342,6 +344,7 @@ Partial Public Class uctWaterAssemblyPartSelection
         ScheduleManager.AddLaActuatorAssemblyToSchedule(Me)
       End If
     End If
+    dlg.Dispose()
 
   End Sub
 
@@ -441,7 +444,7 @@ Partial Public Class uctWaterAssemblyPartSelection
   End Sub
 
   Private Sub btnAddAssemblyManually_Click(sender As Object, e As EventArgs) Handles btnAddAssemblyManually.Click
-    Dim frm As New frmManuallySelectValveActuator
+    Using frm As New frmManuallySelectValveActuator
     frm.Initialize(Valves)
     Dim valveRow As DataRow
     Dim actuatorRow As DataRow
@@ -469,6 +472,7 @@ Partial Public Class uctWaterAssemblyPartSelection
       AddToSchedule(valveRow, actuatorRow, sched)
 
     End If
+    End Using
   End Sub
 
 #End Region

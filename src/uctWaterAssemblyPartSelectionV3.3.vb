@@ -113,7 +113,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     End Sub
 
     Private Sub btnAddAssemblyManually_Click(sender As Object, e As EventArgs) Handles btnAddAssemblyManually.Click
-        Dim frmManualSelect As New frmManuallySelectValveActuator
+        Using frmManualSelect As New frmManuallySelectValveActuator
         frmManualSelect.Initialize(Valves)
         If frmManualSelect.ShowDialog() <> DialogResult.OK Then Return
         Dim actuator As DataRow = DirectCast(frmManualSelect.cbxActuators.SelectedItem, DataRowView).Row
@@ -122,6 +122,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
             Case DalvirixTextTranslations.GetText("tpSteam", "") : AddToSchedule(frmManualSelect.SelectedValveRow, actuator, ScheduleTableName.Steam)
             Case DalvirixTextTranslations.GetText("tpPressureIndependent", "") : AddToSchedule(frmManualSelect.SelectedValveRow, actuator, ScheduleTableName.PressureIndependent)
         End Select
+        End Using
     End Sub
 
     ''' <summary>
@@ -136,6 +137,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 Dim frm As New frmNoDiscWarning()
                 Dim answer As DialogResult = frm.ShowDialog()
                 DalvirixIgnoredSettings.IgnoreNoDiscWarning = frm.chkConfirmAsk.Checked
+                frm.Dispose()
                 If answer = DialogResult.Cancel Then Return
             End If
         End If
