@@ -248,8 +248,8 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
         If NoValveTypesSelected = False Then
 
-            If txtFlow.Text <> String.Empty Then
-                ' txtFlow must hold text CDbl can parse, or an InvalidCastException is raised.
+            If txtFlow.Text <> String.Empty AndAlso IsNumeric(txtFlow.Text) Then
+                ' Text in txtFlow that CDbl cannot parse is left as typed and is not converted.
                 ' The value is converted from PreviousWaterUnits to the new display unit so
                 ' the same physical flow is kept.
                 Dim lngFlow As Double = CDbl(txtFlow.Text.ToString)
@@ -257,7 +257,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 txtFlow.Text = lngFlow.ToString
             End If
 
-            If txtFlowS2.Text <> String.Empty Then
+            If txtFlowS2.Text <> String.Empty AndAlso IsNumeric(txtFlowS2.Text) Then
                 Dim lngFlow As Double = CDbl(txtFlowS2.Text.ToString)
                 lngFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(lngFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
                 txtFlowS2.Text = lngFlow.ToString

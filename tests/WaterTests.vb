@@ -109,6 +109,12 @@ Public Class WaterTests
             Enter(sel, ValveApplicationMode.Water, "", "", "6")
             Assert.Equal("6", Find(Of TextBox)(sel, "txtCv").Text)
             Assert.All(sel.Valves.ValveDataView.Cast(Of DataRowView), Sub(r) Assert.InRange(CDbl(r("ValveCvRating")), 3.6, 7.2))
+
+            ' With a valve type ticked, a unit change leaves a flow that is only a decimal point as typed.
+            sel.PreselectionItems.First(Function(p) p.Style = ValveBodyStyle.Globe).CheckBox.Checked = True
+            Find(Of TextBox)(sel, "txtFlow").Text = "."
+            Guard(Sub() sel.UnitsChanged())
+            Assert.Equal(".", Find(Of TextBox)(sel, "txtFlow").Text)
         End Using
     End Sub
 
