@@ -521,7 +521,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 If CInt(Valves.GetValveBodyStyleForValve(SelectedValveMfgPartNumber)) = 17 AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
                     strFilter = AppendFilter(strFilter, "ActuatorSignalRange LIKE '%150%'")
                 ElseIf CInt(Valves.GetValveBodyStyleForValve(SelectedValveMfgPartNumber)) = 16 AndAlso Valves.GetIntegerValueForValve(SelectedValveMfgPartNumber, "ValvePattern") = 5 Then
-                    ActuatorsDataView.RowFilter = "ActuatorSignalRange LIKE '%150%' OR ActuatorSignalRange LIKE '%200%'"
+                    strFilter = AppendFilter(strFilter, "(ActuatorSignalRange LIKE '%150%' OR ActuatorSignalRange LIKE '%200%')")
                 End If
             End If
         End If
@@ -754,6 +754,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
     Private Sub OutletPressureChanged()
         CalculateKvCv()
+        CalculateKvCvS2()
         FilterValves()
     End Sub
 
