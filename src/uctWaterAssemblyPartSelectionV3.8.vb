@@ -565,7 +565,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 dEffDpv = Math.Round(dEffDpv, 1)
                 dr(dtcol.ColumnName) = dEffDpv
 
-                If CountOfSelectedValveTypes = 1 AndAlso SixWayCcvTypeSelected Then
+                If CountOfSelectedValveTypes = 1 AndAlso SixWayCcvTypeSelected AndAlso dgvValves.Rows.Count > 0 Then
                     'find CCV type valve to use for sequence 2 calcs
                     Dim dgvr As DataGridViewRow = dgvValves.Rows(0)
                     Dim strPartNumber As String = dgvr.Cells(dtcol.ColumnName).FormattedValue.ToString
