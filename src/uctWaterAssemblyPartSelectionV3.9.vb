@@ -145,13 +145,14 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
           End If
 
         Next
-        dtValves.Rows(intNextRow).Delete()
+        dtValves.Rows.RemoveAt(intNextRow)
         ' The group table is deleted at the same index to keep it parallel with the valve table.
-        dtValvesGroups.Rows(intNextRow).Delete()
+        dtValvesGroups.Rows.RemoveAt(intNextRow)
+        intNextRow = i
 
       End If
 
-      ' The loop advances one row whether or not a merge happened.
+      ' The loop advances one row only when no merge happened, so a merged row is compared again.
       i = intNextRow
 
     Loop
@@ -346,7 +347,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         Dim dblMax As Double = 0.0
 
         Dim strVlvName As String = arrRecCols(1).Value.Item(0).Name
-        Dim strVlvBody As String = CStr(rwIrv.Cells(strVlvName).Value)
+        Dim strVlvBody As String = SwString.StrSplitToList(CStr(rwIrv.Cells(strVlvName).Value), ",").Item(0)
         Dim VlvBody As ValvePattern = CType(Valves.GetIntegerValueForValve(strVlvBody, "ValveBodyStyle"), ValvePattern)
         If VlvBody = ValvePattern.TwoWay OrElse VlvBody = ValvePattern.SixWay Then
           dblMax = dblAvg * 1.02
@@ -387,7 +388,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
       End If
 
-      If lstKeyIndex = 0 Then Return
+      If lstKeyIndex = 0 Then Continue For
 
       ' The neighbours of the chosen slot are always marked orange. The index is only 1 or 2 here,
       ' so slots 0 to 3 stay in bounds.
