@@ -14,11 +14,11 @@ Public Class DalvirixButterflyTable
                 Return mvarButterflyTable
             End If
 
-            Const strSP_TRIM_ADP_PART_INFO As String = "SELECT * FROM ButterflyValveFlowChart"
+            Const strSELECT As String = "SELECT * FROM ButterflyValveFlowChart"
             Dim strErrMsg As String = String.Empty
             ' A result of Nothing is not cached, so the next access queries the database
             ' again.
-            mvarButterflyTable = DalvirixGlobals.Current.DalvirixConnection.ExecuteDataTable(strSP_TRIM_ADP_PART_INFO, "Butterfly", strErrMsg)
+            mvarButterflyTable = DalvirixGlobals.Current.DalvirixConnection.ExecuteDataTable(strSELECT, "Butterfly", strErrMsg)
             Return mvarButterflyTable
         End Get
     End Property
@@ -97,13 +97,13 @@ Public Class DalvirixComboBox
 
         ' Captured before the reload, because loading replaces the items and resets the
         ' selection.
-        Dim obj2 As Object = cbx.SelectedValue
+        Dim objSaveSelectedValue As Object = cbx.SelectedValue
         Dim intSaveSelectedIndex As Integer = cbx.SelectedIndex
         partSelector.LoadDropDownFromLookUpTable(cbx, DalvirixPartSelector.GetFilteredLookupTable(strEnumerationName, lst))
         ' The old choice is restored only if it was not at index 0 and its value survives the
         ' new filter. CInt requires the selected value to be numeric.
-        If Not obj2 Is Nothing AndAlso intSaveSelectedIndex <> 0 AndAlso lst.Contains(CInt(obj2)) Then
-            cbx.SelectedValue = obj2
+        If Not objSaveSelectedValue Is Nothing AndAlso intSaveSelectedIndex <> 0 AndAlso lst.Contains(CInt(objSaveSelectedValue)) Then
+            cbx.SelectedValue = objSaveSelectedValue
         End If
     End Sub
     ''' <summary>

@@ -60,13 +60,13 @@ Public Class DalvirixTable
 
                 If dt.Columns(col).DataType Is GetType(Int32) Then
                     Dim intValue As Integer = SwDataRow.GetIntegerValue(row, col, 0, 0)
-                    Dim select0 As LookUpValue = table.FindByValue(intValue)
+                    Dim lupValue As LookUpValue = table.FindByValue(intValue)
                     ' An unmatched code leaves the Text cell DBNull here, while the string
                     ' branch below writes an empty string.
-                    If select0 Is Nothing Then
+                    If lupValue Is Nothing Then
                         Continue For
                     End If
-                    row.Item(col & "Text") = select0.GetDisplayText()
+                    row.Item(col & "Text") = lupValue.GetDisplayText()
                 Else
                     Dim strValues As String = SwDataRow.GetStringValue(row, col, "", "")
                     ' Multi-value cells hold codes wrapped in bars: "|3||7|" becomes "|3;7|",
@@ -81,14 +81,14 @@ Public Class DalvirixTable
                             Continue For
                         End If
 
-                        Dim select0 As LookUpValue = table.FindByValue(intValue)
-                        If select0 Is Nothing Then
+                        Dim lupValue As LookUpValue = table.FindByValue(intValue)
+                        If lupValue Is Nothing Then
                             Continue For
                         End If
                         If strDisplayText <> String.Empty Then
                             strDisplayText &= ", "
                         End If
-                        strDisplayText &= select0.GetDisplayText()
+                        strDisplayText &= lupValue.GetDisplayText()
                     Next
                     row.Item(col & "Text") = strDisplayText
                 End If
@@ -112,11 +112,11 @@ Public Class DalvirixTable
         For Each row As DataRow In dt.Rows
 
             Dim intValue As Integer = SwDataRow.GetIntegerValue(row, strColumnName, 0, 0)
-            Dim select0 As LookUpValue = table.FindByValue(intValue)
-            If select0 Is Nothing Then
+            Dim lupValue As LookUpValue = table.FindByValue(intValue)
+            If lupValue Is Nothing Then
                 Continue For
             End If
-            row.Item(strNewColumnName) = select0.GetDisplayText()
+            row.Item(strNewColumnName) = lupValue.GetDisplayText()
         Next
     End Sub
 

@@ -441,7 +441,7 @@ Public Class TorqueUnits
     ''' in-lbs gives 11.29848 Nm, and 1 Nm gives about 8.85 in-lbs.
     ''' </summary>
     Public Function GetConversionFactor(intFromUnit As Units, intToUnit As Units) As Double
-        Const ftm_lbs_FACTOR As Double = 0.1129848
+        Const inlbs_Nm_FACTOR As Double = 0.1129848
         If intFromUnit = intToUnit Then
             Return 1
         End If
@@ -452,7 +452,7 @@ Public Class TorqueUnits
             Case Units.inlbs
                 Select Case intToUnit
                     Case Units.Nm
-                        Return ftm_lbs_FACTOR
+                        Return inlbs_Nm_FACTOR
                 End Select
         End Select
         Return 1 / GetConversionFactor(intToUnit, intFromUnit)

@@ -121,12 +121,12 @@ Public Class DalvirixWebUsers
         strSql = "SELECT CustomScheduleColumns FROM Users WHERE UserAcctNumber = " & DalvirixGlobals.Current.UserAcctNumber
         strCustomColumnsJSON = DalvirixGlobals.Current.DalvirixUsersConnection.ExecuteScalarString(strSql, strError, "")
         If strError <> String.Empty Then Return New List(Of String)
-        Dim jsoributes As Newtonsoft.Json.JavaScriptArray = Newtonsoft.Json.JavaScriptConvert.DeserializeObject(strCustomColumnsJSON)
-        If jsoributes Is Nothing Then Return New List(Of String)
+        Dim jsoCustomColumns As Newtonsoft.Json.JavaScriptArray = Newtonsoft.Json.JavaScriptConvert.DeserializeObject(strCustomColumnsJSON)
+        If jsoCustomColumns Is Nothing Then Return New List(Of String)
 
         'Find the columns for the requested table
         Dim obj As Newtonsoft.Json.JavaScriptObject = Nothing
-        For Each item As Newtonsoft.Json.JavaScriptObject In jsoributes
+        For Each item As Newtonsoft.Json.JavaScriptObject In jsoCustomColumns
             If item("TableName").ToString = intScheduleTableName.ToString Then
                 obj = item
                 Exit For

@@ -166,16 +166,16 @@ Public Class PipingPackageComponent
     Public ReadOnly Property TailEndFittingType() As String
         Get
             If Me.TailEndSizeComboBox Is Nothing OrElse Me.TailEndSizeComboBox.SelectedIndex < 0 Then Return String.Empty
-            Dim thisBodyItemSelected = DirectCast(Me.TailEndSizeComboBox.SelectedItem, PipingComboItem)
-            Return thisBodyItemSelected.FittingType
+            Dim thisTailItemSelected = DirectCast(Me.TailEndSizeComboBox.SelectedItem, PipingComboItem)
+            Return thisTailItemSelected.FittingType
         End Get
     End Property
 
     Public ReadOnly Property TailEndSize() As Int32
         Get
             If Me.TailEndSizeComboBox Is Nothing OrElse Me.TailEndSizeComboBox.SelectedIndex < 0 Then Return 0
-            Dim thisBodyItemSelected = DirectCast(Me.TailEndSizeComboBox.SelectedItem, PipingComboItem)
-            Return thisBodyItemSelected.SizeInt
+            Dim thisTailItemSelected = DirectCast(Me.TailEndSizeComboBox.SelectedItem, PipingComboItem)
+            Return thisTailItemSelected.SizeInt
         End Get
     End Property
 
@@ -475,10 +475,10 @@ Public Class PipingPackageComponent
         Dim thisList As List(Of PipingComboItem) = Me.ComboItemsBodyEnd
         thisList.Clear()
         Dim lstNames As New List(Of String)
-        For Each dataRowView As DataRow In dataTablePartType.Rows
+        For Each drPartType As DataRow In dataTablePartType.Rows
             ' ComponentType comes from the current type selection, so fill sizes after the type is
             ' chosen or the items carry Unknown.
-            Dim nextItem = Me.CreateComboItem(dataRowView, ComboListType.ComponentBody, ComponentType)
+            Dim nextItem = Me.CreateComboItem(drPartType, ComboListType.ComponentBody, ComponentType)
             If lstNames.Contains(nextItem.DisplayText) = False Then
                 lstNames.Add(nextItem.DisplayText)
                 thisList.Add(nextItem)

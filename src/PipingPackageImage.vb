@@ -196,8 +196,8 @@ Public Class PipingPackageImage
         Dim width As Int32 = 450
         Dim height As Int32 = 375
 
-        Dim imgSplash As New Bitmap(width, height)
-        Dim picBP As Graphics = Graphics.FromImage(imgSplash)
+        Dim imgPackage As New Bitmap(width, height)
+        Dim picBP As Graphics = Graphics.FromImage(imgPackage)
 
         'add in the "Overall" background piping picture default size (w,h) = (500,360)
         Dim orgPicture As Image = Image.FromFile((strPhysicalFolder & "PPBackground.png").Replace("\", "/"))
@@ -231,11 +231,11 @@ Public Class PipingPackageImage
         picBP.Dispose()
 
         Try
-            imgSplash.Save(imagePath, Drawing.Imaging.ImageFormat.Jpeg)
+            imgPackage.Save(imagePath, Drawing.Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             Throw
         Finally
-            imgSplash.Dispose()
+            imgPackage.Dispose()
         End Try
 
         Return filename     'return the "name" of the file (name and extension)

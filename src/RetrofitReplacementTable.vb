@@ -58,8 +58,8 @@ Public Class RetrofitReplacementTable
 
 			' The note column is chosen by the current language, so the note shown follows the
 			' user's language setting.
-			Dim strLanguage As String = "RetrofitNote" & DalvirixGlobals.Current.Language.ToString
-			dr("RetrofitNote") = SwDataRow.GetStringValue(dr, strLanguage, String.Empty, String.Empty)
+			Dim strNoteColumn As String = "RetrofitNote" & DalvirixGlobals.Current.Language.ToString
+			dr("RetrofitNote") = SwDataRow.GetStringValue(dr, strNoteColumn, String.Empty, String.Empty)
 
 			If dr("RetrofitAccessoryList").ToString <> String.Empty Then
 				dr("RetrofitAccessory") = SelectAccessoryText

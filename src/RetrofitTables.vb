@@ -500,8 +500,8 @@ Public Class RetrofitTables
         Dim removingCandidateRow As DataRow
         removingPartNumber = {"TF24 US", "TF24-S US", "TF120 US", "TF120-S US", "TFC120-S US"}
         For Each removingCandidateRow In tf24
-            For Each particalNumber As String In removingPartNumber
-                If removingCandidateRow("MfgPartNumber").ToString = particalNumber Then
+            For Each strPartNumber As String In removingPartNumber
+                If removingCandidateRow("MfgPartNumber").ToString = strPartNumber Then
                     tblActuators.Rows.Remove(removingCandidateRow)
                     ' The row is already removed, so the remaining names are not checked.
                     Exit For
@@ -618,8 +618,8 @@ Public Class RetrofitTables
         Dim removingCandidateRow As DataRow
         removingPartNumber = {"TF24 US", "TF24-S US", "TF120 US", "TF120-S US", "TFC120-S US"}
         For Each removingCandidateRow In tf24
-            For Each particalNumber As String In removingPartNumber
-                If removingCandidateRow("MfgPartNumber").ToString = particalNumber Then
+            For Each strPartNumber As String In removingPartNumber
+                If removingCandidateRow("MfgPartNumber").ToString = strPartNumber Then
                     tblActuators.Rows.Remove(removingCandidateRow)
                     Exit For
                 End If

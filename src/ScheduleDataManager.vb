@@ -305,9 +305,9 @@ Public Class ScheduleDataManager
         If DalvirixGlobals.Current.IniFile.EntryExists("Schedule", strListName) Then
             listCustomColumns.UncheckAll()
             Dim arrayCustomColumns() As String = strListCustomColumns.Split(CChar(","))
-            For Each gettes As String In arrayCustomColumns
-                If gettes = String.Empty Then Continue For
-                Dim cColHeader As ScheduleColumnHeader = listCustomColumns.FindByColumnId(gettes)
+            For Each strColumnId As String In arrayCustomColumns
+                If strColumnId = String.Empty Then Continue For
+                Dim cColHeader As ScheduleColumnHeader = listCustomColumns.FindByColumnId(strColumnId)
                 If cColHeader Is Nothing Then Continue For
                 cColHeader.Checked = True
             Next
@@ -322,9 +322,9 @@ Public Class ScheduleDataManager
         If strListCustomColumnsOrder <> String.Empty Then
             Dim arrayCustomColumnsOrder() As String = strListCustomColumnsOrder.Split(CChar(","))
             Dim intPosition As Integer = 0
-            For Each gettes As String In arrayCustomColumnsOrder
-                If gettes = String.Empty Then Continue For
-                Dim cColHeader As ScheduleColumnHeader = listCustomColumns.FindByColumnId(gettes)
+            For Each strColumnId As String In arrayCustomColumnsOrder
+                If strColumnId = String.Empty Then Continue For
+                Dim cColHeader As ScheduleColumnHeader = listCustomColumns.FindByColumnId(strColumnId)
 
                 ' Ids that match no column in this list, such as columns removed from the
                 ' database, are skipped and take no position.
@@ -342,13 +342,13 @@ Public Class ScheduleDataManager
             Dim arrayStrings() As String = strListCustomColumnsCustomProps.Split(CChar("|"))
             For Each arrString As String In arrayStrings
                 If arrString = String.Empty Then Continue For
-                Dim arrProsp() As String = arrString.Split(CChar(";"))
-                Dim cColHeader As ScheduleColumnHeader = listCustomColumns.FindByColumnId(arrProsp(0))
+                Dim arrProps() As String = arrString.Split(CChar(";"))
+                Dim cColHeader As ScheduleColumnHeader = listCustomColumns.FindByColumnId(arrProps(0))
 
                 If cColHeader Is Nothing Then Continue For
-                cColHeader.CustomName = arrProsp(1)
+                cColHeader.CustomName = arrProps(1)
                 ' The flag is the Boolean text written by SaveCustomColumnsToIni.
-                cColHeader.UseCustomName = SwBoolean.Parse(arrProsp(2))
+                cColHeader.UseCustomName = SwBoolean.Parse(arrProps(2))
             Next
         End If
 
@@ -368,19 +368,19 @@ Public Class ScheduleDataManager
     ''' methods.
     ''' </summary>
     Private Sub SaveCustomColumnsToIni(ByVal listCustomColumns As ScheduleColumnHeaderList, ByVal strListName As String)
-        Dim arrayCustomColumns As String = String.Empty
         Dim strListCustomColumns As String = String.Empty
+        Dim strListCustomColumnsOrder As String = String.Empty
         Dim strListCustomColumnsCustomProps As String = String.Empty
 
         For Each colHeader As ScheduleColumnHeader In listCustomColumns
-            If strListCustomColumns <> String.Empty Then strListCustomColumns &= ","
+            If strListCustomColumnsOrder <> String.Empty Then strListCustomColumnsOrder &= ","
             ' The order list takes every column, checked or not, so a column's position
             ' survives being unchecked.
-            strListCustomColumns &= colHeader.ColumnId
+            strListCustomColumnsOrder &= colHeader.ColumnId
 
             If colHeader.Checked Then
-                If arrayCustomColumns <> String.Empty Then arrayCustomColumns &= ","
-                arrayCustomColumns &= colHeader.ColumnId
+                If strListCustomColumns <> String.Empty Then strListCustomColumns &= ","
+                strListCustomColumns &= colHeader.ColumnId
             End If
             If strListCustomColumnsCustomProps <> String.Empty Then strListCustomColumnsCustomProps &= "|"
             strListCustomColumnsCustomProps &= colHeader.ColumnId & ";" & colHeader.CustomName & ";" & colHeader.UseCustomName
@@ -388,8 +388,8 @@ Public Class ScheduleDataManager
 
         ' This is written even when no column is checked. LoadCustomColumnsFromIni unchecks
         ' everything whenever this entry exists.
-        DalvirixGlobals.Current.IniFile.WriteDetailedEntry("Schedule", strListName, arrayCustomColumns)
-        DalvirixGlobals.Current.IniFile.WriteDetailedEntry("Schedule", strListName & "Order", strListCustomColumns)
+        DalvirixGlobals.Current.IniFile.WriteDetailedEntry("Schedule", strListName, strListCustomColumns)
+        DalvirixGlobals.Current.IniFile.WriteDetailedEntry("Schedule", strListName & "Order", strListCustomColumnsOrder)
         DalvirixGlobals.Current.IniFile.WriteDetailedEntry("Schedule", strListName & "CustomProps", strListCustomColumnsCustomProps)
 
     End Sub

@@ -2086,8 +2086,8 @@ Public Class ScheduleRow
             ' picks the second row in part-number order and any other answer picks the first.
             ' Only the first two rows can ever be chosen.
             If dtAssembly.Rows.Count > 1 Then
-                Dim ffrmAssemblyMounting As New frmAssemblyMounting
-                Dim dialogResult As DialogResult = ffrmAssemblyMounting.ShowDialog()
+                Dim frmMounting As New frmAssemblyMounting
+                Dim dialogResult As DialogResult = frmMounting.ShowDialog()
 
                 If dialogResult = System.Windows.Forms.DialogResult.Yes Then
                     drAssembly = dtAssembly.Rows(1)
@@ -2341,14 +2341,14 @@ Public Class ScheduleRow
 
         'Following function calls new function with unknown values so that we avoid breaking functionality
 
-        Dim tblTable As ScheduleTableName
+        Dim intScheduleTable As ScheduleTableName
 
-        tblTable = ScheduleTableName.Water
-        If Not sRow Is Nothing Then tblTable = sRow.ScheduleName
+        intScheduleTable = ScheduleTableName.Water
+        If Not sRow Is Nothing Then intScheduleTable = sRow.ScheduleName
 
         Return AccessoriesExists(strValveMfgPartNumber,
         strActuatorMfgPartNumber,
-            strActuatorProductLine, sRow, tblTable)
+            strActuatorProductLine, sRow, intScheduleTable)
 
     End Function
 

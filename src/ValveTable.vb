@@ -624,9 +624,9 @@ Public Class ValveTable
             Return result
         End If
 
-        Dim id As Integer = SwInteger.Parse(split1(1))
-        Dim id2 As Integer = SwInteger.Parse(split2(1))
-        Return id.CompareTo(id2)
+        Dim intSize As Integer = SwInteger.Parse(split1(1))
+        Dim intSize2 As Integer = SwInteger.Parse(split2(1))
+        Return intSize.CompareTo(intSize2)
 
     End Function
 
@@ -639,9 +639,9 @@ Public Class ValveTable
         Dim Cv2 As Double = GetValueFromHeaderText(strY)
         Dim result As Integer = Cv.CompareTo(Cv2)
         If result <> 0 Then Return result
-        Dim id As Integer = GetBodySizeFromHeaderText(strX, intRegion)
-        Dim id2 As Integer = GetBodySizeFromHeaderText(strY, intRegion)
-        result = id.CompareTo(id2)
+        Dim intSize As Integer = GetBodySizeFromHeaderText(strX, intRegion)
+        Dim intSize2 As Integer = GetBodySizeFromHeaderText(strY, intRegion)
+        result = intSize.CompareTo(intSize2)
         Return result
     End Function
 

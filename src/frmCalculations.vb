@@ -6,9 +6,9 @@ Public Class frmCalculations
 
     Private mvarFlow As Double
     Public Property Flow() As Double
-        Set(ByVal intValue As Double)
+        Set(ByVal value As Double)
 
-            mvarFlow = intValue
+            mvarFlow = value
             ' Every assignment, including one from a calculation, refreshes the Transfer button.
             FlowValueChanged()
 

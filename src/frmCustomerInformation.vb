@@ -220,7 +220,7 @@ Public Class frmCustomerInformation
         Return stList
     End Function
 
-    Private Sub btnLoadPartnerProfile_Click(sender As Object, e As EventArgs) Handles cbxPartner.SelectedIndexChanged
+    Private Sub cbxPartner_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxPartner.SelectedIndexChanged
 
         ' Only names found as files load a profile. Contains is case-sensitive, so typed text must
         ' match exactly.

@@ -56,12 +56,12 @@ Public Class frmDamperActuatorManualSelection
         If cbxDamperActuator.SelectedIndex >= 0 Then
             Dim drActuator As DataRow = SelectedActuatorRow()
             Dim intActuatorFamily As Integer = SwDataRow.GetIntegerValue(drActuator, "ActuatorProductLine")
-            Dim strMfgPanNumber As String = SwDataRow.GetStringValue(drActuator, "MfgPartNumber")
+            Dim strMfgPartNumber As String = SwDataRow.GetStringValue(drActuator, "MfgPartNumber")
             Dim intDamperPreselect As Integer = SwDataRow.GetIntegerValue(drActuator, "ActuatorDamperPreselect")
             Dim arTorqueRecords As DataRow() = TorqueChart.Select("ActuatorFamily = " & intActuatorFamily)
             cbxTorque.Items.Clear()
             ' These actuators get one fixed entry with quantity 1, whatever the chart holds.
-            If arTorqueRecords.Length = 0 OrElse strMfgPanNumber.StartsWith("AFA") OrElse strMfgPanNumber = "AF24-PC US" OrElse strMfgPanNumber.Contains("MFT95") Then
+            If arTorqueRecords.Length = 0 OrElse strMfgPartNumber.StartsWith("AFA") OrElse strMfgPartNumber = "AF24-PC US" OrElse strMfgPartNumber.Contains("MFT95") Then
                 'If there is no torque chart, use the torque from the actuator table.
                 'If the actuator is AF24-PC US, use the torque from the actuator table.
                 Dim swFixedTorque As New SwListBoxItem("<= " & FormattedTorqueForce(intDamperPreselect, SwDataRow.GetDoubleValue(drActuator, "ActuatorTorque")), 1)

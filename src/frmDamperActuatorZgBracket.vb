@@ -5,7 +5,7 @@
 Public Class frmDamperActuatorZgBracket
 
 
-    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles btnContinue.Click
+    Private Sub btnContinue_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles btnContinue.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

@@ -35,16 +35,16 @@ Public Class frmEditTags
     Dim intTagCount As Integer = arrTags.Length
     Me.txtTagCount.Text = intTagCount.ToString()
 
-    Dim objErrorColour As Drawing.Color
+    Dim objStatusColour As Drawing.Color
     ' Zero or one tag always passes. Otherwise the count must equal Qty, so Qty 3 with 2 tags
     ' turns red.
     If intTagCount = Me.Qty OrElse intTagCount < 2 Then
-      objErrorColour = Drawing.Color.LightGreen
+      objStatusColour = Drawing.Color.LightGreen
     Else
-      objErrorColour = Drawing.Color.Tomato
+      objStatusColour = Drawing.Color.Tomato
     End If
-    Me.txtQuantity.BackColor = objErrorColour
-    Me.txtTagCount.BackColor = objErrorColour
+    Me.txtQuantity.BackColor = objStatusColour
+    Me.txtTagCount.BackColor = objStatusColour
 
   End Sub
 

@@ -55,12 +55,12 @@ Public Class frmModuleSelectionV2
 
                 PartSelectionType = DalvirixPartSelectionType.WaterAssembly
 
-            ' HR is set True just below, so this area selects Sensor and closes the form.
+            ' boolUseSensorSelector is set True just below, so this area selects Sensor and closes the form.
             Case lblExportBuilder.Name
 
-                Dim HR As Boolean = True
+                Dim boolUseSensorSelector As Boolean = True
 
-                If HR Then
+                If boolUseSensorSelector Then
                     PartSelectionType = DalvirixPartSelectionType.Sensor
                 Else
 

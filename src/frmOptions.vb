@@ -11,7 +11,7 @@ Public Class frmOptions
         ' Disable first: setting Checked to True below fires CheckedChanged, which re-enables the
         ' group, but a False value raises no event.
         Me.grpProxySettings.Enabled = False
-        Dim txtProxyPort As New SwTextboxWrapper(Me.txtProxyPort, SwTextboxWrapper.SwTextboxValidationType.SwTextboxValidationType_Int, -1)
+        Dim proxyPortWrapper As New SwTextboxWrapper(Me.txtProxyPort, SwTextboxWrapper.SwTextboxValidationType.SwTextboxValidationType_Int, -1)
         
         Me.chkEnableProxy.Checked = DalvirixGlobals.Current.ProxyEnabled
         ' Host and port are shown only when the proxy is enabled; otherwise both boxes stay empty.

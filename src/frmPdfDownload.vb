@@ -129,8 +129,8 @@ Public Class frmPdfDownload
         ' the disabled download button blocks re-entry.
         Application.DoEvents()
 
-        Dim strTempFile As String = SwFile.FileSpecWithTrailingSlash(DalvirixGlobals.Current.PdfFilesFolder)
-        SwDirectory.DirectoryEnsureExists(strTempFile)
+        Dim strPdfFolder As String = SwFile.FileSpecWithTrailingSlash(DalvirixGlobals.Current.PdfFilesFolder)
+        SwDirectory.DirectoryEnsureExists(strPdfFolder)
 
         Dim sw As Stopwatch = Stopwatch.StartNew
         Dim intTotalBytes As Int64 = 0

@@ -26,15 +26,15 @@ Public Class frmShippingInformation
             errMsg = String.Empty
         End If
 
-        Dim completeInfo As Boolean
+        Dim boolInfoMissing As Boolean
         Dim frm As frmCustomerInformation
 
-        ' completeInfo is True when at least one required field is empty. Each pass builds a fresh
+        ' boolInfoMissing is True when at least one required field is empty. Each pass builds a fresh
         ' form from the project, so the next check sees what the user saved. The loop ends only
         ' when all seven fields are filled in or the user leaves the form without OK.
         Do
 
-            completeInfo = False
+            boolInfoMissing = False
 
             'See if the customer information was filled in on the project's customer information tab. We'll check the
             'key controls needed to send the schedule.
@@ -48,12 +48,12 @@ Public Class frmShippingInformation
             For Each currentControl As Control In New TextBox() {frm.txtCustomerCompany, frm.txtCustomerAddress1, frm.txtCustomerCity, frm.txtCustomerState,
                                                                  frm.txtCustomerZip, frm.txtCustomerCountry, frm.txtCustomerNumber}
                 If currentControl.Text = String.Empty Then
-                    completeInfo = True
+                    boolInfoMissing = True
                     currentControl.BackColor = Color.Orange
                 End If
             Next
 
-            If completeInfo Then
+            If boolInfoMissing Then
                 DalvirixMessageBox.ShowMessage("Please fill in the indicated fields before emailing the SelectPro schedule.")
                 frm.ShowDialog()
                 ' Anything but OK abandons the whole e-mail before any file is written.
@@ -63,7 +63,7 @@ Public Class frmShippingInformation
 
             'OK, all required fields filled in and the user clicked the OK button. Now get the customer number and
             'dalvirix email.
-        Loop While completeInfo
+        Loop While boolInfoMissing
 
         Dim customerNumber As String = frm.txtCustomerNumber.Text
         Dim dalvirixEmail As String = frm.txtDalvirixEmail.Text.ToString

@@ -109,10 +109,10 @@ Partial Public Class frmValveSizer
         ' The damper actuator and piping package selectors are not created here. For those types
         ' GetPartSelectionControl returns Nothing, and ChangePartSelection then returns without
         ' changing anything.
-        Dim strPartSelectionType = DalvirixPartSelectionType.WaterAssembly
+        Dim intPartSelectionType = DalvirixPartSelectionType.WaterAssembly
         WaterAssemblyPartSelector = New uctWaterAssemblyPartSelectionV3
         WaterAssemblyPartSelector.Initialize(Me, uctDalvirixSchedule)
-        strPartSelectionType = DalvirixPartSelectionType.WaterAssembly
+        intPartSelectionType = DalvirixPartSelectionType.WaterAssembly
 
 
         SwProgressBar.SetValue(DalvirixGlobals.Current.SplashScreenProgressBar, 55)
@@ -139,7 +139,7 @@ Partial Public Class frmValveSizer
 
         ' The initial selector is switched in only after translations, so it is shown already
         ' translated.
-        ChangePartSelection(strPartSelectionType)
+        ChangePartSelection(intPartSelectionType)
         SwProgressBar.SetValue(DalvirixGlobals.Current.SplashScreenProgressBar, 60)
 
         'Lets give the app a project reference.

@@ -2168,10 +2168,10 @@ Public Class uctDalvirixSchedule
         If Not chkMergeSchedules.Checked Then Exit Sub
 
         ' Only the Water, Steam and Pressure Independent grids are merged.
-        Dim barrayDataTables As Array = {dgvScheduleWater, dgvScheduleSteam, dgvSchedulePressureIndependent}
+        Dim arrScheduleGrids As Array = {dgvScheduleWater, dgvScheduleSteam, dgvSchedulePressureIndependent}
 
         Dim dt1 As New DataTable
-        For Each dgv As DalvirixDataGridView In barrayDataTables
+        For Each dgv As DalvirixDataGridView In arrScheduleGrids
             Dim bs As BindingSource = dgv.DataSource
             Dim dv As DataView = bs.DataSource
             ' ToTable keeps the view's sort, so row i of this table is grid row i. Values are read

@@ -1257,7 +1257,7 @@ Partial Public Class uctDamperActuatorPartSelection
         ' dictionary holds selects per product line
         Dim drDict As New Dictionary(Of Integer, DataRow())
 
-        Dim torque2Error As Boolean = False
+        Dim boolActuatorFound As Boolean = False
 
         ' The value checked against ratings is the required force when the force box is shown,
         ' otherwise the required torque in display units.
@@ -1381,7 +1381,7 @@ Partial Public Class uctDamperActuatorPartSelection
             End If
 
             If quantity >= 1 AndAlso Not preselect = 4 Then
-                torque2Error = True
+                boolActuatorFound = True
             End If
 
             ' ConfiguredQty feeds the grid filter, the recommended sort order and the quantity
@@ -1398,13 +1398,13 @@ Partial Public Class uctDamperActuatorPartSelection
 
         MarkRecommendedRow()
 
-        If Not torque2Error Then DalvirixMessageBox.ShowError(DalvirixTextTranslations.GetText("errDamperHighTorque", ""))
+        If Not boolActuatorFound Then DalvirixMessageBox.ShowError(DalvirixTextTranslations.GetText("errDamperHighTorque", ""))
 
     End Sub
 
     Protected Sub MarkRecommendedRow()
 
-        Dim procMode As Double = Me.Torque2
+        Dim dblRequiredTorque As Double = Me.Torque2
         Dim checkCount As Integer = 0
 
         For Each chk As CheckBox In GetBodyStyleCheckBoxes()
@@ -1426,7 +1426,7 @@ Partial Public Class uctDamperActuatorPartSelection
         AndAlso cbxNEMARating.SelectedIndex > 0 _
         AndAlso cbxNominalVoltage.SelectedIndex > 0 _
         AndAlso cbxRunTime.SelectedIndex > 0) _
-        OrElse procMode <= 0.0
+        OrElse dblRequiredTorque <= 0.0
 
 
         If performInit OrElse dgvActuators.Rows.Count = 0 Then Exit Sub

@@ -595,21 +595,21 @@ Partial Public Class uctPipingPackagePartSelector
     Private Sub ResetPackageComboText()
         Dim pickPart As String = "Pick Part"
         Dim pickUnion As String = "Pick union size"
-        Dim equal As String = "Body End"
+        Dim bodyEnd As String = "Body End"
         Dim tailEnd As String = "Tail End"
 
         cbxBox1Component.Text = pickPart
         cbxBox1HoseSize.Text = pickUnion
-        cbxBox2BodyEnd.Text = equal
+        cbxBox2BodyEnd.Text = bodyEnd
         cbxBox2Component.Text = pickPart
         cbxBox2TailEnd.Text = tailEnd
-        cbxBox4BodyEnd.Text = equal
+        cbxBox4BodyEnd.Text = bodyEnd
         cbxBox4Component.Text = pickPart
         cbxBox4TailEnd.Text = tailEnd
-        cbxBox6BodyEnd.Text = equal
+        cbxBox6BodyEnd.Text = bodyEnd
         cbxBox6Component.Text = pickPart
         cbxBox6TailEnd.Text = tailEnd
-        cbxBox9BodyEnd.Text = equal
+        cbxBox9BodyEnd.Text = bodyEnd
         cbxBox9Component.Text = pickPart
         cbxBox9TailEnd.Text = tailEnd
     End Sub

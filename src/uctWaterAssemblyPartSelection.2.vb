@@ -378,7 +378,7 @@ Partial Public Class uctWaterAssemblyPartSelection
         Dim chk As CheckBox = CType(sender, CheckBox)
 
         'Update The member variable for mediam selected based on the triggering sender
-        If chk.Name = BUTTERYFLY Then
+        If chk.Name = BUTTERFLY Then
             mvarButterflyValveTypeSelected = chk.Checked
         End If
 
@@ -515,16 +515,16 @@ Partial Public Class uctWaterAssemblyPartSelection
             End If
             'mfgpartnumber is in text, see if we put something in [] arround
             If strCellText.Contains(",") Then
-                Dim strNewTest As String = String.Empty
+                Dim strNewValue As String = String.Empty
                 For Each strListMember In strCellText.Split(","c)
-                    If strNewTest <> String.Empty Then strNewTest &= ","
+                    If strNewValue <> String.Empty Then strNewValue &= ","
                     If strListMember = strMfgPartNumber Then
-                        strNewTest &= "[" & strListMember & "]"
+                        strNewValue &= "[" & strListMember & "]"
                     Else
-                        strNewTest &= strListMember
+                        strNewValue &= strListMember
                     End If
                 Next
-                cell.Value = strNewTest
+                cell.Value = strNewValue
             End If
             cell.Selected = True
             Exit For

@@ -389,16 +389,16 @@ Partial Public Class uctWaterAssemblyPartSelection
         ' give 5.76. A zero or missing rating skips this, which avoids dividing by zero and
         ' leaves the field unset.
         If (valveCv > 0.0#) Then
-          Dim dPTest = System.Math.Pow(obj.Flow / valveCv, 2)
-          dPTest = System.Math.Round(dPTest, 2)
-          obj.ActualDifferentialPressure = dPTest
+          Dim dblActualDp = System.Math.Pow(obj.Flow / valveCv, 2)
+          dblActualDp = System.Math.Round(dblActualDp, 2)
+          obj.ActualDifferentialPressure = dblActualDp
         End If
 
         ' This is the same formula, using the 60% rating.
         If (valveCv60 > 0.0#) Then
-          Dim dPTest = System.Math.Pow(obj.Flow / valveCv60, 2)
-          dPTest = System.Math.Round(dPTest, 2)
-          obj.ActualDifferentialPressure60 = dPTest
+          Dim dblActualDp = System.Math.Pow(obj.Flow / valveCv60, 2)
+          dblActualDp = System.Math.Round(dblActualDp, 2)
+          obj.ActualDifferentialPressure60 = dblActualDp
         End If
 
       Case ValveApplicationMode.Steam

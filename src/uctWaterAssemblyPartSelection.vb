@@ -33,7 +33,7 @@ Partial Public Class uctWaterAssemblyPartSelection
     Private mvarValvesDataView, mvarActuatorsDataView As DataView
     Private mvarCalculationsForm As frmCalculations
     ' The names of the body style check boxes, as in uctWaterAssemblyPartSelectionV2.
-    Private Const BUTTERYFLY As String = "optBodyStyle10", PIV As String = "optBodyStyle1", EPIV As String = "optBodyStyle11"
+    Private Const BUTTERFLY As String = "optBodyStyle10", PIV As String = "optBodyStyle1", EPIV As String = "optBodyStyle11"
     Private Const CCV As String = "optBodyStyle2", ZONE As String = "optBodyStyle8", EV As String = "optBodyStyle15"
 
     Public Sub New()

@@ -14,7 +14,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
     ''' These values are the names of the body style checkboxes and are compared against
     ''' CheckBox.Name.
     ''' </summary>
-    Protected Const BUTTERYFLY As String = "optBodyStyle10"
+    Protected Const BUTTERFLY As String = "optBodyStyle10"
     Protected Const PIV As String = "optBodyStyle1"
     Protected Const EPIV As String = "optBodyStyle11"
     Protected Const CCV As String = "optBodyStyle2"
@@ -160,7 +160,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         ' after the counter is restored.
         IgnoreValveFilter += 1
 
-        If chk.Name = BUTTERYFLY Then
+        If chk.Name = BUTTERFLY Then
             mvarButterflyValveTypeSelected = chk.Checked
         End If
 

@@ -163,11 +163,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
 
         If SelectedMedium = ValveMedium.Water AndAlso DifferentialPressure > 0 Then
             Dim dblPressure As Double = DifferentialPressure
-            Dim dblStaffPressureUnit As Double = 1
+            Dim dblPressImbalance As Double = 1
             ' Keeps valves whose allowed differential pressure is at least (Q/Cv)², the drop at
             ' this flow. Flow 20 through Cv 10 needs 4. A stored 0 passes. DifferentialPressure
             ' only switches the clause on and does not enter the bound.
-            strFilter = AppendFilter(strFilter, "(ValveMaxDiffPressureLiquid >= " & dblStaffPressureUnit & "*(" & dblFlow & "/ValveCvRating * " & dblFlow & "/ValveCvRating) OR ValveMaxDiffPressureLiquid = 0)")
+            strFilter = AppendFilter(strFilter, "(ValveMaxDiffPressureLiquid >= " & dblPressImbalance & "*(" & dblFlow & "/ValveCvRating * " & dblFlow & "/ValveCvRating) OR ValveMaxDiffPressureLiquid = 0)")
         End If
 
         ' Together with FilterOnPipeSize this makes a window. The body size may not exceed the

@@ -614,13 +614,13 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
                     Dim hdrText As String = col.ColumnName
                     Dim pos As Integer = hdrText.IndexOf(vbCrLf)
                     If pos <> -1 Then
-                        Dim uniPrId As String = " (fps)"
+                        Dim strUnitSuffix As String = " (fps)"
                         ' The suffix follows the AM unit setting, to match the conversion done
                         ' above.
                         If DalvirixGlobals.Current.AmUnitType = DalvirixAmUnitType.Metric Then
-                            uniPrId = " (m/s)"
+                            strUnitSuffix = " (m/s)"
                         End If
-                        Dim newResult As String = vbCrLf & lblEffectiveDpv.Text & "=" & Math.Round(effectiveVelocity, 1).ToString & uniPrId
+                        Dim newResult As String = vbCrLf & lblEffectiveDpv.Text & "=" & Math.Round(effectiveVelocity, 1).ToString & strUnitSuffix
                         hdrText = hdrText.StrReplaceChar(pos, newResult)
                     End If
                     GridColumn.HeaderText = hdrText

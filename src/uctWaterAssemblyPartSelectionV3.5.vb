@@ -599,7 +599,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
     Dim buffer As Integer = 20
     Dim X As Integer = 0
     Dim cntr As Integer = 1
-    Dim razelement As Integer = 0
+    Dim intRow As Integer = 0
     For Each pi As ValvePreselectionItem In PreselectionItems
 
       Dim tlp As New TableLayoutPanel()
@@ -651,11 +651,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
       tlp.Controls.Add(pb, 1, 0)
 
       If cntr = 6 Then
-        razelement = 2
+        intRow = 2
         X = 0
       End If
 
-      tlpPresSelection.Controls.Add(tlp, X, razelement)
+      tlpPresSelection.Controls.Add(tlp, X, intRow)
 
       Dim lbl As New Label()
       lbl.Visible = first
@@ -685,7 +685,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
       End If
 
-      tlpPresSelection.Controls.Add(lbl, X, razelement + 1)
+      tlpPresSelection.Controls.Add(lbl, X, intRow + 1)
       pi.TableLayout = tlp
       X = X + 1
       cntr = cntr + 1

@@ -252,15 +252,15 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 ' Text in txtFlow that CDbl cannot parse is left as typed and is not converted.
                 ' The value is converted from PreviousWaterUnits to the new display unit so
                 ' the same physical flow is kept.
-                Dim lngFlow As Double = CDbl(txtFlow.Text.ToString)
-                lngFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(lngFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
-                txtFlow.Text = lngFlow.ToString
+                Dim dblFlow As Double = CDbl(txtFlow.Text.ToString)
+                dblFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
+                txtFlow.Text = dblFlow.ToString
             End If
 
             If txtFlowS2.Text <> String.Empty AndAlso IsNumeric(txtFlowS2.Text) Then
-                Dim lngFlow As Double = CDbl(txtFlowS2.Text.ToString)
-                lngFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(lngFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
-                txtFlowS2.Text = lngFlow.ToString
+                Dim dblFlow As Double = CDbl(txtFlowS2.Text.ToString)
+                dblFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
+                txtFlowS2.Text = dblFlow.ToString
             End If
         End If
 
@@ -658,7 +658,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         ' Captured before filtering, so the "no valves" message only appears when this pass
         ' emptied a list that had rows. A list that was already empty does not prompt again on
         ' every change.
-        Dim boolValveCount As Boolean = Valves.ValveDataView.Count = 0
+        Dim boolZeroValves As Boolean = Valves.ValveDataView.Count = 0
 
         '   The filters are More to Less restrictive and Valves.ValveDataView has a link to Valves.ValveApplicationDataView
         Valves.SetApplicationFilter(GetValveApplicationFilter())
@@ -672,25 +672,25 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         IgnoreValveFilter -= 1
 
         '   If there are no more rows left in the datatable, indicate so
-        If Valves.ValveDataView.Count = 0 And boolValveCount = False Then
+        If Valves.ValveDataView.Count = 0 And boolZeroValves = False Then
             Dim boolErrCheck As Boolean = False
             If ApplicationMode = ValveApplicationMode.Steam And Valves.ValveApplicationDataView.Count > 0 Then
 
 
                 '   Check for the steam velocity in EU. Calculate units with internal OM units.
-                Dim lngFlow As Double = Flow
+                Dim dblFlow As Double = Flow
 
                 ' Flow, DifferentialPressure and OutletPressure are read here. Outlet pressure
                 ' is only visible in EU steam mode.
-                Dim dn As Double = DalvirixCalculations.CalculateSteamMinDN(lngFlow, DifferentialPressure, OutletPressure)
+                Dim dn As Double = DalvirixCalculations.CalculateSteamMinDN(dblFlow, DifferentialPressure, OutletPressure)
 
                 '   Return the minimum body size index and set a filter.
                 '   The app data view is the start of the looong chain of filters
                 If dn > 0 Then
-                    Dim lngBodySize As Integer = DalvirixCalculations.FindMinBodySizeValue(dn)
+                    Dim intBodySize As Integer = DalvirixCalculations.FindMinBodySizeValue(dn)
                     ' A result of 0 is treated as no body size being large enough for the
                     ' computed DN.
-                    If lngBodySize = 0 Then
+                    If intBodySize = 0 Then
                         DalvirixMessageBox.ShowError(DalvirixTextTranslations.GetText("errEuSteamVelocityCheck", ""))
                         boolErrCheck = True
                     Else
@@ -698,7 +698,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                         With Valves.ValveApplicationDataView
                             ' Appended with AND, so the minimum body size narrows the
                             ' application filter already in place rather than replacing it.
-                            .RowFilter &= " AND ValveBodySize >= " & lngBodySize.ToString
+                            .RowFilter &= " AND ValveBodySize >= " & intBodySize.ToString
                         End With
 
                         '   If the size is too large, there might be no valves

@@ -204,13 +204,14 @@ Public Class ScheduleTests
             Assert.Equal(System.Drawing.Color.LightGreen, dgv.Rows(0).Cells("Qty").Style.BackColor)
 
             ' The dialog shows the stored tags one per line; two tags for three valves are flagged.
+            Dim strShownTags As String = Nothing
             WithDialog(Of frmEditTags)(Sub() ClickCell(sched, dgv, 0, "Tag"),
                                        Sub(f)
-                                           strCount = Find(Of TextBox)(f, "txtTags").Text
+                                           strShownTags = Find(Of TextBox)(f, "txtTags").Text
                                            Find(Of TextBox)(f, "txtTags").Text = "V-1" & vbNewLine & "V-2"
                                            Find(Of Button)(f, "btnOk").PerformClick()
                                        End Sub)
-            Assert.Equal("V-1" & vbNewLine & "V-2" & vbNewLine & "V-3" & vbNewLine, strCount)
+            Assert.Equal("V-1" & vbNewLine & "V-2" & vbNewLine & "V-3" & vbNewLine, strShownTags)
             Assert.Equal(2, sr.NumTags)
             Assert.Equal(System.Drawing.Color.Tomato, dgv.Rows(0).Cells("Qty").Style.BackColor)
             Assert.Equal(System.Drawing.Color.Tomato, dgv.Rows(0).Cells("Tag").Style.BackColor)
@@ -667,10 +668,10 @@ Public Class ScheduleTests
                                                 listCodes = (From o In cbx.Items Select cbx.GetItemText(o)).ToList()
                                                 cbx.SelectedIndex = listCodes.IndexOf("Normally closed")
                                                 Find(Of CheckBox)(f, "chkConfigureMultiple").Checked = True
-                                                Dim g As DataGridView = Find(Of DataGridView)(f, "dgvScheduleRows")
-                                                intListed = g.Rows.Count
+                                                Dim dgvRows As DataGridView = Find(Of DataGridView)(f, "dgvScheduleRows")
+                                                intListed = dgvRows.Rows.Count
                                                 Find(Of Button)(f, "btnDeselectAll").PerformClick()
-                                                For Each r As DataGridViewRow In g.Rows
+                                                For Each r As DataGridViewRow In dgvRows.Rows
                                                     Dim sr As ScheduleRow = CType(r.DataBoundItem, ScheduleRow)
                                                     If sr.Pos = "2" OrElse sr.Pos = "4" Then r.Cells("colInclude").Value = True
                                                 Next
