@@ -23,7 +23,7 @@ Public Class PipingNomenclature
     ''' <summary>
     ''' Defaults to NOHOSE, so a package without a hose ends in "0", which ParseNomenclature checks.
     ''' </summary>
-    Public Hose As String = "0"
+    Public Hose As String = NOHOSE
     Public TypeCode As String
     Public SmartCode As String
     Public IsSupplySide As Boolean = False
@@ -56,9 +56,9 @@ Public Class PipingNomenclature
 
         Dim thisPart As String = PICCV
         Select Case intValveBodyStyle
-            Case 1 : thisPart &= PIPINGNOMENCLATURE.PICCV
-            Case 2 : If intValvePattern = 1 Then thisPart &= PIPINGNOMENCLATURE.CCV2 Else thisPart &= PIPINGNOMENCLATURE.CCV3
-            Case 8 : thisPart &= PIPINGNOMENCLATURE.ZONE
+            Case ValveBodyStyle.PICCV : thisPart &= PIPINGNOMENCLATURE.PICCV
+            Case ValveBodyStyle.CCV : If intValvePattern = ValvePattern.TwoWay Then thisPart &= PIPINGNOMENCLATURE.CCV2 Else thisPart &= PIPINGNOMENCLATURE.CCV3
+            Case ValveBodyStyle.Zone : thisPart &= PIPINGNOMENCLATURE.ZONE
         End Select
         If strLocation = PipingPackageLocation.SUPPLYSIDE Then
             thisPart &= PIPINGNOMENCLATURE.SUPPLY

@@ -1303,7 +1303,7 @@ Public Class ScheduleRow
             End If
         Next
 
-        If CInt(valveRow("ValveBodyStyle").ToString) = 18 OrElse CInt(valveRow("ValveBodyStyle").ToString) = 19 Then
+        If CInt(valveRow("ValveBodyStyle").ToString) = ValveBodyStyle.PI6WCCV OrElse CInt(valveRow("ValveBodyStyle").ToString) = ValveBodyStyle.CCV6W Then
             Row("ActuatorValveCloseOffText") = ("") 'Must manually set to empty as actuator row holds valve = nothing
         End If
 
@@ -1623,7 +1623,7 @@ Public Class ScheduleRow
             End If
         Next
 
-        If CInt(valveRow("ValveBodyStyle").ToString) = 18 OrElse CInt(valveRow("ValveBodyStyle").ToString) = 19 Then
+        If CInt(valveRow("ValveBodyStyle").ToString) = ValveBodyStyle.PI6WCCV OrElse CInt(valveRow("ValveBodyStyle").ToString) = ValveBodyStyle.CCV6W Then
             Row("ActuatorValveCloseOffText") = ("") 'Must manually set to empty as actuator row holds valve = nothing
         End If
         Me.ValveRow = valveRow

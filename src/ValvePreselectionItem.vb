@@ -28,7 +28,7 @@ Public Class ValvePreselectionItem
     Public Function GetCheckboxText() As String
         ' With a nonzero AltStyle, both short texts are joined with " / ". Each text key uses the
         ' style's integer value, e.g. ValveBodyStyle-3-ShortText for value 3.
-        If (CInt(AltStyle) <> 0) Then
+        If (AltStyle <> ValveBodyStyle.Unknown) Then
             Return DalvirixTextTranslations.GetText("ValveBodyStyle-" & CInt(Style).ToString & "-ShortText", "") & " / " & DalvirixTextTranslations.GetText("ValveBodyStyle-" & CInt(AltStyle).ToString & "-ShortText", "")
         Else
             Return DalvirixTextTranslations.GetText("ValveBodyStyle-" & CInt(Style).ToString & "-ShortText", "")

@@ -155,9 +155,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
         ' For these valve cases the signal ranges offered are a fixed list, not values read from
         ' the data. This relies on the valve grid having a selected cell.
-        If strColumName = "ActuatorSignalRange" AndAlso CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = 17 AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
+        If strColumName = "ActuatorSignalRange" AndAlso CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = ValveBodyStyle.PIQCV AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
             lstValue.Add(150)
-        ElseIf strColumName = "ActuatorSignalRange" AndAlso CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = 16 AndAlso Valves.GetIntegerValueForValve(strValveMfgPartNumber, "ValvePattern") = 5 Then
+        ElseIf strColumName = "ActuatorSignalRange" AndAlso CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = ValveBodyStyle.QCV AndAlso Valves.GetIntegerValueForValve(strValveMfgPartNumber, "ValvePattern") = ValvePattern.ThreeWay Then
             lstValue.Add(150)
             lstValue.Add(160)
             lstValue.Add(200)
@@ -358,11 +358,11 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         ActuatorsDataView = ActuatorTable.LoadActuatorTable(strValveMfgPartNumber, blnLaValvesOnly, Valves, IsOperatingModeDiverting)
         If ActuatorsDataView Is Nothing Then Exit Sub
 
-        If CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = 17 AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
+        If CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = ValveBodyStyle.PIQCV AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
             ActuatorsDataView.RowFilter = "ActuatorSignalRange LIKE '%150%'"
         End If
-        ' The body style checks are 17 and 16, so at most one of these two row filters applies.
-        If CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = 16 AndAlso Valves.GetIntegerValueForValve(strValveMfgPartNumber, "ValvePattern") = 5 Then
+        ' The body style checks are PIQCV and QCV, so at most one of these two row filters applies.
+        If CType(Valves.GetValveBodyStyleForValve(strValveMfgPartNumber), Integer) = ValveBodyStyle.QCV AndAlso Valves.GetIntegerValueForValve(strValveMfgPartNumber, "ValvePattern") = ValvePattern.ThreeWay Then
             ActuatorsDataView.RowFilter = "ActuatorSignalRange LIKE '%150%' OR ActuatorSignalRange LIKE '%200%'"
         End If
 

@@ -518,9 +518,9 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 Dim controlSignal As String = cbxActuatorSignalRange.SelectedValue.ToString
                 strFilter = AppendFilter(strFilter, GetActuatorControlSignalFilter(controlSignal))
             Else
-                If CInt(Valves.GetValveBodyStyleForValve(SelectedValveMfgPartNumber)) = 17 AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
+                If CInt(Valves.GetValveBodyStyleForValve(SelectedValveMfgPartNumber)) = ValveBodyStyle.PIQCV AndAlso dgvValves.SelectedCells(0).Style.BackColor = Color.Orange Then
                     strFilter = AppendFilter(strFilter, "ActuatorSignalRange LIKE '%150%'")
-                ElseIf CInt(Valves.GetValveBodyStyleForValve(SelectedValveMfgPartNumber)) = 16 AndAlso Valves.GetIntegerValueForValve(SelectedValveMfgPartNumber, "ValvePattern") = 5 Then
+                ElseIf CInt(Valves.GetValveBodyStyleForValve(SelectedValveMfgPartNumber)) = ValveBodyStyle.QCV AndAlso Valves.GetIntegerValueForValve(SelectedValveMfgPartNumber, "ValvePattern") = ValvePattern.ThreeWay Then
                     strFilter = AppendFilter(strFilter, "(ActuatorSignalRange LIKE '%150%' OR ActuatorSignalRange LIKE '%200%')")
                 End If
             End If

@@ -65,7 +65,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
             objs.Add(Ansi.GetBytes("<< /Type /Font /Subtype /Type1 /BaseFont /Helvetica-Bold /Encoding /WinAnsiEncoding >>"))
             objs.Add(Ansi.GetBytes("<< /Producer (Excel stand-in)" & If(strTitle Is Nothing, "", " /Title (" & PdfEscape(strTitle) & ")") & " >>"))
             For i = 0 To pages.Count - 1
-                objs.Add(Ansi.GetBytes("<< /Type /Page /Parent 2 0 R /MediaBox [0 0 595 842] /Resources << /Font << /F1 3 0 R /F2 4 0 R >> >> /Contents " & (7 + 2 * i) & " 0 R >>"))
+                objs.Add(Ansi.GetBytes("<< /Type /Page /Parent 2 0 R /MediaBox [0 0 " & PageW & " " & PageH & "] /Resources << /Font << /F1 3 0 R /F2 4 0 R >> >> /Contents " & (7 + 2 * i) & " 0 R >>"))
                 Dim ms As New System.IO.MemoryStream()
                 Emit(ms, "<< /Length " & pages(i).Length & " >>" & vbLf & "stream" & vbLf)
                 ms.Write(pages(i), 0, pages(i).Length)
