@@ -175,7 +175,7 @@ Public Class DalvirixGlobals
         ' Only AP and EU set VersionNumber. Any other region leaves the value inherited from
         ' the base class.
         Select Case Me.Region
-            Case DalvirixRegion.AP : Me.VersionNumber = AP_BUILD_NUMBER.ToString
+            Case DalvirixRegion.AP : Me.VersionNumber = AP_BUILD_NUMBER
             Case DalvirixRegion.EU : Me.VersionNumber = SwString.StrLeftBeforeLastString(EU_BUILD_NUMBER, ".")
         End Select
     End Sub
@@ -234,7 +234,7 @@ Public Class DalvirixGlobals
             If Me.Locale = ApplicationLocale.Windows Then
                 Me.IniFile.WriteEntry(NameOf(Locale), NameOf(Language), mvarLanguage.ToString)
             Else
-                SetWebUserAccountDatabaseField(NameOf(Language), CStr(mvarLanguage.ToString))
+                SetWebUserAccountDatabaseField(NameOf(Language), mvarLanguage.ToString)
             End If
         End Set
     End Property

@@ -96,7 +96,7 @@ Public Class DalvirixTable
             intMissingCount += 1
         Next
         If strMissing <> String.Empty Then
-            SwMessageBox.ShowError("The following enumeration(s) cannot be found in the lookup table for table '" & dt.TableName.ToString() & "':" & vbCrLf & vbCrLf & strMissing)
+            SwMessageBox.ShowError("The following enumeration(s) cannot be found in the lookup table for table '" & dt.TableName & "':" & vbCrLf & vbCrLf & strMissing)
         End If
     End Sub
 

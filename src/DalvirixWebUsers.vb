@@ -168,7 +168,7 @@ Public Class DalvirixWebUsers
         For intOuterLoop As Integer = 0 To intCount
             For Each thing As String In CType(obj("Columns"), Newtonsoft.Json.JavaScriptArray)
                 If thing = aryDisplayOrder(intOuterLoop) Then
-                    lstCustomOrderColumns.Add(thing.ToString)
+                    lstCustomOrderColumns.Add(thing)
                 End If
             Next
         Next

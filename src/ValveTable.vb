@@ -240,8 +240,7 @@ Public Class ValveTable
         ' There is one row per distinct combination, so a group key whose text columns differ
         ' appears more than once.
         Dim strColumnNames As String() = {"ValveGroupKey", "ValveBodyStyleText", "ValveBodyRatingPsText", "ValveBodyRatingPnText", "ValveMaxTempText", "ValveBodyTrimText", "ValvePatternText"}
-        Dim table As DataTable = GetDistinctValues(strColumnNames)
-        Return table
+        Return GetDistinctValues(strColumnNames)
     End Function
 
     Public Function GetValvesByGroup(intRegion As DalvirixRegion, boolIncludeBodySize As Boolean,

@@ -77,7 +77,7 @@ Public Class frmCalculations
 
     Private Sub FlowValueChanged()
         ' Only a positive flow can be transferred.
-        btnTransferCalc.Enabled = CBool(Flow > 0)
+        btnTransferCalc.Enabled = Flow > 0
     End Sub
 
 #Region "Method Buttons"

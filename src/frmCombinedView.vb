@@ -55,7 +55,7 @@ Public Class frmCombinedView
                     drNew("RowMfgPartNumber") = dgvCurrent.Rows(intCurrentRow).Cells("MarketDescription").FormattedValue.ToString
                     ' The application type is the text of the grid's parent control, so renaming
                     ' that container changes this column.
-                    drNew("ApplicationType") = dgvCurrent.Parent.Text.ToString
+                    drNew("ApplicationType") = dgvCurrent.Parent.Text
                     ' The first call to GetProductType loads five database tables; later rows
                     ' reuse them.
                     drNew("ProductType") = GetProductType(drNew("RowMfgPartNumber").ToString)
@@ -71,7 +71,7 @@ Public Class frmCombinedView
         ' captions.
         dgvCombinedParts.DataSource = dtSchedule
         For Each dcCurrent As DataColumn In dtSchedule.Columns
-            dgvCombinedParts.Columns(dcCurrent.ColumnName).HeaderText = dtSchedule.Columns(dcCurrent.ColumnName).Caption.ToString
+            dgvCombinedParts.Columns(dcCurrent.ColumnName).HeaderText = dtSchedule.Columns(dcCurrent.ColumnName).Caption
         Next
         dgvCombinedParts.Refresh()
         dgvCombinedParts.Update()

@@ -690,8 +690,7 @@ exit_function:
         Try
             ' Add the field to the result DataTable.
             Dim typeColumn As Type = Type.ReflectionOnlyGetType("System." & strFieldType & ", mscorlib", True, True)
-            Dim result As DataColumn = dt.Columns.Add(strColumnName, typeColumn)
-            Return result
+            Return dt.Columns.Add(strColumnName, typeColumn)
 
         Catch ex As Exception
             Return Nothing

@@ -66,7 +66,7 @@ Public Class frmShippingInformation
         Loop While boolInfoMissing
 
         Dim customerNumber As String = frm.txtCustomerNumber.Text
-        Dim dalvirixEmail As String = frm.txtDalvirixEmail.Text.ToString
+        Dim dalvirixEmail As String = frm.txtDalvirixEmail.Text
         frm.Dispose()
 
         ' If the cleaned project name is empty, the files fall back to "Schedule.bel" and

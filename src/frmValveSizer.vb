@@ -572,9 +572,7 @@ prcEnd:
             strSuggestedFileName = strSuggestedFileName & ".bel"
         End If
 
-        Dim strSaveAsFullPath As String = SwFile.GetFileSave(strCurrentSchedulesFolder, strSuggestedFileName, DalvirixTextTranslations.GetText("mnuFileSaveAs", ""), "Dalvirix Files (*.bel)|*.bel", ".bel")
-
-        Return strSaveAsFullPath
+        Return SwFile.GetFileSave(strCurrentSchedulesFolder, strSuggestedFileName, DalvirixTextTranslations.GetText("mnuFileSaveAs", ""), "Dalvirix Files (*.bel)|*.bel", ".bel")
 
     End Function
 
@@ -697,9 +695,7 @@ prcEnd:
             Next
         End If
 
-        Dim strUserFileName = SwFile.GetFileSave(strCurrentExportFolder, "Schedule" & intCount.ToString & "." & strFileExtension, "Save As", strFileTypeDescription, strFileExtension)
-
-        Return strUserFileName
+        Return SwFile.GetFileSave(strCurrentExportFolder, "Schedule" & intCount.ToString & "." & strFileExtension, "Save As", strFileTypeDescription, strFileExtension)
 
     End Function
 

@@ -809,8 +809,7 @@ Public Class uctDalvirixSchedule
         '
         '  Add the valve and the selected actuator to the schedule.
         '
-        Dim sr = DataManager.AddValveAssemblyPart(valveRow, actuatorRow, appParams, intScheduleTableName)
-        Return sr
+        Return DataManager.AddValveAssemblyPart(valveRow, actuatorRow, appParams, intScheduleTableName)
     End Function
 
     ''' <summary>

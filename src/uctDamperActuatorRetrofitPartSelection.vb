@@ -726,8 +726,7 @@ Public Class uctDamperActuatorRetrofitPartSelection
 
     Private Function GetSelectedDataRow() As DataRow
         If dgvRetrofit.SelectedRows.Count = 0 Then Return Nothing
-        Dim drSelected As DataRow = CType(dgvRetrofit.SelectedRows(0).DataBoundItem, DataRowView).Row
-        Return drSelected
+        Return CType(dgvRetrofit.SelectedRows(0).DataBoundItem, DataRowView).Row
     End Function
 
     ''' <summary>

@@ -1011,7 +1011,7 @@ Partial Public Class uctPipingPackagePartSelector
         Next
         ppp.PipingPackageType = "Valve"
         ' This replaces the ValveType set in GetPipingParameters with the combobox text.
-        ppp.PipingValveType = cbxValveType.Text.ToString
+        ppp.PipingValveType = cbxValveType.Text
         ' The reorder number is the code built from the nomenclature stored for each matched
         ' part.
         ppp.PipingReorderNumber = pn.SmartCode

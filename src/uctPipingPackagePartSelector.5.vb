@@ -816,7 +816,7 @@ Partial Public Class uctPipingPackagePartSelector
                 ' chkHoses_CheckChanged, which fills cbxSizeHoses before the loop.
                 chkHoses.Checked = True
                 Dim intBodyEndSize As Integer = SwDataRow.GetIntegerValue(sRow.Row, "PipingComponentBodyEndSize", 0, 0)
-                Dim intLength As Integer = CType(PipingPackageComponent.ConvertSizeCodeToValue(SwDataRow.GetStringValue(sRow.Row, "PipingComponentHoseSize", "", "")), Integer)
+                Dim intLength As Integer = PipingPackageComponent.ConvertSizeCodeToValue(SwDataRow.GetStringValue(sRow.Row, "PipingComponentHoseSize", "", ""))
 
                 For Each objComboItem In cbxSizeHoses.Items
                     ' A hose item is chosen only when both its size and its length match the

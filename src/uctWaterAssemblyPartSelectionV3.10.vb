@@ -442,7 +442,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
 
     Private Sub dgvActuators_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvActuators.CellClick
         If e.ColumnIndex = dgcActuatorPartNumber.Index And dgvActuators.Cursor.Equals(Cursors.Hand) Then
-            Dim dr As DataRow = CType(CType(Me.dgvActuators.Rows(e.RowIndex).DataBoundItem, DataRowView).Row, DataRow)
+            Dim dr As DataRow = CType(Me.dgvActuators.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
             Dim strPdfSheet As String = SwDataRow.GetStringValue(dr, "ActuatorDatasheet", "", "")
             If strPdfSheet <> String.Empty Then
                 DalvirixGlobals.Current.ShowPdfFile(strPdfSheet)

@@ -312,8 +312,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
       If objSelectedCell.Value Is Nothing Then
         Return String.Empty
       End If
-      Dim strActuatorPart As String = objSelectedCell.Value.ToString
-      Return strActuatorPart
+      Return objSelectedCell.Value.ToString
     End Get
   End Property
 

@@ -252,13 +252,13 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                 ' Text in txtFlow that CDbl cannot parse is left as typed and is not converted.
                 ' The value is converted from PreviousWaterUnits to the new display unit so
                 ' the same physical flow is kept.
-                Dim dblFlow As Double = CDbl(txtFlow.Text.ToString)
+                Dim dblFlow As Double = CDbl(txtFlow.Text)
                 dblFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
                 txtFlow.Text = dblFlow.ToString
             End If
 
             If txtFlowS2.Text <> String.Empty AndAlso IsNumeric(txtFlowS2.Text) Then
-                Dim dblFlow As Double = CDbl(txtFlowS2.Text.ToString)
+                Dim dblFlow As Double = CDbl(txtFlowS2.Text)
                 dblFlow = DalvirixGlobals.Current.Units.FlowWater.ConvertBetweenUnits(dblFlow, CInt(ValveSizer.PreviousWaterUnits), CInt(DalvirixGlobals.Current.Units.FlowWater.DisplayUnit))
                 txtFlowS2.Text = dblFlow.ToString
             End If
