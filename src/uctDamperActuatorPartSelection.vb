@@ -1156,7 +1156,7 @@ Partial Public Class uctDamperActuatorPartSelection
         ' For example, 14 in the middle band gives 14 × 1.5 = 21. It is written to the box in
         ' display units, and the box's TextChanged then updates quantities and the filter.
         Me.VelocityFactor = GetVelocityFactor()
-        ' BEL-1688: no longer round
+        ' The converted torque is not rounded.
         Torque2 = (DalvirixGlobals.Current.Units.ConvertTorqueForDisplay(GetTorque2()))
     End Sub
 
@@ -1672,7 +1672,6 @@ Partial Public Class uctDamperActuatorPartSelection
         If boolUseWildcard Then
 
             ' use wildcards to start and end 
-            ' Begin Ticket Bel-277
             ' Fix filters for the fire/smoke drop downs
             Select Case cbx.Name
 
@@ -1690,7 +1689,6 @@ Partial Public Class uctDamperActuatorPartSelection
             End Select
 
 
-            ' END Ticket Bel-277
 
         Else
 
@@ -1774,7 +1772,7 @@ Partial Public Class uctDamperActuatorPartSelection
         IgnoreFilter = True
         Dim dt As DataTable = DamperActuatorDataView.Table
 
-        'BEL-957 Correct filtering for items containing the desired values.
+        'Correct filtering for items containing the desired values.
         'Before, anything containing 4, 6, or 7 was allowed.
         'Now, only values containing the desired values(s) will be allowed in addition to the values specified in the cbx.
         lstIfContains = New DalvirixComboBoxIfContainsList
@@ -1783,7 +1781,7 @@ Partial Public Class uctDamperActuatorPartSelection
         DalvirixComboBox.FilterDropDownTableOnDataTable("ActuatorPowerSourceFlags", cbxNominalVoltage, dt, AddressOf GetDamperActuatorFilter, lstIfContains, Me, "")
         DalvirixComboBox.FilterDropDownTableOnDataTable(cbxConnection, dt, AddressOf GetDamperActuatorFilter, Nothing, Me)
         DalvirixComboBox.FilterDropDownTableOnDataTable(cbxStrokeLength, dt, AddressOf GetDamperActuatorFilter, Nothing, Me)
-        'BEL-1738 anything containing 2 now includes 3 (see Excel spreadsheet)
+        'Anything containing 2 also includes 3 (see Excel spreadsheet)
         lstIfContains = New DalvirixComboBoxIfContainsList
         lstIfContains.Add(New DalvirixComboBoxIfContains(3, New Integer() {2}))
         DalvirixComboBox.FilterDropDownTableOnDataTable(cbxActuatorAuxiliarySwitch, dt, AddressOf GetDamperActuatorFilter, lstIfContains, Me)

@@ -266,7 +266,6 @@ Partial Public Class uctWaterAssemblyPartSelection
         Dim strStyle As String = String.Empty
         For Each chkBody As CheckBox In GetBodyStyleCheckBoxes()
             If chkBody.Checked Then
-                ' changes made for SPS-153 and SPS-438
 
                 Dim objPreselectionItem As ValvePreselectionItem = DirectCast(chkBody.Tag, ValvePreselectionItem)
 
@@ -279,7 +278,7 @@ Partial Public Class uctWaterAssemblyPartSelection
                 If objPreselectionItem.Style = ValveBodyStyle.CCV Then
                     ' CCV rows are split by the item's first pattern, so Patterns needs at
                     ' least one entry.
-                    If objPreselectionItem.Patterns(0) = ValvePattern.SixWay Then ' SPS-513
+                    If objPreselectionItem.Patterns(0) = ValvePattern.SixWay Then
                         strStyle = "(" & strStyle & " AND ValvePattern = " & CInt(ValvePattern.SixWay).ToString & ")"
                     Else
                         strStyle = "(" & strStyle & " AND ValvePattern <> " & CInt(ValvePattern.SixWay).ToString & ")"

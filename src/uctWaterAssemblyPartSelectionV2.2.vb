@@ -439,7 +439,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         End If
     End Sub
 
-    'Abstract routine to add valve images based on product group.  - prior to  Jiras=> SEL-58 and SEL-126
+    'Abstract routine to add valve images based on product group.
     Public Sub InitializeValvePreselection()
 
         Dim ltBodyStyle As LookUpTable
@@ -702,7 +702,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV2
         'This routine fills a control with all the values from a table and also sets the events
         'for the controls.
 
-        'Used to initialize the work dropdowns Jira 521/522.
+        'Used to initialize the work dropdowns.
         'Changed to use look up table code.
         Dim tblLookUpOrderBy As LookUpTable
 

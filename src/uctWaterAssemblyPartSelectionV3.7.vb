@@ -271,7 +271,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
                     If item.Application(0) = ValveApplication.ControlValve Then
                         strValveStyleFilter = "(" & strValveStyleFilter & " AND ValvePressureIndependentFlags LIKE '%|3|%'" & ")"
                     ElseIf item.Application(0) = ValveApplication.ShutOffValve Then
-                        'DALVIRIX-2451 2023-04-18 Pressure independent butterfly shoud contain linearControlOnly
+                        'Pressure independent butterfly should contain linearControlOnly
                         strValveStyleFilter = "(" & strValveStyleFilter & " AND (ValvePressureIndependentFlags LIKE '%|4|%'" & " OR ValvePressureIndependentFlags LIKE '%|5|%'))"
                     End If
                 End If
@@ -401,7 +401,7 @@ Partial Public Class uctWaterAssemblyPartSelectionV3
         End If
 
         For Each item In PreselectionItems
-            'To fix issue DALVIRIX-2368, if style not equal and AltStyle not equal stop performing codes in if statement
+            'If style not equal and AltStyle not equal stop performing codes in if statement
 
             If Not item.Style = SwDataRow.GetIntegerValue(drValve, "ValveBodyStyle", 0, 0) AndAlso
                 Not item.AltStyle = SwDataRow.GetIntegerValue(drValve, "ValveBodyStyle", 0, 0) Then
