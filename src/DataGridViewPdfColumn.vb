@@ -53,8 +53,11 @@ Public Class DataGridVewPdfCell
 
     MyBase.OnMouseMove(e)
     Dim currentCell As DataGridViewCell = Me.DataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex)
-    If currentCell.Value Is Nothing OrElse currentCell.Value.ToString = String.Empty OrElse
-      currentCell.FormattedValue.ToString.EndsWith("...") OrElse Not HasPdfDelegate(currentCell.FormattedValue.ToString) Then
+    If currentCell.Value Is Nothing OrElse currentCell.Value.ToString = String.Empty Then
+      Return
+    End If
+    Dim strFormatted As String = currentCell.FormattedValue.ToString
+    If strFormatted.EndsWith("...") OrElse Not HasPdfDelegate(strFormatted) Then
       Return
     End If
     ' The hand cursor covers the rightmost 20 pixels, the same strip where Paint draws the icon.

@@ -97,8 +97,9 @@ Public Class frmValveSelection
                     val = row.GetStringValue(uniquePropertyName & "Text", "", "")
                 ElseIf Not lookup Is Nothing Then
                     Dim dblVal As Double
-                    If Double.TryParse(val, dblVal) AndAlso Not lookup.FindByValue(CInt(dblVal)) Is Nothing Then
-                        val = lookup.FindByValue(CInt(dblVal)).DefaultDisplayText
+                    If Double.TryParse(val, dblVal) Then
+                        Dim lupValue As Data.LookUpValue = lookup.FindByValue(CInt(dblVal))
+                        If lupValue IsNot Nothing Then val = lupValue.DefaultDisplayText
                     End If
                 End If
 
