@@ -258,6 +258,8 @@ Public Class ScheduleTests
                     Assert.Equal(90.5, sr.NetPrice)
                     Assert.Equal(90.5, sr.ExtendedPrice)
                     Assert.Equal("$204.50", sched.txtApplicationTotal.Text)
+                    Assert.Equal(204.5, sched.DataManager.GetTotalPrices())
+                    Assert.Equal(2, sched.DataManager.GetTotalLineItems())
 
                     EditCell(dgv, 0, "Qty", "3")
                     Assert.Equal(3, sr.Qty)
@@ -510,6 +512,7 @@ Public Class ScheduleTests
             sched.cbxShowSelection.SelectedIndex = 2
             Dim expected = (From h As ScheduleColumnHeader In sched.DataManager.GetColumns(ScheduleTableName.Water, ScheduleColumnSets.Custom) Select h.GetHeaderText()).ToArray()
             Assert.Equal(expected, VisibleHeaders(dgv))
+            Assert.NotEmpty(sched.DataManager.GetColumns(ScheduleTableName.Combined, ScheduleColumnSets.Custom))
 
             sched.cbxShowSelection.SelectedIndex = 0
             Assert.Equal((From h As ScheduleColumnHeader In sched.DataManager.GetColumns(ScheduleTableName.Water, ScheduleColumnSets.Technical) Select h.GetHeaderText()).ToArray(), VisibleHeaders(dgv))
