@@ -1,4 +1,4 @@
-Imports Aldenor.IO
+﻿Imports Aldenor.IO
 Imports Aldenor.Net
 Imports Aldenor.Types
 Imports Aldenor.Windows.Forms
@@ -132,6 +132,7 @@ Public Class frmDownloadLatestVersion
             Process.Start(proc1)
         Catch ex As Exception
             SwMessageBox.ShowError(ex.Message)
+            Return
         End Try
 
         ' Set dialog result
@@ -158,15 +159,15 @@ Public Class frmDownloadLatestVersion
         Dim newVersionDownloaded As Boolean = DalvirixGlobals.Current.IniFile.ReadBoolean("Download", "NewVersionDownloaded", False)
         If Not newVersionDownloaded Then Return
         ' Delete current updater exe file
-        For Each fileSpec As String In SwDirectory.DirectoryGetFilesAsList(DalvirixGlobals.Current.ApplicationPath(True), "*.exe", "")
+        For Each fileSpec As String In SwDirectory.DirectoryGetFilesAsList(DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp", "*.exe", "")
             Dim fileName As String = SwFile.FileSpecFileName(fileSpec).ToLower
-            If fileName.Contains("backdoor") OrElse fileName.Contains("a9") Then
+            If fileName.Contains("updater") Then
                 SwFile.FileDelete(fileSpec, False, "")
                 Dim configPath As String = fileSpec + ".config"
                 ' Delete updater config file if it exists
                 If SwFile.FileExists(configPath) Then SwFile.FileDelete(configPath, False, "")
                 ' Delete current updater dll files
-                For Each DllPath As String In SwDirectory.DirectoryGetFilesAsList(DalvirixGlobals.Current.ApplicationPath(True), "*.dll", "")
+                For Each DllPath As String In SwDirectory.DirectoryGetFilesAsList(DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp", "*.dll", "")
                     Dim assemblyName As String = SwFile.FileSpecFileName(DllPath)
                     SwFile.FileDelete(DllPath, False, "")
                 Next

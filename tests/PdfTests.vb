@@ -288,8 +288,12 @@ Public Class PdfTests
             Dim strNewUpdater As String = Path.Combine(strUpdateApp, "Unzipped", "Dalvirix SelectPro", "UpdateApp")
             Directory.CreateDirectory(strNewUpdater)
             File.WriteAllText(Path.Combine(strNewUpdater, "Dalvirix SelectPro Updater.exe.config"), "new")
+            ' The old updater with a library the new one no longer has.
+            File.WriteAllText(Path.Combine(strUpdateApp, "Dalvirix SelectPro Updater.exe"), "old")
+            File.WriteAllText(Path.Combine(strUpdateApp, "OldUpdaterHelper.dll"), "old")
             DalvirixGlobals.Current.IniFile.WriteEntry("Download", "NewVersionDownloaded", "true")
             DalvirixGlobals.Current.IniFile.WriteEntry("Application", "TrapExceptions", "False")
+            DalvirixGlobals.Current.IniFile.WriteEntry("PDF Downloads", frmPdfDownload.IniFileCheckAfterEntry, "True")
             PutFile(strServerDownloads, "Dalvirix SelectPro EU v3.11.2.zip", #6/1/2024#)
 
             Dim lstAtPrompt As New List(Of String)
@@ -298,15 +302,24 @@ Public Class PdfTests
                 Sub(dlg)
                     lstAtPrompt.Add(DalvirixGlobals.Current.IniFile.ReadEntry("Download", "NewVersionDownloaded"))
                     lstAtPrompt.Add(File.Exists(Path.Combine(strUpdateApp, "Dalvirix SelectPro Updater.exe.config")).ToString)
-                    ' The updater itself is not beside the tests: Download reports it missing and still closes the program.
+                    lstAtPrompt.Add(File.Exists(Path.Combine(strUpdateApp, "OldUpdaterHelper.dll")).ToString)
+                    ' The old updater was removed and no new one came: Download reports it missing and the prompt stays.
                     WhenDialogShows(Of Form)(Sub(f) f.Close())
                     CType(dlg.Controls.Find("btnDownload", True)(0), Button).PerformClick()
+                    lstAtPrompt.Add(dlg.Visible.ToString)
+                    WhenDialogShows(Of frmValveSizer)(
+                        Sub(frm)
+                            frm.AlreadyPromptUserToSave = True
+                            frm.Close()
+                        End Sub)
+                    CType(dlg.Controls.Find("btnCancel", True)(0), Button).PerformClick()
                 End Sub)
             Program.Main()
 
-            Assert.Equal({"false", "True"}, lstAtPrompt.ToArray)
-            Assert.Equal("true", DalvirixGlobals.Current.IniFile.ReadEntry("Download", "NewVersionDownloaded"))
+            Assert.Equal({"false", "True", "False", "True"}, lstAtPrompt.ToArray)
+            Assert.Equal("false", DalvirixGlobals.Current.IniFile.ReadEntry("Download", "NewVersionDownloaded"))
         Finally
+            DalvirixGlobals.Current.IniFile.WriteEntry("PDF Downloads", frmPdfDownload.IniFileCheckAfterEntry, "False")
             Directory.Delete(strUpdateApp, True)
             ResetProgram()
         End Try
