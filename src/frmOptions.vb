@@ -14,11 +14,9 @@ Public Class frmOptions
         Dim proxyPortWrapper As New SwTextboxWrapper(Me.txtProxyPort, SwTextboxWrapper.SwTextboxValidationType.SwTextboxValidationType_Int, -1)
         
         Me.chkEnableProxy.Checked = DalvirixGlobals.Current.ProxyEnabled
-        ' Host and port are shown only when the proxy is enabled; otherwise both boxes stay empty.
-        If Me.chkEnableProxy.Checked Then
-            Me.txtProxyHost.Text = SwString.StrEnsurePrefix(DalvirixGlobals.Current.ProxyHost, "http://")
-            Me.txtProxyPort.Text = DalvirixGlobals.Current.ProxyPort.ToString
-        End If
+        ' Host and port are shown even when the proxy is disabled, so Save keeps them.
+        Me.txtProxyHost.Text = SwString.StrEnsurePrefix(DalvirixGlobals.Current.ProxyHost, "http://")
+        Me.txtProxyPort.Text = DalvirixGlobals.Current.ProxyPort.ToString
         
     End Sub
 

@@ -79,6 +79,21 @@ Public Class ExtrasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OptionsSavedWithTheProxyOffKeepTheStoredHostAndPort()
+        Using New IniSnapshot
+            Using frm As frmValveSizer = OpenSchedule()
+                Dim g As DalvirixGlobals = DalvirixGlobals.Current
+                g.ProxyEnabled = False
+                g.ProxyHost = "proxy.local"
+                g.ProxyPort = 3128
+                WithDialog(Of frmOptions)(Sub() frm.mnuExtrasOptions.PerformClick(), Sub(f) Find(Of Button)(f, "btnOk").PerformClick())
+                Assert.Equal("proxy.local", g.ProxyHost)
+                Assert.Equal(3128, g.ProxyPort)
+            End Using
+        End Using
+    End Sub
+
 #End Region
 
 #Region " Unit choice "
