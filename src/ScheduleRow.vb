@@ -899,9 +899,9 @@ Public Class ScheduleRow
 
         IsAccessory = False
 
-        'Set up blank metric lookup tables
-        Dim IndexInchesLookUpTable As LookUpTable = Nothing
-        Dim IndexMmLookUpTable As LookUpTable = Nothing
+        'Set up the inch and metric size lookup tables, the ones the piping sizes are coded in
+        Dim IndexInchesLookUpTable As LookUpTable = LookUpTableDictionary.FindLookUpTable("ValveBodySize")
+        Dim IndexMmLookUpTable As LookUpTable = LookUpTableDictionary.FindLookUpTable("ValveBodySizeMetric")
 
         'Set up header fields
         Row("RowMfgPartNumber") = parameters.PipingReorderNumber
@@ -981,9 +981,9 @@ Public Class ScheduleRow
         Dim blnSelfContainedPiping As Boolean
         Dim intAccessoryCount As Integer = 0
 
-        'Set up blank metric lookup tables
-        Dim IndexInchesLookUpTable As LookUpTable = Nothing
-        Dim IndexMmLookUpTable As LookUpTable = Nothing
+        'Set up the inch and metric size lookup tables, the ones the piping sizes are coded in
+        Dim IndexInchesLookUpTable As LookUpTable = LookUpTableDictionary.FindLookUpTable("ValveBodySize")
+        Dim IndexMmLookUpTable As LookUpTable = LookUpTableDictionary.FindLookUpTable("ValveBodySizeMetric")
 
         'Set up header fields
         SetSizeForMetric(Row, "PipingCoilSize",
@@ -2084,7 +2084,7 @@ Public Class ScheduleRow
 
             ' When the combination has more than one assembly number the user is asked. Yes
             ' picks the second row in part-number order and any other answer picks the first.
-            ' Only the first two rows can ever be chosen.
+            ' Only the first two rows can ever be chosen, and with no row the number stays empty.
             If dtAssembly.Rows.Count > 1 Then
                 Dim frmMounting As New frmAssemblyMounting
                 Dim dialogResult As DialogResult = frmMounting.ShowDialog()
@@ -2095,7 +2095,7 @@ Public Class ScheduleRow
                     drAssembly = dtAssembly.Rows(0)
                 End If
 
-            Else
+            ElseIf dtAssembly.Rows.Count = 1 Then
                 drAssembly = dtAssembly.Rows(0)
             End If
 

@@ -51,8 +51,9 @@ Public Class frmCalculations
         Dim txtPowerObj As SwTextboxWrapper = New SwTextboxWrapper(txtPower, SwTextboxWrapper.SwTextboxValidationType.swPositiveNumbers, -1)
         Dim txtDeltaTEuObj As SwTextboxWrapper = New SwTextboxWrapper(txtDeltaTEu, SwTextboxWrapper.SwTextboxValidationType.swPositiveNumbers, -1)
 
-        Dim pnlObj As Panel = pnlEu
-        Dim pnlRemove As Panel = pnlAm
+        ' AM gets the GPM methods; every other region the European V100 panel.
+        Dim pnlObj As Panel = If(intRegion = DalvirixRegion.AM, pnlAm, pnlEu)
+        Dim pnlRemove As Panel = If(intRegion = DalvirixRegion.AM, pnlEu, pnlAm)
 
         grpFlow.Width = pnlObj.Width + 10
         grpFlow.Height = pnlObj.Height + 20

@@ -237,8 +237,10 @@ Public Class frmShippingInformation
                 ctrlValue = ctrl.Text
             ElseIf ctrl.GetType Is GetType(ComboBox) Then
                 ' Combos store the item value, not the shown text: "US" rather than "United
-                ' States", or "B1" rather than "UPS Ground".
+                ' States", or "B1" rather than "UPS Ground". A stored value shown as plain text
+                ' is kept as that text.
                 ctrlValue = Aldenor.Windows.Forms.SwComboBox.GetSelectedSwListBoxItemValue(ctrl)
+                If ctrlValue = String.Empty Then ctrlValue = ctrl.Text
             ElseIf ctrl.GetType Is GetType(DateTimePicker) Then
                 ' The date is written with the current culture's format and read back through
                 ' Text. The stored string is only read back reliably under the same culture.

@@ -813,15 +813,11 @@ Public Class uctDalvirixSchedule
     End Function
 
     ''' <summary>
-    ''' Takes any water assembly selector (V1 or V3); its grids are found by name because they are
-    ''' not public.
+    ''' Takes any water assembly selector (V1 or V3) with the chosen valve row and schedule.
     ''' </summary>
-    Public Function AddLaValveAssemblyToSchedule(waterAssemblyPartSelector As Object) As ScheduleRow
+    Public Function AddLaValveAssemblyToSchedule(waterAssemblyPartSelector As Object, drLAV As DataRow, intScheduleTableName As ScheduleTableName) As ScheduleRow
 
-        ' Needs a selected row in the part selector's valve grid.
-        Dim dgvValves As DataGridView = waterAssemblyPartSelector.Controls.Find("dgvValves", True)(0)
-        Dim drLAV As DataRow = CType(dgvValves.SelectedRows.Item(0).DataBoundItem, DataRowView).Row
-        Dim sr As ScheduleRow = DataManager.AddLaValveAssemblyPart(drLAV, waterAssemblyPartSelector.GetApplicationParameters(), waterAssemblyPartSelector, waterAssemblyPartSelector.ScheduleTableName)
+        Dim sr As ScheduleRow = DataManager.AddLaValveAssemblyPart(drLAV, waterAssemblyPartSelector.GetApplicationParameters(), waterAssemblyPartSelector, intScheduleTableName)
 
         Select Case waterAssemblyPartSelector.ApplicationMode
             Case ValveApplicationMode.Water : tcSchedules.SelectedTab = tpWater
@@ -832,12 +828,9 @@ Public Class uctDalvirixSchedule
         Return sr
     End Function
 
-    Public Function AddLaActuatorAssemblyToSchedule(waterAssemblyPartSelector As Object) As ScheduleRow
+    Public Function AddLaActuatorAssemblyToSchedule(waterAssemblyPartSelector As Object, drLAC As DataRow, intScheduleTableName As ScheduleTableName) As ScheduleRow
 
-        ' Needs a selected row in the part selector's actuator grid.
-        Dim dgvActuators As DataGridView = waterAssemblyPartSelector.Controls.Find("dgvActuators", True)(0)
-        Dim drLAC As DataRow = CType(dgvActuators.SelectedRows.Item(0).DataBoundItem, DataRowView).Row
-        Dim sr As ScheduleRow = DataManager.AddLaActuatorAssemblyPart(drLAC, waterAssemblyPartSelector, waterAssemblyPartSelector.ScheduleTableName)
+        Dim sr As ScheduleRow = DataManager.AddLaActuatorAssemblyPart(drLAC, waterAssemblyPartSelector, intScheduleTableName)
 
         Select Case waterAssemblyPartSelector.ApplicationMode
             Case ValveApplicationMode.Water : tcSchedules.SelectedTab = tpWater

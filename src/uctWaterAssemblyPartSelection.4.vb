@@ -664,10 +664,10 @@ Friend Class WaterValveGrid
         Dim strBftType As String
         For Each strBftType In strBftNames
             ' Flow uses the invariant culture so the filter expression always gets a dot decimal.
-            ' If HD has no row, Exit For also skips SHP.
+            ' If HD has no row, SHP is still looked up.
             Dim drBftTable() As DataRow = DalvirixButterflyTable.ButterflyTable.Select("ButterflyType = '" & strBftType & "' AND Flow >= " & Flow.ToString(System.Globalization.CultureInfo.InvariantCulture))
             ' row butterfly table must exist - opened file should be valid
-            If drBftTable.Length = 0 Then Exit For
+            If drBftTable.Length = 0 Then Continue For
             Dim dblSize As Double = DalvirixCalculations.ParseSize(drBftTable(0).Item("PipeSizeText").ToString)
 
             ' go through all the columns - find the columns values that match the butterfly valve type

@@ -266,7 +266,7 @@ Partial Public Class uctWaterAssemblyPartSelection
     Select Case SwDataRow.GetBooleanValue(valveRow, "LAOnly")
       Case True
 
-        AddLaOnlyParts(valveRow, actuatorRow)
+        AddLaOnlyParts(valveRow, actuatorRow, intScheduleTableName)
 
       Case Else
 
@@ -327,9 +327,9 @@ Partial Public Class uctWaterAssemblyPartSelection
 
   End Sub
 
-  Public Sub AddLaOnlyParts(valveRow As DataRow, actuatorRow As DataRow)
+  Public Sub AddLaOnlyParts(valveRow As DataRow, actuatorRow As DataRow, intScheduleTableName As ScheduleTableName)
     Dim dlg As New frmAddLaOnlyParts
-    dlg.Initialize(SelectedValveMfgPartNumber, SelectedActuatorMfgPartNumber)
+    dlg.Initialize(SwDataRow.GetStringValue(valveRow, "MfgPartNumber"), SwDataRow.GetStringValue(actuatorRow, "MfgPartNumber"))
 
     ' Cancel adds nothing. Otherwise valve and actuator are added independently, so either, both
     ' or neither may go in.
@@ -337,11 +337,11 @@ Partial Public Class uctWaterAssemblyPartSelection
 
     Else
       If dlg.IncludeValve Then
-        ' -- force the system to use the part number in the grid since the combos are disabled
-        ScheduleManager.AddLaValveAssemblyToSchedule(Me)
+        ' -- the chosen rows go in, from the grids or from the manual selection dialog
+        ScheduleManager.AddLaValveAssemblyToSchedule(Me, valveRow, intScheduleTableName)
       End If
       If dlg.IncludeActuator Then
-        ScheduleManager.AddLaActuatorAssemblyToSchedule(Me)
+        ScheduleManager.AddLaActuatorAssemblyToSchedule(Me, actuatorRow, intScheduleTableName)
       End If
     End If
     dlg.Dispose()
