@@ -212,6 +212,8 @@ Public Class RetrofitTests
             Application.DoEvents()
             Assert.Equal({"1 RG24-SR", "1.1 ZLK-G1"}, Lines(dgv))
             Assert.Equal("RG24-SR", New ScheduleRow(dgv.Rows(0)).ActuatorMfgPartNumber)
+            ' The new linkage line is priced as the linkage, not as the actuator.
+            Assert.Equal(28.08, New ScheduleRow(dgv.Rows(1)).ListPrice)
         End Using
     End Sub
 
