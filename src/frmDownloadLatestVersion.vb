@@ -158,10 +158,12 @@ Public Class frmDownloadLatestVersion
         ' Has new product been downloaded
         Dim newVersionDownloaded As Boolean = DalvirixGlobals.Current.IniFile.ReadBoolean("Download", "NewVersionDownloaded", False)
         If Not newVersionDownloaded Then Return
-        ' Delete current updater exe file
+        ' Get location of updated version of updater
+        Dim newUpdaterDir As String = DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp\Unzipped\Dalvirix SelectPro\UpdateApp"
+        ' Delete current updater exe file, only when a new one is there to replace it
         For Each fileSpec As String In SwDirectory.DirectoryGetFilesAsList(DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp", "*.exe", "")
             Dim fileName As String = SwFile.FileSpecFileName(fileSpec).ToLower
-            If fileName.Contains("updater") Then
+            If fileName.Contains("updater") AndAlso SwDirectory.DirectoryExists(newUpdaterDir) Then
                 SwFile.FileDelete(fileSpec, False, "")
                 Dim configPath As String = fileSpec + ".config"
                 ' Delete updater config file if it exists
@@ -173,8 +175,6 @@ Public Class frmDownloadLatestVersion
                 Next
             End If
         Next
-        ' Get location of updated version of updater
-        Dim newUpdaterDir As String = DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp\Unzipped\Dalvirix SelectPro\UpdateApp"
         ' Copy updater files
         If SwDirectory.DirectoryExists(newUpdaterDir) Then
             SwDirectory.DirectoryCopy(newUpdaterDir, DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp", False, "", Nothing)
