@@ -1,4 +1,4 @@
-﻿Imports Aldenor.IO
+Imports Aldenor.IO
 Imports Aldenor.Net
 Imports Aldenor.Types
 Imports Aldenor.Windows.Forms
@@ -160,10 +160,11 @@ Public Class frmDownloadLatestVersion
         If Not newVersionDownloaded Then Return
         ' Get location of updated version of updater
         Dim newUpdaterDir As String = DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp\Unzipped\Dalvirix SelectPro\UpdateApp"
+        Dim newUpdaterFound As Boolean = SwDirectory.DirectoryExists(newUpdaterDir)
         ' Delete current updater exe file, only when a new one is there to replace it
         For Each fileSpec As String In SwDirectory.DirectoryGetFilesAsList(DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp", "*.exe", "")
             Dim fileName As String = SwFile.FileSpecFileName(fileSpec).ToLower
-            If fileName.Contains("updater") AndAlso SwDirectory.DirectoryExists(newUpdaterDir) Then
+            If fileName.Contains("updater") AndAlso newUpdaterFound Then
                 SwFile.FileDelete(fileSpec, False, "")
                 Dim configPath As String = fileSpec + ".config"
                 ' Delete updater config file if it exists
@@ -176,7 +177,7 @@ Public Class frmDownloadLatestVersion
             End If
         Next
         ' Copy updater files
-        If SwDirectory.DirectoryExists(newUpdaterDir) Then
+        If newUpdaterFound Then
             SwDirectory.DirectoryCopy(newUpdaterDir, DalvirixGlobals.Current.ApplicationPath(True) + "UpdateApp", False, "", Nothing)
         End If
         DalvirixGlobals.Current.IniFile.WriteEntry("Download", "NewVersionDownloaded", "false")
